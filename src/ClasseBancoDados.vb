@@ -226,7 +226,7 @@ Public Class ClasseBancoDados
         Return listaCampos
     End Function
 
-    Sub New(ByVal NovaConexao As String)
+    Sub New(Optional ByVal NovaConexao As String = "")
 
         ' NovaConexao.Length is read directly, so Nothing throws here. An empty string leaves
         ' strConexao as Nothing, which VB compares equal to "" in Definir, selecting the app-wide

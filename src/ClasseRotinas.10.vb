@@ -98,7 +98,7 @@ Partial Public Class ClasseRotinas
         cred.Password = senha
         Dim wb As New Net.WebClient
         wb.Credentials = cred
-        wb.DownloadFile("ftp://203.0.113.10/html/Velneza.exe", "Velneza.ex_")
+        wb.DownloadFile("ftp://" & My.Settings.ServidorFTP & "/html/Velneza.exe", "Velneza.ex_")
         cred = Nothing
         wb.Dispose()
     End Sub
@@ -110,7 +110,7 @@ Partial Public Class ClasseRotinas
         cred.Password = senha
         Dim wb As New Net.WebClient
         wb.Credentials = cred
-        wb.DownloadFile("ftp://203.0.113.10/html/MySql.Data.dll", "MySql.Data.dll")
+        wb.DownloadFile("ftp://" & My.Settings.ServidorFTP & "/html/MySql.Data.dll", "MySql.Data.dll")
         cred = Nothing
         wb.Dispose()
     End Sub

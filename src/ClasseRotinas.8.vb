@@ -306,7 +306,7 @@ fim:
                     ' come from the "','" separator and the closing "'", so the values 1 and Rex
                     ' give ('1','Rex').
                     If Coluna = 0 Then : inssql = inssql & "'" : End If
-                    inssql = inssql & MySqlHelper.EscapeString(TabelaDoBanco.Rows(Linha).ItemArray.Item(Coluna).ToString)
+                    inssql = inssql & MySqlHelper.EscapeString(TabelaDoBanco.Rows(Linha).ItemArray(Coluna).ToString)
                     If Coluna < TabelaDoBanco.Columns.Count - 1 Then
                         inssql = inssql & "','"
                     Else : inssql = inssql & "'"
@@ -353,7 +353,7 @@ fim:
                 For Coluna As Integer = 0 To TabelaDoBanco.Columns.Count - 1
                     inssql = inssql & "<" & TabelaDoBanco.Columns.Item(Coluna).ColumnName & ">"
 
-                    inssql = inssql & TabelaDoBanco.Rows(Linha).ItemArray.Item(Coluna).ToString
+                    inssql = inssql & TabelaDoBanco.Rows(Linha).ItemArray(Coluna).ToString
                     inssql = inssql & "</" & TabelaDoBanco.Columns.Item(Coluna).ColumnName & ">"
 
                 Next

@@ -165,7 +165,7 @@ Partial Public Class FormCadastroAnimais
     End Function
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
-        UploadFile("ftp://203.0.113.10/html/assinantes/anexos/1/", "D:\Ralsanex_2015\Arquivos\BMP\fotos\12490_1.jpg", "FTP_USER", "FTP_PASSWORD", "D:\Ralsanex_2015\Arquivos\BMP\fotos\")
+        UploadFile("ftp://" & My.Settings.ServidorFTP & "/html/assinantes/anexos/1/", "D:\Ralsanex_2015\Arquivos\BMP\fotos\12490_1.jpg", "FTP_USER", "FTP_PASSWORD", "D:\Ralsanex_2015\Arquivos\BMP\fotos\")
 
     End Sub
 
@@ -375,7 +375,7 @@ Partial Public Class FormCadastroAnimais
         ComboBoxAnexos.Items.Clear()
         If Not (BancoDadosLocal) Then
             Try
-                Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://203.0.113.10/html/assinantes/anexos/" + Id_do_Assinante + "/"), FtpWebRequest)
+                Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://" & My.Settings.ServidorFTP & "/html/assinantes/anexos/" + Id_do_Assinante + "/"), FtpWebRequest)
                 request.Method = WebRequestMethods.Ftp.ListDirectory
                 request.Credentials = New NetworkCredential("FTP_USER", "FTP_PASSWORD")
                 Dim response As FtpWebResponse = DirectCast(request.GetResponse(), FtpWebResponse)
@@ -494,7 +494,7 @@ Partial Public Class FormCadastroAnimais
                         Else
                             ArquivoFtp = id_Animal + "_" + .SafeFileName
                             If MsgBoxResult.Yes = MsgBox("Salvar o arquivo " + .FileName + " em http:\\www.clinic-files.example\assinantes\anexos\" + Id_do_Assinante + "\" + ArquivoFtp + "?", MsgBoxStyle.YesNo, "Copiar arquivo") Then
-                                Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://203.0.113.10/html/assinantes/anexos/" + Id_do_Assinante + "/" + ArquivoFtp), FtpWebRequest)
+                                Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://" & My.Settings.ServidorFTP & "/html/assinantes/anexos/" + Id_do_Assinante + "/" + ArquivoFtp), FtpWebRequest)
                                 request.Credentials = New NetworkCredential("FTP_USER", "FTP_PASSWORD")
                                 request.Method = WebRequestMethods.Ftp.UploadFile
                                 Dim fileContents As Byte() = System.IO.File.ReadAllBytes(.FileName)

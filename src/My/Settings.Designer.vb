@@ -32,6 +32,87 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("1")>
+        Public ReadOnly Property Id_do_Assinante() As String
+            Get
+                Return CType(Me("Id_do_Assinante"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("1")>
+        Public ReadOnly Property Cod_Usuario() As String
+            Get
+                Return CType(Me("Cod_Usuario"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>
+        Public ReadOnly Property BancoDadosLocal() As Boolean
+            Get
+                Return CType(Me("BancoDadosLocal"), Boolean)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("server=127.0.0.1;port=3306;database=velneza;uid=velneza;pwd=velneza;SslMode=None;CharSet=utf8")>
+        Public ReadOnly Property strConexaoCloud() As String
+            Get
+                Return CType(Me("strConexaoCloud"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("server=127.0.0.1;port=3306;database=velneza_cep;uid=velneza;pwd=velneza;SslMode=None;CharSet=utf8")>
+        Public ReadOnly Property strConexaoCEP() As String
+            Get
+                Return CType(Me("strConexaoCEP"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=Arquivos\BancoDados\velneza.mdb")>
+        Public ReadOnly Property strConexaoLocal() As String
+            Get
+                Return CType(Me("strConexaoLocal"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("Arquivos\BancoDados\velneza.mdb")>
+        Public ReadOnly Property LocalENomeBcoDados() As String
+            Get
+                Return CType(Me("LocalENomeBcoDados"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("Arquivos\Anexos")>
+        Public ReadOnly Property LocalPastaAnexos() As String
+            Get
+                Return CType(Me("LocalPastaAnexos"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1:2121")>
+        Public ReadOnly Property ServidorFTP() As String
+            Get
+                Return CType(Me("ServidorFTP"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

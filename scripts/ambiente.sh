@@ -1,0 +1,55 @@
+#!/usr/bin/env bash
+# Installs what a new machine lacks and starts the services Velneza needs: MariaDB (with the
+# velneza database loaded from db/ and the CEP stand-in from stubs/cep/) and Xvfb.
+# Source it: it exports DISPLAY, LANG and MONO_IOMAP.
+RAIZ=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
+
+PACOTES="mono-runtime mono-devel libmono-system-windows-forms4.0-cil mariadb-server xvfb xauth"
+FALTAM=$(dpkg-query -W -f='${Package} ${Status}\n' $PACOTES 2>/dev/null | grep -c "install ok installed")
+if [ "$FALTAM" -lt "$(echo $PACOTES | wc -w)" ]; then
+    apt-get update -qq
+    DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $PACOTES >/dev/null
+fi
+if ! locale -a 2>/dev/null | grep -qi "pt_BR.utf8"; then
+    DEBIAN_FRONTEND=noninteractive apt-get install -y -qq locales >/dev/null
+    sed -i 's/^# *pt_BR.UTF-8/pt_BR.UTF-8/' /etc/locale.gen
+    grep -q "^pt_BR.UTF-8" /etc/locale.gen || echo "pt_BR.UTF-8 UTF-8" >> /etc/locale.gen
+    locale-gen >/dev/null
+fi
+
+if ! mysqladmin ping --silent >/dev/null 2>&1; then
+    mkdir -p /run/mysqld && chown mysql:mysql /run/mysqld
+    (mysqld_safe --bind-address=127.0.0.1 >/dev/null 2>&1 &)
+    for i in $(seq 1 60); do mysqladmin ping --silent >/dev/null 2>&1 && break; sleep 1; done
+fi
+mysql -u root <<SQL
+CREATE USER IF NOT EXISTS 'velneza'@'localhost' IDENTIFIED BY 'velneza';
+CREATE USER IF NOT EXISTS 'velneza'@'127.0.0.1' IDENTIFIED BY 'velneza';
+GRANT ALL ON \`velneza%\`.* TO 'velneza'@'localhost';
+GRANT ALL ON \`velneza%\`.* TO 'velneza'@'127.0.0.1';
+SQL
+if ! mysql -u root -e "USE velneza" 2>/dev/null; then
+    mysql -u root -e "CREATE DATABASE velneza CHARACTER SET utf8"
+    cat "$RAIZ"/db/schema.sql "$RAIZ"/db/dados.sql | mysql -u root velneza
+fi
+if [ -d "$RAIZ/stubs/cep" ] && ! mysql -u root -e "USE velneza_cep" 2>/dev/null; then
+    mysql -u root -e "CREATE DATABASE velneza_cep CHARACTER SET utf8"
+    cat "$RAIZ"/stubs/cep/*.sql | mysql -u root velneza_cep
+fi
+
+if [ -z "${DISPLAY:-}" ]; then
+    export DISPLAY=:99
+    if ! xdpyinfo -display :99 >/dev/null 2>&1 && [ ! -e /tmp/.X11-unix/X99 ]; then
+        (Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &)
+        sleep 2
+    fi
+fi
+export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all
+
+# The xdg-open stand-in (stubs/XdgOpen): Mono hands files and URLs that the program opens to it.
+if [ ! -x "$RAIZ/stubs/XdgOpen/bin/xdg-open" ]; then
+    dotnet build -nologo -v q "$RAIZ/stubs/XdgOpen/xdg-open.vbproj" >/dev/null
+    cp "$RAIZ/stubs/XdgOpen/bin/Debug/net48/xdg-open.exe" "$RAIZ/stubs/XdgOpen/bin/xdg-open"
+    chmod +x "$RAIZ/stubs/XdgOpen/bin/xdg-open"
+fi
+export PATH="$RAIZ/stubs/XdgOpen/bin:$PATH"
