@@ -490,3 +490,7 @@ CREATE TABLE versoes (
   versao varchar(20) DEFAULT NULL,
   Descritivo text
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
+
+-- The animal screen lists a client's cash-book entries (FormCadastroAnimais.CarregaTabelaRelatFinanc)
+-- and FormCadastroLivroCaixa books them with the client's code.
+ALTER TABLE livrocaixa ADD COLUMN IF NOT EXISTS Codigo_Proprietario int(10) DEFAULT NULL;

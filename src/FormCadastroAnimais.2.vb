@@ -162,7 +162,7 @@ Partial Public Class FormCadastroAnimais
     End Function
 
 
-    Private Sub PesoTextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub PesoTextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles PesoTextBox.KeyPress
         e.KeyChar = Chr(r.NumeroEVirgula(e))
     End Sub
 
@@ -188,7 +188,7 @@ Partial Public Class FormCadastroAnimais
     End Function
 
 
-    Private Sub txtIdade_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtIdade_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtIdade.KeyPress
         Select Case Asc(e.KeyChar.ToString)
             ' Backspace, comma, digits and Delete pass through. Enter converts the age into a
             ' birth date, and any other key is dropped.
@@ -306,33 +306,33 @@ Partial Public Class FormCadastroAnimais
 
     End Sub
 
-    Private Sub cmbAnos_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cmbAnos_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbAnos.SelectedIndexChanged
         CalcularIdade()
     End Sub
 
-    Private Sub NascAnoTextBox_TextChanged(sender As Object, e As EventArgs)
+    Private Sub NascAnoTextBox_TextChanged(sender As Object, e As EventArgs) Handles NascAnoTextBox.TextChanged
         CalcularIdade()
     End Sub
 
-    Private Sub FormCadanimais2_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub FormCadanimais2_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Select Case e.KeyChar
             Case "'", """"
                 e.KeyChar = ""
         End Select
     End Sub
 
-    Private Sub RelatorioClinicoTextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub RelatorioClinicoTextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles RelatorioClinicoTextBox.KeyPress
         Select Case e.KeyChar
             Case "'", """"
                 e.KeyChar = ""
         End Select
     End Sub
 
-    Private Sub btnmedicamentos_Click(sender As Object, e As EventArgs)
+    Private Sub btnmedicamentos_Click(sender As Object, e As EventArgs) Handles btnmedicamentos.Click
         FormListagemMedicamentos.Show()
     End Sub
 
-    Private Sub btnDoses_Click(sender As Object, e As EventArgs)
+    Private Sub btnDoses_Click(sender As Object, e As EventArgs) Handles btnDoses.Click
         FormCalcDose.Show()
     End Sub
 
@@ -341,12 +341,12 @@ Partial Public Class FormCadastroAnimais
 
     End Sub
 
-    Private Sub btnDieta_Click(sender As Object, e As EventArgs)
+    Private Sub btnDieta_Click(sender As Object, e As EventArgs) Handles btnDieta.Click
         FormDietaEmag.Show()
 
     End Sub
 
-    Private Sub btnTabHonor_Click(sender As Object, e As EventArgs)
+    Private Sub btnTabHonor_Click(sender As Object, e As EventArgs) Handles btnTabHonor.Click
         Dim TabelaHonor As New FormListagemHonorarios
         TabelaHonor.Show()
     End Sub
@@ -539,7 +539,7 @@ Partial Public Class FormCadastroAnimais
         End If
     End Sub
 
-    Private Sub txtIdade_Leave(sender As System.Object, e As System.EventArgs)
+    Private Sub txtIdade_Leave(sender As System.Object, e As System.EventArgs) Handles txtIdade.Leave
         PreencherDiaMesAno(True)
         SanitizarString(sender.Text, sender)
         r.CorSaida(sender)

@@ -4,7 +4,7 @@ Imports MySql.Data.MySqlClient
 Partial Public Class FormCadastroAnimais
     Inherits System.Windows.Forms.Form
 
-    Private Sub DataDaProximaVacina1TextBox_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DataDaProximaVacina1TextBox_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles DataDaProximaVacina1TextBox.DoubleClick
         Dim datas(4) As String
 
         Try
@@ -37,7 +37,7 @@ Partial Public Class FormCadastroAnimais
         End Select
     End Sub
 
-    Private Sub DataDaProximaVacina2TextBox_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DataDaProximaVacina2TextBox_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles DataDaProximaVacina2TextBox.DoubleClick
         Dim datas(4) As String
 
         Try
@@ -168,7 +168,7 @@ Partial Public Class FormCadastroAnimais
         Return xData
     End Function
 
-    Private Sub btnExLab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExLab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExLab.Click
 
         r.ExecutarArquivo("http://portal.example/assinantes/cl_hemog_interpretar.php")
 
@@ -227,7 +227,7 @@ Partial Public Class FormCadastroAnimais
 
     End Sub
 
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
         Dim cliente As New ClasseClientes(id_Cliente)
 
@@ -299,7 +299,7 @@ Partial Public Class FormCadastroAnimais
         cliente = Nothing
     End Sub
 
-    Private Sub PrintDocument1_QueryPageSettings(ByVal sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs)
+    Private Sub PrintDocument1_QueryPageSettings(ByVal sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs) Handles PrintDocument1.QueryPageSettings
         'define tamanho do papel
         Dim pc As New System.Drawing.Printing.PaperSize("A4", 827, 1169)
         e.PageSettings.PaperSize = pc
@@ -415,7 +415,7 @@ Partial Public Class FormCadastroAnimais
     End Sub
 
 
-    Private Sub ObitoCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ObitoCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ObitoCheckBox.CheckedChanged
         If ObitoCheckBox.Checked = True Then
             DataDaProximaVacina1TextBox.Text = ""
             DataDaProximaVacina2TextBox.Text = ""
@@ -429,7 +429,7 @@ Partial Public Class FormCadastroAnimais
 
     'EspecieComboBox
 
-    Private Sub EspecieComboBox_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub EspecieComboBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles EspecieComboBox.KeyPress
 
         If e.KeyChar <> Chr(Keys.Back) Then
             Dim index As Integer
@@ -449,7 +449,7 @@ Partial Public Class FormCadastroAnimais
 
     End Sub
 
-    Private Sub EspecieComboBox_Leave(sender As Object, e As EventArgs)
+    Private Sub EspecieComboBox_Leave(sender As Object, e As EventArgs) Handles EspecieComboBox.Leave
         Try
             If EspecieComboBox.SelectedIndex = -1 Then
                 EspecieComboBox.SelectedIndex = 0

@@ -4,7 +4,7 @@ Imports System.Net
 Partial Public Class FormCadastroAnimais
     Inherits System.Windows.Forms.Form
 
-    Private Sub RacaComboBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub RacaComboBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles RacaComboBox.KeyPress
         Dim i As Integer
 
         If e.KeyChar <> ChrW(Keys.Back) Then 'momitor de teclas
@@ -39,7 +39,7 @@ Partial Public Class FormCadastroAnimais
         End If
     End Sub
 
-    Private Sub RacaComboBox_Leave(sender As Object, e As System.EventArgs)
+    Private Sub RacaComboBox_Leave(sender As Object, e As System.EventArgs) Handles RacaComboBox.Leave
         Try
             ' Leaving with no breed selected forces the first one; on an empty list the assignment
             ' throws and is ignored.
@@ -52,11 +52,11 @@ Partial Public Class FormCadastroAnimais
         End Try
     End Sub
 
-    Private Sub PelagemComboBox_Leave(sender As Object, e As System.EventArgs)
+    Private Sub PelagemComboBox_Leave(sender As Object, e As System.EventArgs) Handles PelagemComboBox.Leave
         PelagemComboBox.Text = PelagemComboBox.Text.ToUpper
     End Sub
 
-    Private Sub PesoTextBox_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub PesoTextBox_TextChanged(sender As System.Object, e As System.EventArgs) Handles PesoTextBox.TextChanged
         Dim Peso As Double = 0.0
         Dim Especie As String = ""
 
@@ -169,7 +169,7 @@ Partial Public Class FormCadastroAnimais
 
     End Sub
 
-    Private Sub EspecieComboBox_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub EspecieComboBox_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles EspecieComboBox.SelectedIndexChanged
         ' Items cannot be changed while DataSource is bound, so the binding is dropped before
         ' Clear.
         RacaComboBox.DataSource = Nothing
@@ -180,7 +180,7 @@ Partial Public Class FormCadastroAnimais
         r.CarregaCombo(RacaComboBox, SQL)
     End Sub
 
-    Private Sub btnCastracoes_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnCastracoes_Click(sender As System.Object, e As System.EventArgs) Handles btnCastracoes.Click
         If Val(id_Animal) = 0.0 Then
             MsgBox("Salve o registro do animal primeiro.", , "Cadastro de castrações")
             Exit Sub
@@ -193,12 +193,12 @@ Partial Public Class FormCadastroAnimais
         End If
     End Sub
 
-    Private Sub FormCadastroAnimais_Shown(sender As System.Object, e As System.EventArgs)
+    Private Sub FormCadastroAnimais_Shown(sender As System.Object, e As System.EventArgs) Handles Me.Shown
         TabControlanimais.SelectedIndex = 0
         NomeAnimalTextBox.Focus()
     End Sub
 
-    Private Sub TabControlanimais_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TabControlanimais_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles TabControlanimais.SelectedIndexChanged
         Select Case TabControlanimais.SelectedIndex
             Case 0
                 NomeAnimalTextBox.Focus()
@@ -225,7 +225,7 @@ Partial Public Class FormCadastroAnimais
         End Select
     End Sub
 
-    Private Sub ButtonVacAdicionar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonVacAdicionar_Click(sender As System.Object, e As System.EventArgs) Handles ButtonVacAdicionar.Click
         GravarVacAplic()
     End Sub
 
@@ -245,7 +245,7 @@ Partial Public Class FormCadastroAnimais
         CarregaTabelaVacAplic()
     End Sub
 
-    Private Sub ButtonVacExcluir_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonVacExcluir_Click(sender As System.Object, e As System.EventArgs) Handles ButtonVacExcluir.Click
         If DataGridViewRelatVac.CurrentRow Is Nothing Then
             MsgBox("Selecione o registro a ser excluido.")
             Exit Sub
@@ -273,15 +273,15 @@ Partial Public Class FormCadastroAnimais
         End If
     End Sub
 
-    Private Sub DataDaUltimaVacina1TextBox_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataDaUltimaVacina1TextBox_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles DataDaUltimaVacina1TextBox.MouseDoubleClick
         DataDaUltimaVacina1TextBox.Text = Today.ToShortDateString
     End Sub
 
-    Private Sub DataDaUltimaVacina2TextBox_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DataDaUltimaVacina2TextBox_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles DataDaUltimaVacina2TextBox.MouseDoubleClick
         DataDaUltimaVacina2TextBox.Text = Today.ToShortDateString
     End Sub
 
-    Private Sub RelatorioClinicoTextBox_Leave(sender As Object, e As System.EventArgs)
+    Private Sub RelatorioClinicoTextBox_Leave(sender As Object, e As System.EventArgs) Handles RelatorioClinicoTextBox.Leave
         r.CorSaida(sender)
         GravaAtendimentos()
     End Sub
@@ -356,7 +356,7 @@ Partial Public Class FormCadastroAnimais
         End If
     End Sub
 
-    Private Sub DataGridViewRelatVac_DoubleClick(sender As System.Object, e As System.EventArgs)
+    Private Sub DataGridViewRelatVac_DoubleClick(sender As System.Object, e As System.EventArgs) Handles DataGridViewRelatVac.DoubleClick
         CadastraVacina()
 
     End Sub
@@ -580,7 +580,7 @@ Partial Public Class FormCadastroAnimais
         End If
     End Sub
 
-    Private Sub ButtonVacAplicEditar_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonVacAplicEditar_Click(sender As System.Object, e As System.EventArgs) Handles ButtonVacAplicEditar.Click
         'Editar aplicação de vacina
         Try
             ' With no current row this line throws, and the catch shows the "select a record"

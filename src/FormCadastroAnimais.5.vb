@@ -1,7 +1,7 @@
 Partial Public Class FormCadastroAnimais
     Inherits System.Windows.Forms.Form
 
-    Private Sub BtnCalendario2_Click(sender As Object, e As EventArgs)
+    Private Sub BtnCalendario2_Click(sender As Object, e As EventArgs) Handles BtnCalendario2.Click
 
         Dim sDataFeriado As String
         Dim FormDtRetorno As FormRetornaData

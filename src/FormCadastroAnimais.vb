@@ -169,4 +169,234 @@ Partial Public Class FormCadastroAnimais
     ''' Private to this instance and Nothing until assigned, like the ids above.
     ''' </summary>
     Dim xUsuario As String
+
+    Sub New(ByVal xId_Animal As String, ByVal xId_Cliente As String)
+        ' This call is required by the designer.
+        InitializeComponent()
+        id_Animal = xId_Animal
+        id_Cliente = xId_Cliente
+        Acao = "Pergunta"
+        r = New ClasseRotinas
+    End Sub
+
+    Private Sub FormCadastroAnimais_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        CarregaLista(EspecieComboBox, "racas", "Especie")
+        For Each Vacinas As ComboBox In {UltimaVacina1ComboBox, ProximaVacina1ComboBox, UltimaVacina2ComboBox, ProximaVacina2ComboBox}
+            CarregaLista(Vacinas, "vacinas", "Vacina")
+        Next
+        CarregaLista(ComboBoxImpressos, "impressos", "nome")
+        If Val(id_Cliente) > 0 Then
+            Dim c As New ClasseClientes(id_Cliente)
+            TextBoxNomeCompleto.Text = c.nomecompleto
+            RelatFinanceiroTextBox.Text = c.relatfinanceiro
+        End If
+        If Val(id_Animal) > 0 Then
+            Dim a As New ClasseAnimais(id_Animal)
+            NomeAnimalTextBox.Text = a.nomeanimal
+            IdentificacaoTextBox.Text = a.identificacao
+            EspecieComboBox.Text = a.especie
+            RacaComboBox.Text = a.raca
+            PelagemComboBox.Text = a.pelagem
+            SexoTextBox.Text = a.sexo
+            PesoTextBox.Text = a.peso
+            NascDiaTextBox.Text = a.nascdia
+            NascMesTextBox.Text = a.nascmes
+            NascAnoTextBox.Text = a.nascano
+            ObitoCheckBox.Checked = (a.obito = "S")
+            FotoAnimalComboBox.Text = a.fotoanimal
+            RelatorioClinicoTextBox.Text = a.relatorioclinico
+            UltimaVacina1ComboBox.Text = a.ultimavacina1
+            ProximaVacina1ComboBox.Text = a.proximavacina1
+            DataDaUltimaVacina1TextBox.Text = r.DesinverteData(a.datadaultimavacina1)
+            DataDaProximaVacina1TextBox.Text = r.DesinverteData(a.datadaproximavacina1)
+            UltimaVacina2ComboBox.Text = a.ultimavacina2
+            ProximaVacina2ComboBox.Text = a.proximavacina2
+            DataDaUltimaVacina2TextBox.Text = r.DesinverteData(a.datadaultimavacina2)
+            DataDaProximaVacina2TextBox.Text = r.DesinverteData(a.datadaproximavacina2)
+            VacinaAplicadaDomicilioCheckBox.Checked = (a.vacinaaplicadadomicilio = "S")
+        End If
+        CarregaTabelaVacAplic()
+        CarregaTabelaRelatFinanc()
+    End Sub
+
+    Private Sub CarregaLista(Combo As ComboBox, Pasta As String, Campo As String)
+        'o vetor termina em posições vazias
+        For Each Item As String In r.CriaVetorCampo(Pasta, Campo, True)
+            If Item IsNot Nothing Then Combo.Items.Add(Item)
+        Next
+    End Sub
+
+    Private Function SalvarAlteracoes(aviso As Boolean) As Boolean
+        'aviso quando verdadeiro mostra avisos de sucesso no salvamento
+        Dim salvou As Boolean = False
+        Dim Acao As String = "ADICIONAR"
+        If Val(id_Animal) > 0 Then Acao = "EDITAR"
+        If Acao = "ADICIONAR" AndAlso Not r.PodeCadastrar("animais") Then Return False
+
+        Dim Campos() As String = {"NomeCompleto", "NomeAnimal", "Sexo", "NascDia", "NascMes", "NascAno", "Especie", "Raca",
+            "Codigo_Raca", "Peso", "Pelagem", "Identificacao", "DataAlteracao", "RelatorioClinico", "UltimaVacina1",
+            "ProximaVacina1", "DataDaUltimaVacina1", "DataDaProximaVacina1", "UltimaVacina2", "ProximaVacina2",
+            "DataDaUltimaVacina2", "DataDaProximaVacina2", "VacinaAplicadaDomicilio", "Obito", "FotoAnimal"}
+        Dim Valores() As String = {TextBoxNomeCompleto.Text, NomeAnimalTextBox.Text, SexoTextBox.Text, NascDiaTextBox.Text,
+            NascMesTextBox.Text, NascAnoTextBox.Text, EspecieComboBox.Text, RacaComboBox.Text,
+            r.RetornaId_Raca(EspecieComboBox.Text, RacaComboBox.Text), PesoTextBox.Text, PelagemComboBox.Text,
+            IdentificacaoTextBox.Text, r.DataInvertida(Today, False), RelatorioClinicoTextBox.Text, UltimaVacina1ComboBox.Text,
+            ProximaVacina1ComboBox.Text, DataParaGravar(DataDaUltimaVacina1TextBox.Text), DataParaGravar(DataDaProximaVacina1TextBox.Text),
+            UltimaVacina2ComboBox.Text, ProximaVacina2ComboBox.Text, DataParaGravar(DataDaUltimaVacina2TextBox.Text),
+            DataParaGravar(DataDaProximaVacina2TextBox.Text), IIf(VacinaAplicadaDomicilioCheckBox.Checked, "S", "N"),
+            IIf(ObitoCheckBox.Checked, "S", "N"), FotoAnimalComboBox.Text}
+
+        Dim BD As New ClasseBancoDados("")
+        BD.Abrir()
+        If Acao = "EDITAR" Then
+            BD.ComandoSQL = "UPDATE animais SET " & String.Join(", ", Campos.Select(Function(c) c & " = @" & c)) &
+                            " WHERE id_assinante = @id_assinante AND Codigo_Animal = @Codigo_Animal"
+        Else
+            BD.ComandoSQL = "INSERT INTO animais (id_assinante, Codigo_Proprietario, " & String.Join(", ", Campos) &
+                            ") VALUES (@id_assinante, @Codigo_Proprietario, @" & String.Join(", @", Campos) & ")"
+        End If
+        BD.CriaComandoSQL()
+        BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
+        BD.AdicionaParametros("@Codigo_Proprietario", id_Cliente)
+        BD.AdicionaParametros("@Codigo_Animal", id_Animal)
+        For i As Integer = 0 To Campos.Length - 1
+            BD.AdicionaParametros("@" & Campos(i), Valores(i))
+        Next
+        If BD.ExecutaSQL() Then
+            'Pegar codigo gerado para o animal adicionado
+            If Acao = "ADICIONAR" Then id_Animal = BD.UltimoId()
+            If aviso Then MsgBox(IIf(Acao = "ADICIONAR", "Registro adicionado com sucesso", "Registro editado com sucesso"), , "Animais - Cadastro")
+            salvou = True
+        Else
+            MsgBox("Falha ao executar comando.")
+        End If
+        BD.Fechar()
+
+        'vacina aplicada hoje vai para vacinas aplicadas
+        If salvou AndAlso Not JaGravadaAplicVac() Then CadastraVacina()
+
+        Return salvou
+    End Function
+
+    Private Function DataParaGravar(Data As String) As String
+        Return If(IsDate(Data), r.DataInvertida(Data, False), "")
+    End Function
+
+    Private Function RetornaTabela(SQL As String, Codigo As String) As DataTable
+        'tabela do assinante filtrada pelo código (@Codigo) do animal ou do cliente
+        Dim Bd As New ClasseBancoDados("")
+        Dim Tabela As New DataTable
+        Bd.CriaDataAdapter()
+        Bd.ComandoSQL = SQL
+        Bd.CriaComandoSQL()
+        Bd.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
+        Bd.AdicionaParametros("@Codigo", Codigo)
+        Bd.DataAdapterComando()
+        Bd.PreencherDataSet(Tabela)
+        Return Tabela
+    End Function
+
+    Private Sub CarregaTabelaVacAplic()
+        DataGridViewRelatVac.DataSource = RetornaTabela("SELECT DATE_FORMAT(v.Data,'%d/%m/%Y') AS Data, v.VacinaAplicada AS Vacina, v.Codigo_VacinaAplicada " &
+            "FROM vacinasaplicadas AS v WHERE v.id_assinante = @id_assinante AND v.Codigo_Animal = @Codigo ORDER BY v.Data", id_Animal)
+    End Sub
+
+    Private Sub CarregaTabelaRelatFinanc()
+        DataGridViewRelatFinanc.DataSource = RetornaTabela("SELECT DATE_FORMAT(l.Data,'%d/%m/%Y') AS Data, l.Entrada, l.Saida AS Saída, l.Referente, " &
+            "l.FormaDePgto AS Forma, l.Codigo_Referente FROM livrocaixa AS l " &
+            "WHERE l.id_assinante = @id_assinante AND l.Codigo_Proprietario = @Codigo ORDER BY l.Data", id_Cliente)
+    End Sub
+
+    Private Sub SanitizarString(texto As String, campo As Object)
+        'retira as aspas que FormCadanimais2_KeyPress recusa
+        campo.Text = texto.Replace("'", "").Replace("""", "")
+    End Sub
+
+    Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click
+        SalvarAlteracoes(True)
+    End Sub
+
+    Private Sub btnAdicionar_Click(sender As Object, e As EventArgs) Handles btnAdicionar.Click
+        If SalvarAlteracoes(False) Then
+            id_Animal = "0"
+            r.LimparCampos(TabControlanimais)
+            ObitoCheckBox.Checked = False
+            VacinaAplicadaDomicilioCheckBox.Checked = False
+            CarregaTabelaVacAplic()
+            TabControlanimais.SelectedIndex = 0
+            NomeAnimalTextBox.Focus()
+        Else
+            MsgBox("Erro ao salvar o registro atual.")
+        End If
+    End Sub
+
+    Private Sub btnFechar_Click(sender As Object, e As EventArgs) Handles btnFechar.Click
+        Acao = "SalvarESair"
+        Me.Close()
+    End Sub
+
+    Private Sub btnCancelar_Click(sender As Object, e As EventArgs) Handles btnCancelar.Click
+        Acao = "NaoGravar"
+        Me.Close()
+    End Sub
+
+    Private Sub FormCadastroAnimais_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        'Perguntar se houve alteração
+        If Acao = "Pergunta" Then
+            If vbYes = MsgBox("Salvar alterações?", vbYesNo, "Animais - Cadastro") Then
+                If Not SalvarAlteracoes(True) Then e.Cancel = True
+            End If
+            'Salvar sem questionar
+        ElseIf Acao = "SalvarESair" Then
+            If Not SalvarAlteracoes(False) Then e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub BtnCalendario1_Click(sender As Object, e As EventArgs) Handles BtnCalendario1.Click
+        Dim FormDtRetorno As New FormRetornaData
+        FormDtRetorno.ShowDialog()
+        Dim sDataFeriado As String = FormDtRetorno.xData
+        FormDtRetorno.Dispose()
+        If sDataFeriado.Length > 0 Then DataDaProximaVacina1TextBox.Text = Feriado(sDataFeriado)
+    End Sub
+
+    Private Sub btnEmailVac_Click(sender As Object, e As EventArgs) Handles btnEmailVac.Click
+        EmailVacinas()
+    End Sub
+
+    Private Sub btnpetshop_Click(sender As Object, e As EventArgs) Handles btnpetshop.Click
+        Vender()
+    End Sub
+
+    Private Sub btnRecRapida_Click(sender As Object, e As EventArgs) Handles btnRecRapida.Click
+        Dim FRecRapida As New FormRecRapida(id_Animal)
+        FRecRapida.Show()
+    End Sub
+
+    Private Sub btnPreencCartVac_Click(sender As Object, e As EventArgs) Handles btnPreencCartVac.Click
+        PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    Private Sub btnVisualizarImpresso_Click(sender As Object, e As EventArgs) Handles btnVisualizarImpresso.Click
+        Dim Impresso As New ClasseVisualizarImpPadrao(id_Animal, ComboBoxImpressos.Text)
+        Impresso.VisualizarImpresso()
+    End Sub
+
+    Private Sub BtnVisualizarAnexo_Click(sender As Object, e As EventArgs) Handles BtnVisualizarAnexo.Click
+        VisualizarAnexo()
+    End Sub
+
+    Private Sub btnInserirAnexo_Click(sender As Object, e As EventArgs) Handles btnInserirAnexo.Click
+        InserirAnexo()
+    End Sub
+
+    Private Sub btnExcluirAnexo_Click(sender As Object, e As EventArgs) Handles btnExcluirAnexo.Click
+        ExcluirAnexo()
+    End Sub
+
+    Private Sub ButtonCadastraLivroCaixa_Click(sender As Object, e As EventArgs) Handles ButtonCadastraLivroCaixa.Click
+        Dim FLivroCaixa As New FormCadastroLivroCaixa("0", id_Cliente)
+        FLivroCaixa.ShowDialog()
+        CarregaTabelaRelatFinanc()
+    End Sub
 End Class
