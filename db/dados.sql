@@ -24,7 +24,7 @@ INSERT INTO impressos (id_assinante, nome, rtf) VALUES
   (1, 'Cabeçalho',
    '{~rtf1~ansi~ansicpg1252~deff0{~fonttbl{~f0~fmodern~fcharset0 Courier New;}}~viewkind4~uc1~pard~qc~f0~fs28~b Cl~¨ednica Veterin~¨e1ria Demonstra~¨e7~¨e3o~b0~fs20~par Veterin~¨e1rio Demonstra~¨e7~¨e3o - CRMV-SP 00000~par Rua Exemplo, 100 - Centro - S~¨e3o Paulo-SP - Fone: (00) 0000-0000~par __________________________________________________~par~pard~par }'),
   (1, 'Recibo',
-   '~pard~qc~b~fs24 RECIBO~b0~fs20~par~par~pard~qj Recebi de XNOMECOMPLETO a import~¨e2ncia de R$ XVARIAVEL3 (XVARIAVEL2), referente aos servi~¨e7os veterin~¨e1rios prestados ao animal XNOMEANIMAL.~par~par~pard~qr Vdados4, XVARIAVEL1~par~par~pard~qc ______________________________~par Vdados1 - Vdados9~par'),
+   '~pard~qc~b~fs24 RECIBO~b0~fs20~par~par~pard~qj Recebi de XNOMECOMPLETO a import~¨e2ncia de R$ XVARIAVEL3 XVARIAVEL2, referente aos servi~¨e7os veterin~¨e1rios prestados ao animal XNOMEANIMAL.~par~par~pard~qr Vdados4, XVARIAVEL1~par~par~pard~qc ______________________________~par Vdados1 - Vdados9~par'),
   (1, 'Atestado de Saúde',
    '~pard~qc~b~fs24 ATESTADO DE SA~¨daDE~b0~fs20~par~par~pard~qj Atesto, para os devidos fins, que examinei o animal XNOMEANIMAL, esp~¨e9cie XESPECIE, ra~¨e7a XRACA, sexo XVARIAVEL2, pelagem XPELAGEM, peso XPESO kg, de propriedade de XNOMECOMPLETO, e que o mesmo se encontra em bom estado de sa~¨fade, sem sinais cl~¨ednicos de doen~¨e7as infectocontagiosas.~par~par~pard~qr Vdados4, XVARIAVEL1~par~par~pard~qc ______________________________~par Vdados1 - Vdados9~par'),
   (1, 'Aviso de Vencimento de Vacinas',

@@ -37,6 +37,17 @@ if [ -d "$RAIZ/stubs/cep" ] && ! mysql -u root -e "USE velneza_cep" 2>/dev/null;
     cat "$RAIZ"/stubs/cep/*.sql | mysql -u root velneza_cep
 fi
 
+# A printer for Mono's printing (print previews such as the vaccine card): CUPS with a queue that
+# prints to /dev/null, made the default.
+if ! dpkg-query -W -f='${Status}' cups-daemon cups-client 2>/dev/null | grep -q "ok installed.*ok installed"; then
+    DEBIAN_FRONTEND=noninteractive apt-get install -y -qq --no-install-recommends cups-daemon cups-client >/dev/null
+fi
+if ! pgrep -x cupsd >/dev/null; then
+    grep -q "^FileDevice Yes" /etc/cups/cups-files.conf || echo "FileDevice Yes" >> /etc/cups/cups-files.conf
+    cupsd; sleep 1
+fi
+lpstat -p Velneza >/dev/null 2>&1 || { lpadmin -p Velneza -E -v file:///dev/null && lpadmin -d Velneza; }
+
 if [ -z "${DISPLAY:-}" ]; then
     export DISPLAY=:99
     if ! xdpyinfo -display :99 >/dev/null 2>&1 && [ ! -e /tmp/.X11-unix/X99 ]; then

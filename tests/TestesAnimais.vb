@@ -25,6 +25,14 @@ Public Class TestesAnimais
             "UltimaVacina1, DataDaUltimaVacina1) VALUES (1, @p0, 'Ana Lima', 'BIDU', 'CANINA', 'Poodle', 'M', '10', 'V10', '20240108')", cliente).ToString
     End Function
 
+    ''' <summary>Opens the tab of attachments and printed documents, with the folders an installation ships.</summary>
+    Private Sub AbaAnexos(f As FormCadastroAnimais)
+        For Each p In {"Anexos", "Impressos"}
+            Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", p))
+        Next
+        Modais.Executar(Sub() f.TabControlanimais.SelectedTab = f.TabPageAnexos)
+    End Sub
+
     Private Function Abrir(animal As String, cliente As String) As FormCadastroAnimais
         Dim f As New FormCadastroAnimais(animal, cliente)
         f.Show()
@@ -41,6 +49,14 @@ Public Class TestesAnimais
         Disparar(c, "OnKeyPress", e)
         Return e.KeyChar
     End Function
+
+    ''' <summary>The holiday cache file that EFeriado reads (as the web service writes it): "date;type" each.</summary>
+    Private Sub Feriados(ano As Integer, ParamArray eventos() As String)
+        Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "xml"))
+        File.WriteAllText(Path.Combine(Pasta, "Arquivos", "xml", ano & "_feriados.xml"),
+            "<?xml version=""1.0"" encoding=""UTF-8""?><events><location>SAO PAULO-SP</location>" & String.Concat(eventos.Select(Function(ev) _
+                "<event><date>" & ev.Split(";"c)(0) & "</date><name>Dia</name><link>http://feriados.example</link><type>" & ev.Split(";"c)(1) & "</type><type_code>3</type_code></event>")) & "</events>")
+    End Sub
 
     <Fact>
     Public Sub A1_AbreAlteraSalvaCancelaESalvaESai()
@@ -101,6 +117,163 @@ Public Class TestesAnimais
             Assert.Equal(ChrW(0), Tecla(f.txtIdade, "x"c))
             Assert.Equal(ChrW(0), Tecla(f.RelatorioClinicoTextBox, "'"c))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub A3_CalendarioTiraDoDomingoEDoFeriado()
+        Feriados(2024, "20/01/2024;Feriado Municipal")
+        Dim cliente = NovoCliente()
+        Using f = Abrir(NovoAnimal(cliente), cliente)
+            f.TabControlanimais.SelectedTab = f.TabPageVacinas
+            Dim msgs = Modais.Executar(Sub() f.BtnCalendario1.PerformClick(),
+                Sub(d)
+                    CType(d, FormRetornaData).xData = "21/01/2024"
+                    d.Close()
+                End Sub, Modais.Responder(DialogResult.Yes), Modais.Responder(DialogResult.Yes))
+            Assert.Equal({"21/01/2024 é domingo: Deseja alterá-la para 20/01/2024?", "20/01/2024 é feriado: Deseja alterá-la para 19/01/2024?"}, msgs)
+            Assert.Equal("19/01/2024", f.DataDaProximaVacina1TextBox.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProximaVacinaPorDuploClique_CicloDe14e28DiasSeisMesesEUmAno()
+        Feriados(2024, "20/01/2024;Feriado Municipal")
+        Feriados(2025)
+        Dim cliente = NovoCliente()
+        Using f = Abrir(NovoAnimal(cliente), cliente)
+            Dim datas As New List(Of String)
+            For i As Integer = 1 To 5
+                Disparar(f.DataDaProximaVacina1TextBox, "OnDoubleClick", EventArgs.Empty)
+                datas.Add(f.DataDaProximaVacina1TextBox.Text)
+            Next
+            Assert.Equal({"22/01/2024", "05/02/2024", "08/07/2024", "08/01/2025", "05/02/2024"}, datas)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Feriado_SoPerguntaParaFeriadoOuFacultativoENaoMantemAData()
+        Feriados(2024, "13/03/2024;Dia Convencional", "14/03/2024;Ponto Facultativo")
+        Using f As New FormCadastroAnimais("0", "0")
+            Dim d As Date
+            Assert.Empty(Modais.Executar(Sub() d = f.Feriado(#3/13/2024#)))
+            Assert.Equal(#3/13/2024#, d)
+            Assert.Equal({"14/03/2024 é feriado: Deseja alterá-la para 13/03/2024?"}, Modais.Executar(Sub() d = f.Feriado(#3/14/2024#), Modais.Responder(DialogResult.No)))
+            Assert.Equal(#3/14/2024#, d)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A4_VacinaDeHojeGravadaAoSalvarEExcluida()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Using f = Abrir(animal, cliente)
+            Disparar(f.DataDaUltimaVacina1TextBox, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+            Assert.Equal(Today.ToShortDateString, f.DataDaUltimaVacina1TextBox.Text)
+            f.UltimaVacina1ComboBox.Text = "V8"
+            Modais.Executar(Sub() f.btnSalvar.PerformClick())
+            Assert.Equal("V8", Banco.Valor("SELECT VacinaAplicada FROM vacinasaplicadas WHERE Codigo_Animal = @p0 AND Data = @p1", animal, Today.ToString("yyyyMMdd")))
+            Assert.Equal(Today.ToShortDateString, f.DataGridViewRelatVac.Rows(0).Cells(0).Value)
+            f.TabControlanimais.SelectedTab = f.TabPageVacinas
+            f.DataGridViewRelatVac.CurrentCell = f.DataGridViewRelatVac.Rows(0).Cells(0)
+            Dim msgs = Modais.Executar(Sub() f.ButtonVacExcluir.PerformClick(), Modais.Responder(DialogResult.Yes))
+            Assert.Equal({"Vacinas - Exclusão registro: Excluir V8 de " & Today.ToShortDateString & "?"}, msgs)
+            Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JaGravadaAplicVac_UmaVacinaDeHojeBastaAoSalvarMasODuploCliqueGravaCadaUma()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Banco.Executar("INSERT INTO vacinasaplicadas (id_assinante, Codigo_Animal, Data, VacinaAplicada) VALUES (1, @p0, @p1, 'V10')", animal, Today.ToString("yyyyMMdd"))
+        Using f = Abrir(animal, cliente)
+            f.DataDaUltimaVacina2TextBox.Text = Today.ToShortDateString
+            f.UltimaVacina2ComboBox.Text = "Giárdia"
+            Modais.Executar(Sub() f.btnSalvar.PerformClick())
+            Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
+            Disparar(f.DataGridViewRelatVac, "OnDoubleClick", EventArgs.Empty)
+            Disparar(f.DataGridViewRelatVac, "OnDoubleClick", EventArgs.Empty)
+            Assert.Equal(2, f.DataGridViewRelatVac.Rows.Cast(Of DataGridViewRow).Count(Function(l) Not l.IsNewRow))
+            Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0 AND VacinaAplicada = 'Giárdia'", animal))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A5_AtendimentoDeHojeGravadoUmaVezPorDia()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Using f = Abrir(animal, cliente)
+            f.RelatorioClinicoTextBox.Text = "01/02/2024. Vacina" & vbCrLf & Today.ToShortDateString & ". Vômito há dois dias"
+            Disparar(f.RelatorioClinicoTextBox, "OnLeave", EventArgs.Empty)
+            f.RelatorioClinicoTextBox.Text &= vbCrLf & Today.ToShortDateString & ". Retorno"
+            Disparar(f.RelatorioClinicoTextBox, "OnLeave", EventArgs.Empty)
+        End Using
+        Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM atendimentos WHERE Codigo_Animal = @p0", animal))
+        Assert.Equal("Vômito há dois dias", Banco.Valor("SELECT Atendimento FROM atendimentos WHERE Codigo_Animal = @p0 AND Data = @p1", animal, Today.ToString("yyyyMMdd")).ToString.Trim)
+    End Sub
+
+    <Fact>
+    Public Sub A6_CastracoesParaOAnimalSalvo()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Using f = Abrir("0", cliente)
+            Assert.Equal({"Cadastro de castrações: Salve o registro do animal primeiro."}, Modais.Executar(Sub() f.btnCastracoes.PerformClick()))
+        End Using
+        Using f = Abrir(animal, cliente)
+            f.btnCastracoes.PerformClick()
+            Using c = Application.OpenForms.OfType(Of FormCadastroCastracoes).Single
+                Assert.True(c.Visible)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A9_CarteiraDeVacinaPreenchidaNaVisualizacao()
+        Dim cliente = NovoCliente()
+        Using f = Abrir(NovoAnimal(cliente), cliente)
+            Dim paginas As Integer
+            AbaAnexos(f)
+            AddHandler f.PrintDocument1.EndPrint, Sub(s, e) paginas += 1
+            Modais.Executar(Sub() f.btnPreencCartVac.PerformClick(),
+                Sub(p)
+                    Assert.Same(f.PrintDocument1, CType(p, PrintPreviewDialog).Document)
+                    Dim fim = Now.AddSeconds(10)
+                    While paginas = 0 AndAlso Now < fim
+                        Application.DoEvents()
+                    End While
+                    p.Close()
+                End Sub)
+            Assert.Equal(1, paginas)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A10_ReciboAtestadoEAvisoDeVencimentoDosModelos()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Banco.Executar("UPDATE animais SET ProximaVacina1 = 'V10', DataDaProximaVacina1 = '20250108' WHERE Codigo_Animal = @p0", animal)
+        Using f = Abrir(animal, cliente)
+            AbaAnexos(f)
+            For Each nome In {"Recibo", "Atestado de Saúde", "Aviso de Vencimento de Vacinas"}
+                f.ComboBoxImpressos.Text = nome
+                Modais.Executar(Sub() f.btnVisualizarImpresso.PerformClick())
+            Next
+        End Using
+        Dim recibo = File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Recibo.rtf"))
+        Assert.Contains("Recebi de Ana Lima a import\'e2ncia de R$ 150,00 ( CENTO E CINQUENTA REAIS  E ZERO CENTAVOS ), referente", recibo)
+        Assert.StartsWith("{\rtf1", recibo)
+        Assert.Contains("MASCULINO", File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Atestado de Saúde.rtf")))
+        Assert.Contains("BIDU                 08/01/2024 V10                  08/01/2025 V10", File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Aviso de Vencimento de Vacinas.rtf")))
+    End Sub
+
+    <Fact>
+    Public Sub Impressos_OsModelosSemPerguntasFicamSemMarcas()
+        Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "Impressos"))
+        Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "svt"))
+        File.WriteAllText(Path.Combine(Pasta, "Arquivos", "svt", "Lab_Part.svt"), "Lab Teste" & vbNewLine & "P-01")
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Dim nomes = Banco.Valor("SELECT GROUP_CONCAT(nome SEPARATOR '|') FROM impressos WHERE id_assinante = 1 AND nome NOT IN ('Nota Promissória', 'Cobrança com Nota')").ToString.Split("|"c)
+        Assert.Equal(14, nomes.Length)
+        For Each nome In nomes
+            Modais.Executar(Sub() Call New ClasseVisualizarImpPadrao(animal, nome).VisualizarImpresso())
+            Dim texto = File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", nome & ".rtf"))
+            Assert.False(Regex.IsMatch(texto, "Vdados\d|X[A-Z_]{4,}|[~¨]"), nome & ": " & texto)
+        Next
     End Sub
 
 End Class
