@@ -490,3 +490,9 @@ CREATE TABLE versoes (
   versao varchar(20) DEFAULT NULL,
   Descritivo text
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
+
+-- Livro Caixa: the client of an entry (FormCadastroLivroCaixa writes Codigo_Proprietario and reads
+-- it with Haver).
+ALTER TABLE livrocaixa
+  ADD Codigo_Proprietario int(10) DEFAULT NULL,
+  ADD Haver varchar(12) DEFAULT NULL;

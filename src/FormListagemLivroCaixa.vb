@@ -3,6 +3,9 @@ Public Class FormListagemLivroCaixa
     Dim rotinas As New ClasseRotinas
     Private Sub FormListagemLivroCaixa_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
+        For Each caixa As ToolStripTextBox In {ToolStripTextBoxData1, ToolStripTextBoxData2, ToolStripTextBox3}
+            caixa.TextBox.MinimumSize = New Size(100, 0) 'sob o Mono a barra mede as caixas de texto só pelo texto
+        Next
         ToolStripTextBoxData1.Text = Today.ToShortDateString
         ToolStripTextBoxData2.Text = Today.ToShortDateString
 
@@ -150,8 +153,8 @@ Public Class FormListagemLivroCaixa
 
         If Not VG.BancoDadosLocal Then
             TxtCampos = "SELECT DATE_FORMAT(l.Data,'%d/%m/%Y') AS Data, " &
-            "SUM(REPLACE(l.Entrada,'.', '')) AS Entrada, " &
-            "SUM(REPLACE(l.Saida,'.', '')) AS Saída"
+            "SUM(REPLACE(REPLACE(l.Entrada,'.', ''),',','.')) AS Entrada, " &
+            "SUM(REPLACE(REPLACE(l.Saida,'.', ''),',','.')) AS Saída"
             If ToolStripComboBoxCampoPesquisa.SelectedIndex >= 1 Then
                 TxtCampos = TxtCampos & "," & campo_pesquisa(ToolStripComboBoxCampoPesquisa.SelectedIndex)
             End If
@@ -219,8 +222,8 @@ Public Class FormListagemLivroCaixa
         banco.Abrir()
         If Not VG.BancoDadosLocal Then
             TxtCampos = "SELECT YEAR(l.Data) AS Ano, MONTH(l.Data) AS Mes, " &
-                "SUM(REPLACE(l.Entrada,'.', '')) AS Entrada, " &
-                "SUM(REPLACE(l.Saida,'.', '')) AS Saída "
+                "SUM(REPLACE(REPLACE(l.Entrada,'.', ''),',','.')) AS Entrada, " &
+                "SUM(REPLACE(REPLACE(l.Saida,'.', ''),',','.')) AS Saída "
             If ToolStripComboBoxCampoPesquisa.SelectedIndex >= 1 Then
                 TxtCampos = TxtCampos & "," & campo_pesquisa(ToolStripComboBoxCampoPesquisa.SelectedIndex)
             End If
@@ -296,8 +299,8 @@ Public Class FormListagemLivroCaixa
 
         If Not VG.BancoDadosLocal Then
             TxtCampos = "SELECT YEAR(l.Data) AS Ano, " &
-            "SUM(REPLACE(l.Entrada,'.', '')) AS Entrada, " &
-            "SUM(REPLACE(l.Saida,'.', '')) AS Saída "
+            "SUM(REPLACE(REPLACE(l.Entrada,'.', ''),',','.')) AS Entrada, " &
+            "SUM(REPLACE(REPLACE(l.Saida,'.', ''),',','.')) AS Saída "
             If ToolStripComboBoxCampoPesquisa.SelectedIndex >= 1 Then
                 TxtCampos = TxtCampos & "," & campo_pesquisa(ToolStripComboBoxCampoPesquisa.SelectedIndex)
             End If
