@@ -1,0 +1,68 @@
+''' <summary>The forms that FormCadastroAnimais opens, created as it creates them.</summary>
+Public Class TestesFormsAnimal
+
+    Public Sub New()
+        Banco.Preparar()
+    End Sub
+
+    Private Shared Function NovoAnimal() As Long
+        Dim cliente = Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto, Cidade) VALUES (1, 'Rui Prado', 'Itu')")
+        Return Banco.Executar("INSERT INTO animais (id_assinante, Codigo_Proprietario, NomeAnimal) VALUES (1, @p0, 'Toby')", cliente)
+    End Function
+
+    <Fact>
+    Public Sub A3_CalendarioDevolveADataEscolhidaOuVazio()
+        Dim f As New FormRetornaData
+        Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                  f.MonthCalendar1.SetDate(#3/9/2026#)
+                                                  f.btnOK.PerformClick()
+                                              End Sub)
+        Assert.Equal("09/03/2026", f.xData)
+        f.Dispose()
+        f = New FormRetornaData
+        Modais.Executar(Sub() f.ShowDialog(), Sub(d) d.Close())
+        Assert.Equal("", f.xData)
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub A4_VacinaAplicadaAdicionadaEEditada()
+        Dim animal = NovoAnimal()
+        Dim vista As String = ""
+        Dim f As New FormCadastroVacAplic("0", CStr(animal), "ADICIONAR", "V10")
+        Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                  Dim v = CType(d, FormCadastroVacAplic)
+                                                  vista = v.DataTextBox.Text & " " & v.VacinaComboBox.Text
+                                                  v.btnFechar.PerformClick()
+                                              End Sub)
+        Assert.Equal(Today.ToShortDateString & " V10", vista)
+        Dim id = Banco.Valor("SELECT Codigo_VacinaAplicada FROM vacinasaplicadas WHERE id_assinante = 1 AND Codigo_Animal = @p0 AND VacinaAplicada = 'V10' AND Data = @p1", animal, Today.ToString("yyyyMMdd"))
+        Assert.NotNull(id)
+
+        f = New FormCadastroVacAplic(id.ToString, "", "EDITAR", "")
+        Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                  Dim v = CType(d, FormCadastroVacAplic)
+                                                  vista = v.DataTextBox.Text & " " & v.VacinaComboBox.Text
+                                                  v.DataTextBox.Text = "02/01/2025"
+                                                  v.VacinaComboBox.Text = "Antirrábica"
+                                                  v.btnFechar.PerformClick()
+                                              End Sub)
+        Assert.Equal(Today.ToShortDateString & " V10", vista)
+        Assert.Equal("20250102 Antirrábica " & animal, Banco.Valor("SELECT CONCAT(Data, ' ', VacinaAplicada, ' ', Codigo_Animal) FROM vacinasaplicadas WHERE Codigo_VacinaAplicada = @p0", id))
+        Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
+    End Sub
+
+    <Fact>
+    Public Sub VacinaAplicadaSemVacinaNaoGrava()
+        Dim animal = NovoAnimal()
+        Dim f As New FormCadastroVacAplic("0", CStr(animal), "ADICIONAR", "")
+        Dim msgs = Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                             Dim v = CType(d, FormCadastroVacAplic)
+                                                             v.btnFechar.PerformClick()
+                                                             v.btnCancelar.PerformClick()
+                                                         End Sub)
+        Assert.Equal({"Vacinas Aplicadas - Cadastro: Selecione a vacina aplicada."}, msgs)
+        Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
+    End Sub
+
+End Class
