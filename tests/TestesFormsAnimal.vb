@@ -65,4 +65,31 @@ Public Class TestesFormsAnimal
         Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
     End Sub
 
+    <Fact>
+    Public Sub A6_CastracaoGravadaParaOAnimal()
+        Dim animal = NovoAnimal()
+        Using f As New FormCadastroCastracoes("0", CStr(animal), "ADICIONAR")
+            f.Show()
+            f.DataCastracaoTextBox.Text = "10/02/2026"
+            f.ObsTextBox.Text = "Sem intercorrências"
+            Assert.Equal({"Castrações - Cadastro: Registro salvo com sucesso"}, Modais.Executar(Sub() f.btnSalvar.PerformClick()))
+            f.DataPrevistaTextBox.Text = "20/02/2026"
+            f.btnFechar.PerformClick()
+        End Using
+        Assert.Equal("20260210 20260220 " & Today.ToString("yyyyMMdd") & " Sem intercorrências",
+                     Banco.Valor("SELECT GROUP_CONCAT(CONCAT(DataCastracao, ' ', DataPrevista, ' ', DataCadastro, ' ', Obs)) FROM castracoes WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
+    End Sub
+
+    <Fact>
+    Public Sub CastracaoComDataInvalidaNaoGrava()
+        Dim animal = NovoAnimal()
+        Using f As New FormCadastroCastracoes("0", CStr(animal), "ADICIONAR")
+            f.Show()
+            f.DataCastracaoTextBox.Text = "31/02/2026"
+            Assert.Equal({"Castrações - Cadastro: A data não é válida"}, Modais.Executar(Sub() f.btnSalvar.PerformClick()))
+            f.btnCancelar.PerformClick()
+        End Using
+        Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM castracoes WHERE Codigo_Animal = @p0", animal))
+    End Sub
+
 End Class
