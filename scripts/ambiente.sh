@@ -49,7 +49,7 @@ export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all
 # The xdg-open stand-in (stubs/XdgOpen): Mono hands files and URLs that the program opens to it.
 if [ ! -x "$RAIZ/stubs/XdgOpen/bin/xdg-open" ]; then
     dotnet build -nologo -v q "$RAIZ/stubs/XdgOpen/xdg-open.vbproj" >/dev/null
-    cp "$RAIZ/stubs/XdgOpen/bin/Debug/net48/xdg-open.exe" "$RAIZ/stubs/XdgOpen/bin/xdg-open"
+    printf '#!/bin/sh\nexec mono "%s" "$@"\n' "$RAIZ/stubs/XdgOpen/bin/Debug/net48/xdg-open.exe" > "$RAIZ/stubs/XdgOpen/bin/xdg-open"
     chmod +x "$RAIZ/stubs/XdgOpen/bin/xdg-open"
 fi
 export PATH="$RAIZ/stubs/XdgOpen/bin:$PATH"

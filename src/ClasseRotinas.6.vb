@@ -98,8 +98,13 @@ Partial Public Class ClasseRotinas
 
         Try
             ' Opens the file with its associated program. Every failure shows the already-open
-            ' message with the error text.
-            Process.Start(Arquivo)
+            ' message with the error text. Mono's shell execute never reaches the desktop's opener,
+            ' so there the file goes to xdg-open itself.
+            If Type.GetType("Mono.Runtime") Is Nothing Then
+                Process.Start(Arquivo)
+            Else
+                Process.Start("xdg-open", """" & Arquivo & """")
+            End If
         Catch ex As Exception
             MsgBox("Arquivo já aberto" & vbCrLf & Err.Description)
 
