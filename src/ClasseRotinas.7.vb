@@ -22,7 +22,7 @@ Partial Public Class ClasseRotinas
 
         'Verificar se é centavo
         '----------------------
-        ValorMontado = FormatNumber(Valor, 2)
+        ValorMontado = FormatNumber(Valor, 2, , , TriState.False)
         ValorMontado = Trim(ValorMontado)
 
         ' Tamanho desta porrada
@@ -343,7 +343,7 @@ Resposta:
         ElseIf Not Mid(ValorComoTexto, 10, 1) = "0" Then
             Milhar = Aux_Milhar & " E " & Unidade(ValorComoTexto, 10)
         Else
-            Milhar = ValorComoTexto
+            Milhar = Aux_Milhar
         End If
 
     End Function
@@ -379,7 +379,7 @@ Resposta:
         ElseIf Not Mid(ValorComoTexto, 10, 1) = "0" Then
             Milhao = Aux_Milhao & " E " & Unidade(ValorComoTexto, 10)
         Else
-            Milhao = ValorComoTexto
+            Milhao = Aux_Milhao
         End If
 
     End Function
