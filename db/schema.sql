@@ -490,3 +490,7 @@ CREATE TABLE versoes (
   versao varchar(20) DEFAULT NULL,
   Descritivo text
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
+
+-- FormPetShopVendas books each sale in livrocaixa for the client, in the column that
+-- FormCadastroLivroCaixa writes (CODIGO_PROPRIETARIO).
+ALTER TABLE livrocaixa ADD COLUMN IF NOT EXISTS Codigo_Proprietario int(10) DEFAULT NULL;

@@ -5,9 +5,24 @@ Public Class TestesFormsAnimal
         Banco.Preparar()
     End Sub
 
+    Private Shared Function NovoCliente() As Long
+        Return Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto, Cidade) VALUES (1, 'RUI PRADO', 'ITU')")
+    End Function
+
     Private Shared Function NovoAnimal() As Long
-        Dim cliente = Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto, Cidade) VALUES (1, 'Rui Prado', 'Itu')")
-        Return Banco.Executar("INSERT INTO animais (id_assinante, Codigo_Proprietario, NomeAnimal) VALUES (1, @p0, 'Toby')", cliente)
+        Return Banco.Executar("INSERT INTO animais (id_assinante, Codigo_Proprietario, NomeAnimal) VALUES (1, @p0, 'Toby')", NovoCliente())
+    End Function
+
+    ''' <summary>Sells the units of the item in the dialog, opened as the animal screen opens it.</summary>
+    Private Shared Function Vender(cliente As Long, item As Long, unidades As String, ByRef msgs As List(Of String)) As FormPetShopVendas
+        Dim f As New FormPetShopVendas(CStr(cliente))
+        msgs = Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                         f.ProdutoComboBox.SelectedValue = CInt(item)
+                                                         f.UnidadesTextBox.Text = unidades
+                                                         f.btnVender.PerformClick()
+                                                         f.btnSair.PerformClick()
+                                                     End Sub)
+        Return f
     End Function
 
     <Fact>
@@ -90,6 +105,34 @@ Public Class TestesFormsAnimal
             f.btnCancelar.PerformClick()
         End Using
         Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM castracoes WHERE Codigo_Animal = @p0", animal))
+    End Sub
+
+    <Fact>
+    Public Sub A11_VendaRegistradaBaixaEstoqueELancaNoCaixa()
+        Dim cliente = NovoCliente()
+        Dim item = Banco.Executar("INSERT INTO petshop (id_assinante, Produto, Preco_Venda, Estoque) VALUES (1, 'Ração Gold', '25,50', '10')")
+        Dim msgs As List(Of String) = Nothing
+        Using f = Vender(cliente, item, "2", msgs)
+            Assert.Empty(msgs)
+            Assert.Equal(Today.ToShortDateString & " - 2 x Ração Gold - R$ 51,00", f.Vendas)
+        End Using
+        Dim hoje = Today.ToString("yyyyMMdd")
+        Assert.Equal(hoje & " 2", Banco.Valor("SELECT CONCAT(Data, ' ', Unidades) FROM relat_vendas WHERE id_assinante = 1 AND Codigo_Proprietario = @p0 AND Codigo_Item = @p1", cliente, item))
+        Assert.Equal("8", Banco.Valor("SELECT Estoque FROM petshop WHERE Codigo_Item = @p0", item))
+        Assert.Equal(hoje & " RUI PRADO ITU 2 x Ração Gold 51,00", Banco.Valor("SELECT CONCAT(Data, ' ', Cliente, ' ', Cidade, ' ', Referente, ' ', Entrada) FROM livrocaixa WHERE id_assinante = 1 AND Codigo_Proprietario = @p0", cliente))
+    End Sub
+
+    <Fact>
+    Public Sub VendaAlemDoEstoqueNaoGrava()
+        Dim cliente = NovoCliente()
+        Dim item = Banco.Executar("INSERT INTO petshop (id_assinante, Produto, Preco_Venda, Estoque) VALUES (1, 'Coleira', '12,00', '3')")
+        Dim msgs As List(Of String) = Nothing
+        Using f = Vender(cliente, item, "4", msgs)
+            Assert.Equal({"Pet Shop - Vendas: Estoque insuficiente: 3 unidade(s)."}, msgs)
+            Assert.Equal("", f.Vendas)
+        End Using
+        Assert.Equal("3", Banco.Valor("SELECT Estoque FROM petshop WHERE Codigo_Item = @p0", item))
+        Assert.Equal(0L, Banco.Valor("SELECT (SELECT COUNT(*) FROM relat_vendas WHERE Codigo_Proprietario = @p0) + (SELECT COUNT(*) FROM livrocaixa WHERE Codigo_Proprietario = @p0)", cliente))
     End Sub
 
 End Class
