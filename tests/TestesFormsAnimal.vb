@@ -135,4 +135,23 @@ Public Class TestesFormsAnimal
         Assert.Equal(0L, Banco.Valor("SELECT (SELECT COUNT(*) FROM relat_vendas WHERE Codigo_Proprietario = @p0) + (SELECT COUNT(*) FROM livrocaixa WHERE Codigo_Proprietario = @p0)", cliente))
     End Sub
 
+    <Fact>
+    Public Sub A13_DoseCalculadaComESemFatorMgParaG()
+        Dim comprimido = Banco.Executar("INSERT INTO medicamentos (id_assinante, NOME, DOSEVALOR, DOSEEM, UNIDADE_CONTEM, UNIDADE_EM, DOSEAPRES) VALUES (1, 'Dose Comp', '10', 'MG/KG', '50', 'MG', 'comprimido')")
+        Dim solucao = Banco.Executar("INSERT INTO medicamentos (id_assinante, NOME, DOSEVALOR, DOSEEM, UNIDADE_CONTEM, UNIDADE_EM, DOSEAPRES) VALUES (1, 'Dose Sol', '2', 'MG/KG', '500', 'G', 'ml')")
+        Dim f As FormCalcDose = Velneza.My.MyProject.Forms.FormCalcDose
+        f.Show()
+        f.MedicamentoComboBox.SelectedValue = CInt(comprimido)
+        f.PesoTextBox.Text = "7,5"
+        f.btnCalcular.PerformClick()
+        Assert.Equal("1,5 comprimidos", f.DoseTextBox.Text)
+        f.MedicamentoComboBox.SelectedValue = CInt(solucao)
+        f.PesoTextBox.Text = "5"
+        f.btnCalcular.PerformClick()
+        Assert.Equal("20 ml", f.DoseTextBox.Text)
+        f.PesoTextBox.Text = ""
+        Assert.Equal({"Cálculo de Doses: Selecione o medicamento e informe o peso."}, Modais.Executar(Sub() f.btnCalcular.PerformClick()))
+        f.Close()
+    End Sub
+
 End Class
