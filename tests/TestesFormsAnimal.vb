@@ -154,4 +154,29 @@ Public Class TestesFormsAnimal
         f.Close()
     End Sub
 
+    Private Shared Function Linhas(g As DataGridView) As List(Of String)
+        Return g.Rows.Cast(Of DataGridViewRow).Select(Function(l) String.Join(" ", l.Cells.Cast(Of DataGridViewCell).Where(Function(c) c.Visible).Select(Function(c) c.Value.ToString))).ToList
+    End Function
+
+    <Fact>
+    Public Sub A13_ListasDeHonorariosEstudosEAlimentos()
+        Banco.Executar("INSERT INTO honorarios (id_assinante, Categoria, Procedimento, Valor) VALUES (1, 3, 'CONSULTA', '120,00'), (2, 3, 'ALHEIO', '1,00')")
+        Banco.Executar("INSERT INTO estudos (id_assinante, Especialidade, Titulo, Estudo) VALUES (1, 'Cardiologia', 'Sopro', 'Ausculta em repouso.'), (2, 'Outra', 'Alheio', 'x')")
+        Banco.Executar("INSERT INTO alimentos (Cod_Alimento, Alimento, MatSeca, ProtBruta, ProtDigest, Fibra, NDT, Tipo, LMax, PMax) VALUES (9901, 'Arroz', '88', '8', '6', '1', '80', 'Energ', '30', '10')")
+        Using h As New FormListagemHonorarios
+            h.Show()
+            Assert.Equal({"3 CONSULTA 120,00"}, Linhas(h.honorariosDataGridView))
+        End Using
+        Dim e As FormListagemEstudos = Velneza.My.MyProject.Forms.FormListagemEstudos
+        e.Show()
+        Assert.Equal({"Cardiologia Sopro"}, Linhas(e.estudosDataGridView))
+        e.estudosDataGridView.CurrentCell = e.estudosDataGridView.Rows(0).Cells(1)
+        Assert.Equal("Ausculta em repouso.", e.EstudoTextBox.Text)
+        e.Close()
+        Dim d As FormDietaEmag = Velneza.My.MyProject.Forms.FormDietaEmag
+        d.Show()
+        Assert.Contains("Arroz 88 8 6 1 80 Energ 30 10", Linhas(d.alimentosDataGridView))
+        d.Close()
+    End Sub
+
 End Class
