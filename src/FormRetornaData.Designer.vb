@@ -29,6 +29,7 @@ Partial Class FormRetornaData
         '
         'MonthCalendar1
         '
+        Me.MonthCalendar1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.MonthCalendar1.Location = New System.Drawing.Point(12, 12)
         Me.MonthCalendar1.MaxSelectionCount = 1
         Me.MonthCalendar1.Name = "MonthCalendar1"
@@ -38,7 +39,7 @@ Partial Class FormRetornaData
         '
         Me.btnOK.Image = My.Resources.Resources.OK
         Me.btnOK.ImageAlign = System.Drawing.ContentAlignment.TopCenter
-        Me.btnOK.Location = New System.Drawing.Point(12, 186)
+        Me.btnOK.Location = New System.Drawing.Point(12, 224)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(65, 57)
         Me.btnOK.TabIndex = 1
@@ -50,7 +51,7 @@ Partial Class FormRetornaData
         '
         Me.btnCancelar.Image = My.Resources.Resources.Cancelar
         Me.btnCancelar.ImageAlign = System.Drawing.ContentAlignment.TopCenter
-        Me.btnCancelar.Location = New System.Drawing.Point(83, 186)
+        Me.btnCancelar.Location = New System.Drawing.Point(83, 224)
         Me.btnCancelar.Name = "btnCancelar"
         Me.btnCancelar.Size = New System.Drawing.Size(65, 57)
         Me.btnCancelar.TabIndex = 2
@@ -62,7 +63,7 @@ Partial Class FormRetornaData
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(252, 255)
+        Me.ClientSize = New System.Drawing.Size(272, 293)
         Me.Controls.Add(Me.btnCancelar)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.MonthCalendar1)
