@@ -98,7 +98,7 @@ Partial Class FormPetShopVendas
         '
         Me.btnVender.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnVender.Image = My.Resources.Resources.OK
-        Me.btnVender.Location = New System.Drawing.Point(213, 80)
+        Me.btnVender.Location = New System.Drawing.Point(213, 276)
         Me.btnVender.Name = "btnVender"
         Me.btnVender.Size = New System.Drawing.Size(113, 60)
         Me.btnVender.TabIndex = 2
@@ -108,7 +108,7 @@ Partial Class FormPetShopVendas
         '
         'VendasTextBox
         '
-        Me.VendasTextBox.Location = New System.Drawing.Point(20, 150)
+        Me.VendasTextBox.Location = New System.Drawing.Point(20, 144)
         Me.VendasTextBox.Margin = New System.Windows.Forms.Padding(4)
         Me.VendasTextBox.Multiline = True
         Me.VendasTextBox.Name = "VendasTextBox"
@@ -121,7 +121,7 @@ Partial Class FormPetShopVendas
         '
         Me.btnSair.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnSair.Image = My.Resources.Resources.Sair3
-        Me.btnSair.Location = New System.Drawing.Point(332, 80)
+        Me.btnSair.Location = New System.Drawing.Point(332, 276)
         Me.btnSair.Name = "btnSair"
         Me.btnSair.Size = New System.Drawing.Size(113, 60)
         Me.btnSair.TabIndex = 4
@@ -133,7 +133,7 @@ Partial Class FormPetShopVendas
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(9.0!, 18.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(465, 290)
+        Me.ClientSize = New System.Drawing.Size(465, 352)
         Me.Controls.Add(Me.btnSair)
         Me.Controls.Add(Me.btnVender)
         Me.Controls.Add(Me.VendasTextBox)

@@ -27,41 +27,41 @@ Public Class TestesFormsAnimal
 
     <Fact>
     Public Sub A3_CalendarioDevolveADataEscolhidaOuVazio()
-        Dim f As New FormRetornaData
-        Modais.Executar(Sub() f.ShowDialog(), Sub(d)
-                                                  f.MonthCalendar1.SetDate(#3/9/2026#)
-                                                  f.btnOK.PerformClick()
-                                              End Sub)
-        Assert.Equal("09/03/2026", f.xData)
-        f.Dispose()
-        f = New FormRetornaData
-        Modais.Executar(Sub() f.ShowDialog(), Sub(d) d.Close())
-        Assert.Equal("", f.xData)
-        f.Dispose()
+        Using f As New FormRetornaData
+            Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                      f.MonthCalendar1.SetDate(#3/9/2026#)
+                                                      f.btnOK.PerformClick()
+                                                  End Sub)
+            Assert.Equal("09/03/2026", f.xData)
+        End Using
+        Using f As New FormRetornaData
+            Modais.Executar(Sub() f.ShowDialog(), Sub(d) d.Close())
+            Assert.Equal("", f.xData)
+        End Using
     End Sub
 
     <Fact>
     Public Sub A4_VacinaAplicadaAdicionadaEEditada()
         Dim animal = NovoAnimal()
         Dim vista As String = ""
-        Dim f As New FormCadastroVacAplic("0", CStr(animal), "ADICIONAR", "V10")
-        Modais.Executar(Sub() f.ShowDialog(), Sub(d)
-                                                  Dim v = CType(d, FormCadastroVacAplic)
-                                                  vista = v.DataTextBox.Text & " " & v.VacinaComboBox.Text
-                                                  v.btnFechar.PerformClick()
-                                              End Sub)
+        Using f As New FormCadastroVacAplic("0", CStr(animal), "ADICIONAR", "V10")
+            Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                      vista = f.DataTextBox.Text & " " & f.VacinaComboBox.Text
+                                                      f.btnFechar.PerformClick()
+                                                  End Sub)
+        End Using
         Assert.Equal(Today.ToShortDateString & " V10", vista)
         Dim id = Banco.Valor("SELECT Codigo_VacinaAplicada FROM vacinasaplicadas WHERE id_assinante = 1 AND Codigo_Animal = @p0 AND VacinaAplicada = 'V10' AND Data = @p1", animal, Today.ToString("yyyyMMdd"))
         Assert.NotNull(id)
 
-        f = New FormCadastroVacAplic(id.ToString, "", "EDITAR", "")
-        Modais.Executar(Sub() f.ShowDialog(), Sub(d)
-                                                  Dim v = CType(d, FormCadastroVacAplic)
-                                                  vista = v.DataTextBox.Text & " " & v.VacinaComboBox.Text
-                                                  v.DataTextBox.Text = "02/01/2025"
-                                                  v.VacinaComboBox.Text = "Antirrábica"
-                                                  v.btnFechar.PerformClick()
-                                              End Sub)
+        Using f As New FormCadastroVacAplic(id.ToString, "", "EDITAR", "")
+            Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                      vista = f.DataTextBox.Text & " " & f.VacinaComboBox.Text
+                                                      f.DataTextBox.Text = "02/01/2025"
+                                                      f.VacinaComboBox.Text = "Antirrábica"
+                                                      f.btnFechar.PerformClick()
+                                                  End Sub)
+        End Using
         Assert.Equal(Today.ToShortDateString & " V10", vista)
         Assert.Equal("20250102 Antirrábica " & animal, Banco.Valor("SELECT CONCAT(Data, ' ', VacinaAplicada, ' ', Codigo_Animal) FROM vacinasaplicadas WHERE Codigo_VacinaAplicada = @p0", id))
         Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
@@ -70,13 +70,13 @@ Public Class TestesFormsAnimal
     <Fact>
     Public Sub VacinaAplicadaSemVacinaNaoGrava()
         Dim animal = NovoAnimal()
-        Dim f As New FormCadastroVacAplic("0", CStr(animal), "ADICIONAR", "")
-        Dim msgs = Modais.Executar(Sub() f.ShowDialog(), Sub(d)
-                                                             Dim v = CType(d, FormCadastroVacAplic)
-                                                             v.btnFechar.PerformClick()
-                                                             v.btnCancelar.PerformClick()
-                                                         End Sub)
-        Assert.Equal({"Vacinas Aplicadas - Cadastro: Selecione a vacina aplicada."}, msgs)
+        Using f As New FormCadastroVacAplic("0", CStr(animal), "ADICIONAR", "")
+            Dim msgs = Modais.Executar(Sub() f.ShowDialog(), Sub(d)
+                                                                 f.btnFechar.PerformClick()
+                                                                 f.btnCancelar.PerformClick()
+                                                             End Sub)
+            Assert.Equal({"Vacinas Aplicadas - Cadastro: Selecione a vacina aplicada."}, msgs)
+        End Using
         Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
     End Sub
 
