@@ -360,7 +360,7 @@ fim:
                 inssql = inssql & "</" & pasta & ">"
                 objWriter.WriteLine(inssql)
             Next
-            inssql = inssql & vbCrLf & "</table>"
+            inssql = "</table>"
             objWriter.WriteLine(inssql)
             Cursor.Current = Cursors.Default
             objWriter.Close()
