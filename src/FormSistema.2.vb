@@ -4,6 +4,119 @@ Imports Microsoft.Win32
 Partial Public Class FormSistema
     Inherits System.Windows.Forms.Form
 
+    Dim r As New ClasseRotinas
+
+    Private Sub FormSistema_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim a As New ClasseAssinantes
+        LabelProprietario.Text = a.proprietario
+        LabelClinica.Text = a.clinica
+        LabelVencAssinatura.Text = r.DesinverteData(a.data_venc_assinatura)
+        LabelVeterinarioPrincCRMV.Text = a.vet1 & " - " & a.crmv1
+        TextBoxSegVet.Text = a.vet2
+        TextBoxCRMVSegVet.Text = a.crmv2
+        TextBoxTercVet.Text = a.vet3
+        TextBoxCRMVTercVet.Text = a.crmv3
+        TextBoxEndereco.Text = a.endereco
+        TextBoxBairro.Text = a.bairro
+        TextBoxcep.Text = a.cep
+        TextBoxFone.Text = a.fone
+        TextBoxAviso.Text = a.aviso
+        TextBoxGmail.Text = a.gmail_email
+        TextBoxSenhaGmail.Text = a.gmail_senha
+        CarregaImpressos()
+    End Sub
+
+    Private Sub btnSalvar_Click(sender As Object, e As EventArgs) Handles btnSalvar.Click
+        Dim BD As New ClasseBancoDados("")
+        BD.Abrir()
+        BD.ComandoSQL = "UPDATE assinantes SET vet2 = @vet2, crmv2 = @crmv2, vet3 = @vet3, crmv3 = @crmv3, endereco = @endereco, bairro = @bairro, " &
+                        "cep = @cep, fone = @fone, aviso = @aviso, gmail_email = @gmail_email, gmail_senha = @gmail_senha WHERE id_assinante = @id_assinante"
+        BD.CriaComandoSQL()
+        BD.AdicionaParametros("@vet2", TextBoxSegVet.Text)
+        BD.AdicionaParametros("@crmv2", TextBoxCRMVSegVet.Text)
+        BD.AdicionaParametros("@vet3", TextBoxTercVet.Text)
+        BD.AdicionaParametros("@crmv3", TextBoxCRMVTercVet.Text)
+        BD.AdicionaParametros("@endereco", TextBoxEndereco.Text)
+        BD.AdicionaParametros("@bairro", TextBoxBairro.Text)
+        BD.AdicionaParametros("@cep", TextBoxcep.Text)
+        BD.AdicionaParametros("@fone", TextBoxFone.Text)
+        BD.AdicionaParametros("@aviso", TextBoxAviso.Text)
+        BD.AdicionaParametros("@gmail_email", TextBoxGmail.Text)
+        BD.AdicionaParametros("@gmail_senha", TextBoxSenhaGmail.Text)
+        BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
+        If BD.ExecutaSQL() Then MsgBox("Dados salvos com sucesso", , "Sistema") Else MsgBox("Falha ao executar comando.")
+        BD.Fechar()
+    End Sub
+
+    Private Sub btnSair_Click(sender As Object, e As EventArgs) Handles btnSair.Click, btnSair2.Click, btnFechar1.Click
+        Me.Close()
+    End Sub
+
+    Private Sub BtnCarregar_Click(sender As Object, e As EventArgs) Handles BtnCarregar.Click
+        Dim banco As New ClasseBancoDados("")
+        DataGridView1.DataSource = banco.RetornaTable("SELECT * FROM " & ComboBoxBackup.Text & " WHERE id_assinante = " & VG.Id_do_Assinante)
+    End Sub
+
+    Private Sub BtnExcel_Click(sender As Object, e As EventArgs) Handles BtnExcel.Click
+        r.DataGridParaExcel(DataGridView1)
+    End Sub
+
+    Private Sub BtnScripSQL_Click(sender As Object, e As EventArgs) Handles BtnScripSQL.Click
+        If Directory.Exists(My.Application.Info.DirectoryPath & "\Backup") = False Then MkDir(My.Application.Info.DirectoryPath & "\Backup")
+        CriarBancoDeDados()
+        MsgBox("Foi criado o script da estrutura do banco de dados em " & My.Application.Info.DirectoryPath & "\Backup", MsgBoxStyle.OkOnly, "Backup")
+        r.backup_script(True)
+    End Sub
+
+    Private Sub BtnBackupXML_Click(sender As Object, e As EventArgs) Handles BtnBackupXML.Click
+        MsgBox(r.TableParaXML(ComboBoxBackup.Text), MsgBoxStyle.OkOnly, "Backup XML")
+    End Sub
+
+    Private Sub BtnBackupCopia_Click(sender As Object, e As EventArgs) Handles BtnBackupCopia.Click
+        r.Backup_Copia()
+    End Sub
+
+    Private Sub CarregaImpressos()
+        Dim banco As New ClasseBancoDados("")
+        ImpressosDataGridView.DataSource = banco.RetornaTable("SELECT id_impresso, nome, rtf FROM impressos WHERE id_assinante = " & VG.Id_do_Assinante & " ORDER BY nome")
+    End Sub
+
+    Private Sub ImpressosDataGridView_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles ImpressosDataGridView.DataBindingComplete
+        ImpressosDataGridView.Columns(0).Visible = False
+        ImpressosDataGridView.Columns(2).Visible = False
+    End Sub
+
+    Private Sub ImpressosDataGridView_SelectionChanged(sender As Object, e As EventArgs) Handles ImpressosDataGridView.SelectionChanged
+        If ImpressosDataGridView.CurrentRow Is Nothing Then Exit Sub
+        xId_Impresso = ImpressosDataGridView.CurrentRow.Cells(0).Value
+        TextBoxArqBase.Text = ImpressosDataGridView.CurrentRow.Cells(1).Value.ToString
+        ' Stored as ClasseVisualizarImpPadrao reads it: ~ and | for the backslash, ¨ and ^ for the apostrophe.
+        ImpressosRichTextBox.Rtf = Replace(Replace(Replace(Replace(ImpressosDataGridView.CurrentRow.Cells(2).Value.ToString, "¨", "'"), "^", "'"), "~", "\"), "|", "\")
+    End Sub
+
+    Private Sub btnSalvarImp_Click(sender As Object, e As EventArgs) Handles btnSalvarImp.Click, btnEditarImp.Click
+        GravarImpresso("UPDATE impressos SET nome = @nome, rtf = @rtf WHERE id_assinante = @id_assinante AND id_impresso = @id_impresso")
+    End Sub
+
+    Private Sub btnCadastrarImpresso_Click(sender As Object, e As EventArgs) Handles btnCadastrarImpresso.Click
+        If Not r.PodeCadastrar("impressos") Then Exit Sub
+        GravarImpresso("INSERT INTO impressos (id_assinante, nome, rtf) VALUES (@id_assinante, @nome, @rtf)")
+    End Sub
+
+    Private Sub GravarImpresso(SQL As String)
+        Dim BD As New ClasseBancoDados("")
+        BD.Abrir()
+        BD.ComandoSQL = SQL
+        BD.CriaComandoSQL()
+        BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
+        BD.AdicionaParametros("@id_impresso", xId_Impresso)
+        BD.AdicionaParametros("@nome", TextBoxArqBase.Text)
+        BD.AdicionaParametros("@rtf", Replace(Replace(ImpressosRichTextBox.Rtf, "\", "~"), "'", "¨"))
+        If BD.ExecutaSQL() Then MsgBox("Impresso salvo: " & TextBoxArqBase.Text, , "Impressos") Else MsgBox("Falha ao executar comando.")
+        BD.Fechar()
+        CarregaImpressos()
+    End Sub
+
     ''' <summary>
     ''' Builds one SQL script that creates the subscriber's database and all of its tables, then
     ''' writes it to a dated file in the Backup folder. It writes no data rows and sends nothing to
