@@ -403,8 +403,9 @@ Partial Public Class ClasseRotinas
             Loop
             pos = 1
         Next
-        Dim leitura As Integer
-        For leitura = 1 To Texto.Length
+        Dim leitura As Integer = 1
+        ' Texto grows with each "\par ", so its length is read again on every pass.
+        Do While leitura <= Texto.Length
             Dim c As String = Mid(Texto, leitura, 1)
             If c = vbLf Then
                 If Mid(Texto, leitura - 1, 1) = vbCr Then
@@ -414,9 +415,9 @@ Partial Public Class ClasseRotinas
                     leitura = leitura + 1
                 End If
             End If
+            leitura = leitura + 1
 
-
-        Next
+        Loop
 
         Return Texto
 

@@ -285,9 +285,8 @@ Public Class FormRecRapida
         ' inserted instead when Codigo_Receita comes back empty.
         RXT = "SELECT Codigo_Receita FROM receitas WHERE Nome = 'Geral' AND id_assinante = " & VG.Id_do_Assinante.ToString
         dbRotina5.AtivaRdrRegistro(RXT)
-        dbRotina5.rdrRegistro.Read()
-
-        Dim Codigo_Receita As String = (dbRotina5.rdrRegistro(0)).ToString
+        Dim Codigo_Receita As String = ""
+        If dbRotina5.rdrRegistro.Read() Then Codigo_Receita = (dbRotina5.rdrRegistro(0)).ToString
         dbRotina5.Fechar()
         ' The connection is reopened only after Fechar, so the reader is closed before the command
         ' runs on this object.
@@ -307,9 +306,9 @@ Public Class FormRecRapida
     End Function
 
     ''' <summary>
-    ''' Builds one medicine's text block. The dose is DOSEVALOR × Peso / UNIDADE_CONTEM ×
-    ''' FatorDeCorrecao, so 10 × 5 kg / 50 × 1 gives 1. The factor becomes 1000 only when DOSEEM
-    ''' starts with MG and UNIDADE_EM is "G".
+    ''' Builds one medicine's text block. The dose is DOSEVALOR × Peso / (UNIDADE_CONTEM ×
+    ''' FatorDeCorrecao), so 10 × 5 kg / (50 × 1) gives 1. The factor becomes 1000 only when DOSEEM
+    ''' starts with MG and UNIDADE_EM is "G", turning the unit's grams into milligrams.
     ''' </summary>
     Private Function EscreveReceita(Registro As Integer, Peso As Double, N_Itens As Integer) As String
         Dim rotina As New ClasseRotinas
@@ -357,7 +356,7 @@ Public Class FormRecRapida
             If DoseEm Like "MG*" And UnidadeEm = "G" Then
                 FatorDeCorrecao = 1000
             End If
-            DoseCalc = DoseValor * Peso / UnidadeContem * FatorDeCorrecao
+            DoseCalc = DoseValor * Peso / (UnidadeContem * FatorDeCorrecao)
             ' "##,##0.0#" always gives one or two decimals. The ",0" strip below only matches when
             ' the current culture uses a comma as the decimal separator, so "10,0" becomes "10".
             DoseCalcMedida = Format(DoseCalc, "##,##0.0#")
