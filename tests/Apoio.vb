@@ -58,10 +58,19 @@ Public Module Banco
         End Using
     End Function
 
-    ''' <summary>What the program handed to the opener (the xdg-open stand-in) so far.</summary>
-    Public Function Abertos() As String
+    ''' <summary>
+    ''' What the program handed to the opener (the xdg-open stand-in, a process of its own) so far,
+    ''' once it holds trecho (waiting up to 10 s), or after a short wait when none is given.
+    ''' </summary>
+    Public Function Abertos(Optional trecho As String = Nothing) As String
         Dim registro As String = Environment.GetEnvironmentVariable("XDG_OPEN_LOG")
-        Return If(File.Exists(registro), File.ReadAllText(registro), "")
+        Dim texto As String = ""
+        For i As Integer = 1 To If(trecho Is Nothing, 1, 100)
+            Threading.Thread.Sleep(If(trecho Is Nothing, 1500, 100))
+            texto = If(File.Exists(registro), File.ReadAllText(registro), "")
+            If trecho IsNot Nothing AndAlso texto.Contains(trecho) Then Exit For
+        Next
+        Return texto
     End Function
 
 End Module

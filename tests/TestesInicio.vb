@@ -32,11 +32,7 @@ Public Class TestesInicio
         Using f As New FormSobre
             f.Show()
             Assert.Empty(Modais.Executar(Sub() f.btnRegistrar.PerformClick()))
-            For i As Integer = 1 To 50
-                If Banco.Abertos().Contains("formulario.php") Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.Contains("http://www.empresa.example/formulario.php", Banco.Abertos())
+            Assert.Contains("http://www.empresa.example/formulario.php", Banco.Abertos("formulario.php"))
         End Using
     End Sub
 

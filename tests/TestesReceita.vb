@@ -76,7 +76,8 @@ Public Class TestesReceita
             Assert.Equal(texto, Banco.Valor("SELECT Receita FROM receitas WHERE id_assinante = 1 AND Nome = 'Geral'"))
             Dim arquivo = Path.Combine(Path.GetDirectoryName(GetType(FormImprimeReceita).Assembly.Location), "Arquivos", "Impressos", "Receita.rtf")
             File.Delete(arquivo)
-            Modais.Executar(Sub() imp.btnImprimir.PerformClick())
+            Assert.Empty(Modais.Executar(Sub() imp.btnImprimir.PerformClick()))
+            Assert.Contains("Impressos\Receita.rtf", Banco.Abertos("Receita.rtf"))
             Dim cabecalho = New ClasseRotinas().RetornaTextoCabecalho.Trim
             Dim rtf = File.ReadAllText(arquivo)
             Assert.StartsWith(cabecalho.Substring(0, cabecalho.Length - 1) & "Uso Oral\par ", rtf)
