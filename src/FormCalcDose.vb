@@ -33,7 +33,7 @@ Public Class FormCalcDose
     End Sub
 
     ''' <summary>
-    ''' The dose of FormRecRapida.EscreveReceita: DOSEVALOR × Peso / UNIDADE_CONTEM × FatorDeCorrecao,
+    ''' The dose of FormRecRapida.EscreveReceita: DOSEVALOR × Peso / (UNIDADE_CONTEM × FatorDeCorrecao),
     ''' the factor 1000 when DOSEEM starts with MG and UNIDADE_EM is "G", followed by DOSEAPRES.
     ''' Empty when the medicine has no DOSEVALOR.
     ''' </summary>
@@ -59,7 +59,7 @@ Public Class FormCalcDose
             If DoseEm Like "MG*" And UnidadeEm = "G" Then
                 FatorDeCorrecao = 1000
             End If
-            DoseCalc = DoseValor * Peso / UnidadeContem * FatorDeCorrecao
+            DoseCalc = DoseValor * Peso / (UnidadeContem * FatorDeCorrecao)
             DoseCalcMedida = Format(DoseCalc, "##,##0.0#")
         End If
 

@@ -138,7 +138,7 @@ Public Class TestesFormsAnimal
     <Fact>
     Public Sub A13_DoseCalculadaComESemFatorMgParaG()
         Dim comprimido = Banco.Executar("INSERT INTO medicamentos (id_assinante, NOME, DOSEVALOR, DOSEEM, UNIDADE_CONTEM, UNIDADE_EM, DOSEAPRES) VALUES (1, 'Dose Comp', '10', 'MG/KG', '50', 'MG', 'comprimido')")
-        Dim solucao = Banco.Executar("INSERT INTO medicamentos (id_assinante, NOME, DOSEVALOR, DOSEEM, UNIDADE_CONTEM, UNIDADE_EM, DOSEAPRES) VALUES (1, 'Dose Sol', '2', 'MG/KG', '500', 'G', 'ml')")
+        Dim solucao = Banco.Executar("INSERT INTO medicamentos (id_assinante, NOME, DOSEVALOR, DOSEEM, UNIDADE_CONTEM, UNIDADE_EM, DOSEAPRES) VALUES (1, 'Dose Sol', '25', 'MG/KG', '0,5', 'G', 'ml')")
         Dim f As FormCalcDose = Velneza.My.MyProject.Forms.FormCalcDose
         f.Show()
         f.MedicamentoComboBox.SelectedValue = CInt(comprimido)
@@ -146,9 +146,9 @@ Public Class TestesFormsAnimal
         f.btnCalcular.PerformClick()
         Assert.Equal("1,5 comprimidos", f.DoseTextBox.Text)
         f.MedicamentoComboBox.SelectedValue = CInt(solucao)
-        f.PesoTextBox.Text = "5"
+        f.PesoTextBox.Text = "10"
         f.btnCalcular.PerformClick()
-        Assert.Equal("20 ml", f.DoseTextBox.Text)
+        Assert.Equal("0,5 ml", f.DoseTextBox.Text)
         f.PesoTextBox.Text = ""
         Assert.Equal({"Cálculo de Doses: Selecione o medicamento e informe o peso."}, Modais.Executar(Sub() f.btnCalcular.PerformClick()))
         f.Close()
