@@ -7,10 +7,11 @@ source "$RAIZ/scripts/ambiente.sh"
 cd "$RAIZ"
 dotnet build -nologo -v q tests/Velneza.Tests.vbproj || { echo "0 passed, 1 failed"; exit 1; }
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-mono "$RUNNER" tests/bin/Debug/net48/Velneza.Tests.dll -noshadow -xml /tmp/velneza-testes.xml "$@"
+export RESULTADO="/tmp/velneza-testes-${VELNEZA_BD_TESTE:-velneza_teste}.xml"
+mono "$RUNNER" tests/bin/Debug/net48/Velneza.Tests.dll -noshadow -xml "$RESULTADO" "$@"
 python3 - <<'PY'
-import xml.etree.ElementTree as ET
-a = ET.parse("/tmp/velneza-testes.xml").getroot().find("assembly")
+import os, xml.etree.ElementTree as ET
+a = ET.parse(os.environ["RESULTADO"]).getroot().find("assembly")
 passed, failed = int(a.get("passed")), int(a.get("failed")) + int(a.get("errors", "0"))
 print(f"{passed} passed, {failed} failed")
 raise SystemExit(1 if failed or passed == 0 else 0)
