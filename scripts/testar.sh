@@ -8,7 +8,9 @@ cd "$RAIZ"
 dotnet build -nologo -v q tests/Velneza.Tests.vbproj || { echo "0 passed, 1 failed"; exit 1; }
 RUNNER=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 export RESULTADO="/tmp/velneza-testes-${VELNEZA_BD_TESTE:-velneza_teste}.xml"
+rm -f "$RESULTADO"
 mono "$RUNNER" tests/bin/Debug/net48/Velneza.Tests.dll -noshadow -xml "$RESULTADO" "$@"
+[ -s "$RESULTADO" ] || { echo "0 passed, 1 failed"; exit 1; }
 python3 - <<'PY'
 import os, xml.etree.ElementTree as ET
 a = ET.parse(os.environ["RESULTADO"]).getroot().find("assembly")
