@@ -491,8 +491,9 @@ CREATE TABLE versoes (
   Descritivo text
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
--- Livro Caixa: the client of an entry (FormCadastroLivroCaixa writes Codigo_Proprietario and reads
--- it with Haver).
-ALTER TABLE livrocaixa
-  ADD Codigo_Proprietario int(10) DEFAULT NULL,
-  ADD Haver varchar(12) DEFAULT NULL;
+-- FormPetShopVendas books each sale in livrocaixa for the client, in the column that
+-- FormCadastroLivroCaixa writes (CODIGO_PROPRIETARIO).
+ALTER TABLE livrocaixa ADD COLUMN IF NOT EXISTS Codigo_Proprietario int(10) DEFAULT NULL;
+
+-- Livro Caixa: FormCadastroLivroCaixa reads Haver with the entry's client (Codigo_Proprietario).
+ALTER TABLE livrocaixa ADD COLUMN IF NOT EXISTS Haver varchar(12) DEFAULT NULL;

@@ -98,8 +98,13 @@ Partial Public Class ClasseRotinas
 
         Try
             ' Opens the file with its associated program. Every failure shows the already-open
-            ' message with the error text.
-            Process.Start(Arquivo)
+            ' message with the error text. Mono's shell execute never reaches the desktop's opener,
+            ' so there the file goes to xdg-open itself.
+            If Type.GetType("Mono.Runtime") Is Nothing Then
+                Process.Start(Arquivo)
+            Else
+                Process.Start("xdg-open", """" & Arquivo & """")
+            End If
         Catch ex As Exception
             MsgBox("Arquivo já aberto" & vbCrLf & Err.Description)
 
@@ -403,8 +408,9 @@ Partial Public Class ClasseRotinas
             Loop
             pos = 1
         Next
-        Dim leitura As Integer
-        For leitura = 1 To Texto.Length
+        Dim leitura As Integer = 1
+        ' Texto grows with each "\par ", so its length is read again on every pass.
+        Do While leitura <= Texto.Length
             Dim c As String = Mid(Texto, leitura, 1)
             If c = vbLf Then
                 If Mid(Texto, leitura - 1, 1) = vbCr Then
@@ -414,9 +420,9 @@ Partial Public Class ClasseRotinas
                     leitura = leitura + 1
                 End If
             End If
+            leitura = leitura + 1
 
-
-        Next
+        Loop
 
         Return Texto
 
