@@ -93,7 +93,7 @@ Public Class TestesLivroCaixa
             Modais.Executar(Sub() c.btnCliente.PerformClick(),
                             Sub(d)
                                 Dim p = CType(d, FormRetornaCodigo_Proprietario)
-                                p.TextBoxPesquisa.Text = "carl"
+                                p.TextBoxPesquisa.Text = "carlos"
                                 nomes = Linhas(p.ClientesDataGridView)
                                 p.btnOK.PerformClick()
                             End Sub)
