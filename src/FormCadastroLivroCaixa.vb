@@ -184,7 +184,7 @@ Public Class FormCadastroLivroCaixa
     End Sub
 
     Private Sub btnAdicionar_Click(sender As Object, e As EventArgs) Handles btnAdicionar.Click
-        If Not r.PodeCadastrar("linksinternet") Then Exit Sub
+        If Not r.PodeCadastrar("livrocaixa") Then Exit Sub
         If SalvarAlteracoes(False) Then
             id = "0"
             id_Cliente = CStr(0)

@@ -21,6 +21,7 @@ Partial Class FormPrincipal
     Private Sub InitializeComponent()
         Me.LabelAnimais = New System.Windows.Forms.Label()
         Me.ComboBoxAnimais = New System.Windows.Forms.ComboBox()
+        Me.btnLivroCaixa = New System.Windows.Forms.Button()
         Me.btnSistema = New System.Windows.Forms.Button()
         Me.btnSobre = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -42,9 +43,18 @@ Partial Class FormPrincipal
         Me.ComboBoxAnimais.Size = New System.Drawing.Size(300, 21)
         Me.ComboBoxAnimais.TabIndex = 1
         '
+        'btnLivroCaixa
+        '
+        Me.btnLivroCaixa.Location = New System.Drawing.Point(256, 50)
+        Me.btnLivroCaixa.Name = "btnLivroCaixa"
+        Me.btnLivroCaixa.Size = New System.Drawing.Size(116, 30)
+        Me.btnLivroCaixa.TabIndex = 4
+        Me.btnLivroCaixa.Text = "Livro Caixa"
+        Me.btnLivroCaixa.UseVisualStyleBackColor = True
+        '
         'btnSistema
         '
-        Me.btnSistema.Location = New System.Drawing.Point(12, 130)
+        Me.btnSistema.Location = New System.Drawing.Point(12, 94)
         Me.btnSistema.Name = "btnSistema"
         Me.btnSistema.Size = New System.Drawing.Size(116, 30)
         Me.btnSistema.TabIndex = 5
@@ -53,7 +63,7 @@ Partial Class FormPrincipal
         '
         'btnSobre
         '
-        Me.btnSobre.Location = New System.Drawing.Point(134, 130)
+        Me.btnSobre.Location = New System.Drawing.Point(134, 94)
         Me.btnSobre.Name = "btnSobre"
         Me.btnSobre.Size = New System.Drawing.Size(116, 30)
         Me.btnSobre.TabIndex = 6
@@ -64,9 +74,10 @@ Partial Class FormPrincipal
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(384, 172)
+        Me.ClientSize = New System.Drawing.Size(384, 136)
         Me.Controls.Add(Me.LabelAnimais)
         Me.Controls.Add(Me.ComboBoxAnimais)
+        Me.Controls.Add(Me.btnLivroCaixa)
         Me.Controls.Add(Me.btnSistema)
         Me.Controls.Add(Me.btnSobre)
         Me.Name = "FormPrincipal"
@@ -79,6 +90,7 @@ Partial Class FormPrincipal
 
     Friend WithEvents LabelAnimais As System.Windows.Forms.Label
     Friend WithEvents ComboBoxAnimais As System.Windows.Forms.ComboBox
+    Friend WithEvents btnLivroCaixa As System.Windows.Forms.Button
     Friend WithEvents btnSistema As System.Windows.Forms.Button
     Friend WithEvents btnSobre As System.Windows.Forms.Button
 End Class

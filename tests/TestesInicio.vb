@@ -14,6 +14,11 @@ Public Class TestesInicio
             Assert.Contains("Bidu", nomes)
             Assert.DoesNotContain("Alheio", nomes)
             Assert.Equal("9", VG.strUsuarioNivelAcesso)
+            f.btnLivroCaixa.PerformClick()
+            Assert.True(Application.OpenForms.OfType(Of FormListagemLivroCaixa).Single.Visible)
+            Application.OpenForms.OfType(Of FormListagemLivroCaixa).Single.Close()
+            Assert.Equal({"Demonstrativo: Acesso restrito"}, Modais.Executar(Sub() f.btnSistema.PerformClick()))
+            Assert.Empty(Application.OpenForms.OfType(Of FormSistema))
         End Using
     End Sub
 
@@ -34,13 +39,6 @@ Public Class TestesInicio
             Assert.Empty(Modais.Executar(Sub() f.btnRegistrar.PerformClick()))
             Assert.Contains("http://www.empresa.example/formulario.php", Banco.Abertos("formulario.php"))
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub SistemaFicaFechadoNaDemonstracao()
-        Dim r As New ClasseRotinas
-        Dim msgs = Modais.Executar(Sub() Assert.False(r.PodeEntrar(6, True)))
-        Assert.Equal({"Demonstrativo: Acesso restrito"}, msgs)
     End Sub
 
 End Class
