@@ -15,3 +15,6 @@ INSERT INTO racas (id_assinante, Especie, Raca) VALUES
 
 INSERT INTO vacinas (id_assinante, Vacina) VALUES
   (1, 'Antirrábica'), (1, 'V8'), (1, 'V10'), (1, 'Giárdia'), (1, 'Gripe Canina'), (1, 'V4 Felina'), (1, 'V5 Felina');
+
+-- Servers (issue 8, S2): the version in use, which "Atualizar Aplicativo" compares with the build.
+INSERT INTO versoes (Data, versao, Descritivo) VALUES ('20260101', '1.0.0.0', 'Versão inicial');

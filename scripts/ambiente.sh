@@ -4,7 +4,8 @@
 # Source it: it exports DISPLAY, LANG and MONO_IOMAP.
 RAIZ=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 
-PACOTES="mono-runtime mono-devel libmono-system-windows-forms4.0-cil mariadb-server xvfb xauth"
+PACOTES="mono-runtime mono-devel libmono-system-windows-forms4.0-cil mariadb-server xvfb xauth
+    python3-pyftpdlib python3-aiosmtpd ca-certificates-mono openssl"
 FALTAM=$(dpkg-query -W -f='${Package} ${Status}\n' $PACOTES 2>/dev/null | grep -c "install ok installed")
 if [ "$FALTAM" -lt "$(echo $PACOTES | wc -w)" ]; then
     apt-get update -qq
@@ -53,3 +54,34 @@ if [ ! -x "$RAIZ/stubs/XdgOpen/bin/xdg-open" ]; then
     chmod +x "$RAIZ/stubs/XdgOpen/bin/xdg-open"
 fi
 export PATH="$RAIZ/stubs/XdgOpen/bin:$PATH"
+
+# The FTP and SMTP stand-ins (stubs/Ftp, stubs/Smtp), Debian's pyftpdlib and aiosmtpd, one of each
+# on this machine. FTP: 127.0.0.1:2121 (My.Settings.ServidorFTP) serving $VELNEZA_FTP, whose html/
+# holds Velneza.exe (the update: the program as last built) and assinantes/anexos/<id>/. SMTP:
+# smtp.example.com:587 (put in /etc/hosts as 127.0.0.1, certificate trusted through
+# update-ca-certificates), login clinica@example.com / velneza, messages kept in $VELNEZA_SMTP/new.
+export VELNEZA_FTP=/tmp/velneza-ftp VELNEZA_SMTP=/tmp/velneza-smtp
+mkdir -p "$VELNEZA_FTP/html/assinantes/anexos/1"
+if [ -f "$RAIZ/src/bin/Debug/net48/Velneza.exe" ]; then
+    cp "$RAIZ/src/bin/Debug/net48/Velneza.exe" "$VELNEZA_FTP/html/Velneza.exe"
+elif [ ! -f "$VELNEZA_FTP/html/Velneza.exe" ]; then
+    echo "Velneza.exe publicado no servidor FTP" > "$VELNEZA_FTP/html/Velneza.exe"
+fi
+if ! (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null; then
+    (setsid /usr/bin/python3 "$RAIZ/stubs/Ftp/ftp.py" "$VELNEZA_FTP" >/tmp/velneza-ftp.log 2>&1 &)
+fi
+grep -q " smtp.example.com$" /etc/hosts || echo "127.0.0.1 smtp.example.com" >> /etc/hosts
+CERT=/usr/local/share/ca-certificates/velneza-smtp.crt CHAVE=/etc/ssl/private/velneza-smtp.key
+if [ ! -f "$CERT" ]; then
+    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=smtp.example.com" \
+        -addext "subjectAltName=DNS:smtp.example.com" -keyout "$CHAVE" -out "$CERT" 2>/dev/null
+    update-ca-certificates >/dev/null 2>&1
+fi
+if ! (exec 3<>/dev/tcp/127.0.0.1/587) 2>/dev/null; then
+    (setsid /usr/bin/python3 "$RAIZ/stubs/Smtp/smtp.py" "$VELNEZA_SMTP" "$CERT" "$CHAVE" \
+        clinica@example.com velneza >/tmp/velneza-smtp.log 2>&1 &)
+fi
+for i in $(seq 1 50); do
+    (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null && (exec 3<>/dev/tcp/127.0.0.1/587) 2>/dev/null && break
+    sleep 0.2
+done
