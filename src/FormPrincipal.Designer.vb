@@ -21,6 +21,8 @@ Partial Class FormPrincipal
     Private Sub InitializeComponent()
         Me.LabelAnimais = New System.Windows.Forms.Label()
         Me.ComboBoxAnimais = New System.Windows.Forms.ComboBox()
+        Me.btnAnimal = New System.Windows.Forms.Button()
+        Me.btnNovoAnimal = New System.Windows.Forms.Button()
         Me.btnLivroCaixa = New System.Windows.Forms.Button()
         Me.btnSistema = New System.Windows.Forms.Button()
         Me.btnSobre = New System.Windows.Forms.Button()
@@ -42,6 +44,24 @@ Partial Class FormPrincipal
         Me.ComboBoxAnimais.Name = "ComboBoxAnimais"
         Me.ComboBoxAnimais.Size = New System.Drawing.Size(300, 21)
         Me.ComboBoxAnimais.TabIndex = 1
+        '
+        'btnAnimal
+        '
+        Me.btnAnimal.Location = New System.Drawing.Point(12, 50)
+        Me.btnAnimal.Name = "btnAnimal"
+        Me.btnAnimal.Size = New System.Drawing.Size(116, 30)
+        Me.btnAnimal.TabIndex = 2
+        Me.btnAnimal.Text = "Abrir Animal"
+        Me.btnAnimal.UseVisualStyleBackColor = True
+        '
+        'btnNovoAnimal
+        '
+        Me.btnNovoAnimal.Location = New System.Drawing.Point(134, 50)
+        Me.btnNovoAnimal.Name = "btnNovoAnimal"
+        Me.btnNovoAnimal.Size = New System.Drawing.Size(116, 30)
+        Me.btnNovoAnimal.TabIndex = 3
+        Me.btnNovoAnimal.Text = "Novo Animal"
+        Me.btnNovoAnimal.UseVisualStyleBackColor = True
         '
         'btnLivroCaixa
         '
@@ -77,6 +97,8 @@ Partial Class FormPrincipal
         Me.ClientSize = New System.Drawing.Size(384, 136)
         Me.Controls.Add(Me.LabelAnimais)
         Me.Controls.Add(Me.ComboBoxAnimais)
+        Me.Controls.Add(Me.btnAnimal)
+        Me.Controls.Add(Me.btnNovoAnimal)
         Me.Controls.Add(Me.btnLivroCaixa)
         Me.Controls.Add(Me.btnSistema)
         Me.Controls.Add(Me.btnSobre)
@@ -90,6 +112,8 @@ Partial Class FormPrincipal
 
     Friend WithEvents LabelAnimais As System.Windows.Forms.Label
     Friend WithEvents ComboBoxAnimais As System.Windows.Forms.ComboBox
+    Friend WithEvents btnAnimal As System.Windows.Forms.Button
+    Friend WithEvents btnNovoAnimal As System.Windows.Forms.Button
     Friend WithEvents btnLivroCaixa As System.Windows.Forms.Button
     Friend WithEvents btnSistema As System.Windows.Forms.Button
     Friend WithEvents btnSobre As System.Windows.Forms.Button

@@ -11,6 +11,24 @@ Public Class FormPrincipal
         r.CarregaCombo(ComboBoxAnimais, "SELECT NomeAnimal, Codigo_Animal FROM animais WHERE id_assinante = " & VG.Id_do_Assinante & " ORDER BY NomeAnimal")
     End Sub
 
+    Private Sub btnAnimal_Click(sender As Object, e As EventArgs) Handles btnAnimal.Click
+        If ComboBoxAnimais.SelectedValue Is Nothing Then Exit Sub
+        Dim id_Animal As String = ComboBoxAnimais.SelectedValue.ToString
+        AbrirAnimal(id_Animal, r.RetornaConteudoCampo("SELECT Codigo_Proprietario FROM animais WHERE id_assinante = " & VG.Id_do_Assinante & " AND Codigo_Animal = " & id_Animal))
+    End Sub
+
+    Private Sub btnNovoAnimal_Click(sender As Object, e As EventArgs) Handles btnNovoAnimal.Click
+        Dim Proprietario As New FormRetornaCodigo_Proprietario("0")
+        Proprietario.ShowDialog()
+        If Proprietario.Codigo_Proprietario <> "0" Then AbrirAnimal("0", Proprietario.Codigo_Proprietario)
+    End Sub
+
+    Private Sub AbrirAnimal(id_Animal As String, id_Cliente As String)
+        Dim Animal As New FormCadastroAnimais(id_Animal, id_Cliente)
+        AddHandler Animal.FormClosed, Sub() CarregaAnimais()
+        Animal.Show()
+    End Sub
+
     Private Sub btnLivroCaixa_Click(sender As Object, e As EventArgs) Handles btnLivroCaixa.Click
         FormListagemLivroCaixa.Show()
     End Sub

@@ -14,6 +14,21 @@ Public Class TestesInicio
             Assert.Contains("Bidu", nomes)
             Assert.DoesNotContain("Alheio", nomes)
             Assert.Equal("9", VG.strUsuarioNivelAcesso)
+            f.ComboBoxAnimais.SelectedIndex = nomes.IndexOf("Bidu")
+            Modais.Executar(Sub() f.btnAnimal.PerformClick())
+            Using a = Application.OpenForms.OfType(Of FormCadastroAnimais).Single
+                Assert.Equal("Bidu", a.NomeAnimalTextBox.Text)
+                Assert.Equal("Ana Lima", a.TextBoxNomeCompleto.Text)
+            End Using
+            Modais.Executar(Sub() f.btnNovoAnimal.PerformClick(),
+                            Sub(d)
+                                CType(d, FormRetornaCodigo_Proprietario).TextBoxPesquisa.Text = "Ana Lima"
+                                CType(d, FormRetornaCodigo_Proprietario).btnOK.PerformClick()
+                            End Sub)
+            Using a = Application.OpenForms.OfType(Of FormCadastroAnimais).Single
+                Assert.Equal("", a.NomeAnimalTextBox.Text)
+                Assert.Equal("Ana Lima", a.TextBoxNomeCompleto.Text)
+            End Using
             f.btnLivroCaixa.PerformClick()
             Assert.True(Application.OpenForms.OfType(Of FormListagemLivroCaixa).Single.Visible)
             Application.OpenForms.OfType(Of FormListagemLivroCaixa).Single.Close()
