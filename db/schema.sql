@@ -491,6 +491,9 @@ CREATE TABLE versoes (
   Descritivo text
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8;
 
--- The animal screen lists a client's cash-book entries (FormCadastroAnimais.CarregaTabelaRelatFinanc)
--- and FormCadastroLivroCaixa books them with the client's code.
+-- FormPetShopVendas books each sale in livrocaixa for the client, in the column that
+-- FormCadastroLivroCaixa writes (CODIGO_PROPRIETARIO).
 ALTER TABLE livrocaixa ADD COLUMN IF NOT EXISTS Codigo_Proprietario int(10) DEFAULT NULL;
+
+-- Livro Caixa: FormCadastroLivroCaixa reads Haver with the entry's client (Codigo_Proprietario).
+ALTER TABLE livrocaixa ADD COLUMN IF NOT EXISTS Haver varchar(12) DEFAULT NULL;

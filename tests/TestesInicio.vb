@@ -14,6 +14,26 @@ Public Class TestesInicio
             Assert.Contains("Bidu", nomes)
             Assert.DoesNotContain("Alheio", nomes)
             Assert.Equal("9", VG.strUsuarioNivelAcesso)
+            f.ComboBoxAnimais.SelectedIndex = nomes.IndexOf("Bidu")
+            Modais.Executar(Sub() f.btnAnimal.PerformClick())
+            Using a = Application.OpenForms.OfType(Of FormCadastroAnimais).Single
+                Assert.Equal("Bidu", a.NomeAnimalTextBox.Text)
+                Assert.Equal("Ana Lima", a.TextBoxNomeCompleto.Text)
+            End Using
+            Modais.Executar(Sub() f.btnNovoAnimal.PerformClick(),
+                            Sub(d)
+                                CType(d, FormRetornaCodigo_Proprietario).TextBoxPesquisa.Text = "Ana Lima"
+                                CType(d, FormRetornaCodigo_Proprietario).btnOK.PerformClick()
+                            End Sub)
+            Using a = Application.OpenForms.OfType(Of FormCadastroAnimais).Single
+                Assert.Equal("", a.NomeAnimalTextBox.Text)
+                Assert.Equal("Ana Lima", a.TextBoxNomeCompleto.Text)
+            End Using
+            f.btnLivroCaixa.PerformClick()
+            Assert.True(Application.OpenForms.OfType(Of FormListagemLivroCaixa).Single.Visible)
+            Application.OpenForms.OfType(Of FormListagemLivroCaixa).Single.Close()
+            Assert.Equal({"Demonstrativo: Acesso restrito"}, Modais.Executar(Sub() f.btnSistema.PerformClick()))
+            Assert.Empty(Application.OpenForms.OfType(Of FormSistema))
         End Using
     End Sub
 
@@ -32,19 +52,8 @@ Public Class TestesInicio
         Using f As New FormSobre
             f.Show()
             Assert.Empty(Modais.Executar(Sub() f.btnRegistrar.PerformClick()))
-            For i As Integer = 1 To 50
-                If Banco.Abertos().Contains("formulario.php") Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.Contains("http://www.empresa.example/formulario.php", Banco.Abertos())
+            Assert.Contains("http://www.empresa.example/formulario.php", Banco.Abertos("formulario.php"))
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub SistemaFicaFechadoNaDemonstracao()
-        Dim r As New ClasseRotinas
-        Dim msgs = Modais.Executar(Sub() Assert.False(r.PodeEntrar(6, True)))
-        Assert.Equal({"Demonstrativo: Acesso restrito"}, msgs)
     End Sub
 
 End Class
