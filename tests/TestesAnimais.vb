@@ -127,8 +127,8 @@ Public Class TestesAnimais
             f.TabControlanimais.SelectedTab = f.TabPageVacinas
             Dim msgs = Modais.Executar(Sub() f.BtnCalendario1.PerformClick(),
                 Sub(d)
-                    CType(d, FormRetornaData).xData = "21/01/2024"
-                    d.Close()
+                    CType(d, FormRetornaData).MonthCalendar1.SetDate(#1/21/2024#)
+                    CType(d, FormRetornaData).btnOK.PerformClick()
                 End Sub, Modais.Responder(DialogResult.Yes), Modais.Responder(DialogResult.Yes))
             Assert.Equal({"21/01/2024 é domingo: Deseja alterá-la para 20/01/2024?", "20/01/2024 é feriado: Deseja alterá-la para 19/01/2024?"}, msgs)
             Assert.Equal("19/01/2024", f.DataDaProximaVacina1TextBox.Text)
@@ -217,10 +217,13 @@ Public Class TestesAnimais
         End Using
         Using f = Abrir(animal, cliente)
             f.btnCastracoes.PerformClick()
-            Using c = Application.OpenForms.OfType(Of FormCadastroCastracoes).Single
-                Assert.True(c.Visible)
-            End Using
+            Dim c = Application.OpenForms.OfType(Of FormCadastroCastracoes).Single
+            c.DataCastracaoTextBox.Text = "10/03/2024"
+            c.ObsTextBox.Text = "Orquiectomia"
+            c.btnFechar.PerformClick()
+            Assert.True(c.IsDisposed)
         End Using
+        Assert.Equal("20240310 Orquiectomia", Banco.Valor("SELECT CONCAT(DataCastracao, ' ', Obs) FROM castracoes WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
     End Sub
 
     <Fact>
@@ -259,6 +262,7 @@ Public Class TestesAnimais
         Assert.StartsWith("{\rtf1", recibo)
         Assert.Contains("MASCULINO", File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Atestado de Saúde.rtf")))
         Assert.Contains("BIDU                 08/01/2024 V10                  08/01/2025 V10", File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Aviso de Vencimento de Vacinas.rtf")))
+        Assert.Contains("Impressos\Recibo.rtf", Banco.Abertos("Recibo.rtf"))
     End Sub
 
     <Fact>
@@ -274,6 +278,95 @@ Public Class TestesAnimais
             Dim texto = File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", nome & ".rtf"))
             Assert.False(Regex.IsMatch(texto, "Vdados\d|X[A-Z_]{4,}|[~¨]"), nome & ": " & texto)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub A4_VacinaAplicadaAdicionadaEEditada()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Using f = Abrir(animal, cliente)
+            f.TabControlanimais.SelectedTab = f.TabPageVacinas
+            Modais.Executar(Sub() f.ButtonVacAdicionar.PerformClick(),
+                Sub(v)
+                    Dim va = CType(v, FormCadastroVacAplic)
+                    Assert.Equal("V10", va.VacinaComboBox.Text)
+                    va.DataTextBox.Text = "09/01/2024"
+                    va.btnFechar.PerformClick()
+                End Sub)
+            Dim linha = f.DataGridViewRelatVac.Rows.Cast(Of DataGridViewRow).First(Function(l) Not l.IsNewRow)
+            Assert.Equal({"09/01/2024", "V10"}, {linha.Cells(0).Value, linha.Cells(1).Value})
+            f.DataGridViewRelatVac.CurrentCell = linha.Cells(0)
+            Modais.Executar(Sub() f.ButtonVacAplicEditar.PerformClick(),
+                Sub(v)
+                    CType(v, FormCadastroVacAplic).VacinaComboBox.Text = "V8"
+                    CType(v, FormCadastroVacAplic).btnFechar.PerformClick()
+                End Sub)
+            Assert.Equal("V8", f.DataGridViewRelatVac.Rows(0).Cells(1).Value)
+        End Using
+        Assert.Equal("20240109 V8", Banco.Valor("SELECT CONCAT(Data, ' ', VacinaAplicada) FROM vacinasaplicadas WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
+    End Sub
+
+    <Fact>
+    Public Sub A11_VendaDoPetShopAoProprietario()
+        Dim cliente = NovoCliente()
+        Dim item = Banco.Executar("INSERT INTO petshop (id_assinante, Produto, Preco_Venda, Estoque) VALUES (1, 'Shampoo', '20,00', '5')")
+        Using f = Abrir(NovoAnimal(cliente), cliente)
+            Modais.Executar(Sub() f.btnpetshop.PerformClick(),
+                Sub(v)
+                    Dim p = CType(v, FormPetShopVendas)
+                    p.ProdutoComboBox.SelectedValue = CInt(item)
+                    p.UnidadesTextBox.Text = "2"
+                    p.btnVender.PerformClick()
+                    p.btnSair.PerformClick()
+                End Sub)
+            Assert.Same(f.TabPageContab, f.TabControlanimais.SelectedTab)
+            Assert.EndsWith(Today.ToShortDateString & " - 2 x Shampoo - R$ 40,00", f.RelatFinanceiroTextBox.Text)
+            Assert.Equal("40,00", f.DataGridViewRelatFinanc.Rows(0).Cells("Entrada").Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A12_LivroCaixaDoProprietarioListadoEAcrescentado()
+        Dim cliente = NovoCliente(), outro = NovoCliente()
+        Banco.Executar("INSERT INTO livrocaixa (id_assinante, Codigo_Proprietario, Data, Referente, Entrada, Saida) VALUES (1, @p0, '20240108', 'Consulta', '100,00', '0,00'), (1, @p1, '20240108', 'Alheio', '5,00', '0,00')", cliente, outro)
+        Using f = Abrir(NovoAnimal(cliente), cliente)
+            f.TabControlanimais.SelectedTab = f.TabPageContab
+            Assert.Equal({"08/01/2024 Consulta"}, f.DataGridViewRelatFinanc.Rows.Cast(Of DataGridViewRow).Where(Function(l) Not l.IsNewRow).Select(Function(l) l.Cells("Data").Value & " " & l.Cells("Referente").Value))
+            Modais.Executar(Sub() f.ButtonCadastraLivroCaixa.PerformClick(),
+                Sub(v)
+                    Dim lc = CType(v, FormCadastroLivroCaixa)
+                    Assert.Equal("Ana Lima", lc.ClienteTextBox.Text)
+                    lc.ReferenteTextBox.Text = "Vacina"
+                    lc.EntradaTextBox.Text = "80,00"
+                    lc.btnFechar.PerformClick()
+                End Sub)
+            Assert.Equal(2, f.DataGridViewRelatFinanc.Rows.Cast(Of DataGridViewRow).Count(Function(l) Not l.IsNewRow))
+        End Using
+        Assert.Equal("Ana Lima 80,00", Banco.Valor("SELECT CONCAT(Cliente, ' ', Entrada) FROM livrocaixa WHERE Codigo_Proprietario = @p0 AND Referente = 'Vacina'", cliente))
+    End Sub
+
+    <Fact>
+    Public Sub A13_MedicamentosDosesHonorariosDietaEReceitaRapida()
+        Banco.Executar("INSERT INTO medicamentos (id_assinante, NOME) VALUES (1, 'Amoxicilina Teste')")
+        Banco.Executar("INSERT INTO alimentos (Cod_Alimento, Alimento) VALUES (9902, 'Frango Teste')")
+        Dim cliente = NovoCliente()
+        Using f = Abrir(NovoAnimal(cliente), cliente)
+            f.btnmedicamentos.PerformClick()
+            f.btnDoses.PerformClick()
+            f.btnTabHonor.PerformClick()
+            f.btnRecRapida.PerformClick()
+            AbaAnexos(f)
+            f.btnDieta.PerformClick()
+            Dim abertas = Application.OpenForms.Cast(Of Form).Where(Function(a) a IsNot f).ToList
+            Try
+                Assert.Contains("Amoxicilina Teste", abertas.OfType(Of FormListagemMedicamentos).Single.medicamentosDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells(0).Value)))
+                Assert.Contains("Amoxicilina Teste", abertas.OfType(Of FormCalcDose).Single.MedicamentoComboBox.Items.Cast(Of DataRowView).Select(Function(l) l("NOME").ToString))
+                Assert.Single(abertas.OfType(Of FormListagemHonorarios))
+                Assert.Contains("Frango Teste", abertas.OfType(Of FormDietaEmag).Single.alimentosDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells(0).Value)))
+                Assert.Equal("10", abertas.OfType(Of FormRecRapida).Single.PesoTextBox.Text)
+            Finally
+                abertas.ForEach(Sub(a) a.Close())
+            End Try
+        End Using
     End Sub
 
 End Class
