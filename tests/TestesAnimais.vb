@@ -83,7 +83,7 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A1_NovoAnimalDoClienteComSalvarEAdicionar()
+    Public Sub NovoAnimal_LimiteDaDemonstracaoAvisaESalvarEAdicionarLimpaOsCampos()
         Dim cliente = NovoCliente()
         Using f = Abrir("0", cliente)
             Assert.Equal("", f.UltimaVacina1ComboBox.Text)
@@ -116,6 +116,29 @@ Public Class TestesAnimais
             Assert.Equal(ChrW(0), Tecla(f.PesoTextBox, "a"c))
             Assert.Equal(ChrW(0), Tecla(f.txtIdade, "x"c))
             Assert.Equal(ChrW(0), Tecla(f.RelatorioClinicoTextBox, "'"c))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CalcularIdade_EmAnosMesesEDiasERecusaDataInvalida()
+        Dim cliente = NovoCliente()
+        Using f = Abrir("0", cliente)
+            Dim nasc = Today.AddDays(-730)
+            f.NascDiaTextBox.Text = nasc.Day
+            f.NascMesTextBox.Text = nasc.Month
+            f.NascAnoTextBox.Text = nasc.Year
+            Dim idades As New List(Of String) From {f.txtIdade.Text}
+            For Each unidade In {1, 2}
+                f.cmbAnos.SelectedIndex = unidade
+                idades.Add(f.txtIdade.Text)
+            Next
+            Assert.Equal({"2,0", "24,3", "730"}, idades)
+            f.NascDiaTextBox.Text = "31"
+            f.NascMesTextBox.Text = "2"
+            Dim msgs = Modais.Executar(Sub() f.NascAnoTextBox.Text = "2020")
+            Assert.Single(msgs)
+            Assert.EndsWith("A data de nascimento não é valida", msgs(0))
+            Assert.Equal({"", "", "", ""}, {f.NascDiaTextBox.Text, f.NascMesTextBox.Text, f.NascAnoTextBox.Text, f.txtIdade.Text})
         End Using
     End Sub
 
@@ -163,37 +186,48 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A4_VacinaDeHojeGravadaAoSalvarEExcluida()
+    Public Sub A4_VacinaAplicadaAdicionadaEditadaEExcluida()
         Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
         Using f = Abrir(animal, cliente)
-            Disparar(f.DataDaUltimaVacina1TextBox, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
-            Assert.Equal(Today.ToShortDateString, f.DataDaUltimaVacina1TextBox.Text)
-            f.UltimaVacina1ComboBox.Text = "V8"
-            Modais.Executar(Sub() f.btnSalvar.PerformClick())
-            Assert.Equal("V8", Banco.Valor("SELECT VacinaAplicada FROM vacinasaplicadas WHERE Codigo_Animal = @p0 AND Data = @p1", animal, Today.ToString("yyyyMMdd")))
-            Assert.Equal(Today.ToShortDateString, f.DataGridViewRelatVac.Rows(0).Cells(0).Value)
             f.TabControlanimais.SelectedTab = f.TabPageVacinas
+            Modais.Executar(Sub() f.ButtonVacAdicionar.PerformClick(),
+                Sub(v)
+                    Assert.Equal("V10", CType(v, FormCadastroVacAplic).VacinaComboBox.Text)
+                    CType(v, FormCadastroVacAplic).DataTextBox.Text = "09/01/2024"
+                    CType(v, FormCadastroVacAplic).btnFechar.PerformClick()
+                End Sub)
+            f.DataGridViewRelatVac.CurrentCell = f.DataGridViewRelatVac.Rows(0).Cells(0)
+            Modais.Executar(Sub() f.ButtonVacAplicEditar.PerformClick(),
+                Sub(v)
+                    CType(v, FormCadastroVacAplic).VacinaComboBox.Text = "V8"
+                    CType(v, FormCadastroVacAplic).btnFechar.PerformClick()
+                End Sub)
+            Assert.Equal("20240109 V8", Banco.Valor("SELECT CONCAT(Data, ' ', VacinaAplicada) FROM vacinasaplicadas WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
             f.DataGridViewRelatVac.CurrentCell = f.DataGridViewRelatVac.Rows(0).Cells(0)
             Dim msgs = Modais.Executar(Sub() f.ButtonVacExcluir.PerformClick(), Modais.Responder(DialogResult.Yes))
-            Assert.Equal({"Vacinas - Exclusão registro: Excluir V8 de " & Today.ToShortDateString & "?"}, msgs)
-            Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
+            Assert.Equal({"Vacinas - Exclusão registro: Excluir V8 de 09/01/2024?"}, msgs)
+            Assert.Equal(0, f.DataGridViewRelatVac.Rows.Cast(Of DataGridViewRow).Count(Function(l) Not l.IsNewRow))
         End Using
+        Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
     End Sub
 
     <Fact>
-    Public Sub JaGravadaAplicVac_UmaVacinaDeHojeBastaAoSalvarMasODuploCliqueGravaCadaUma()
+    Public Sub JaGravadaAplicVac_AoSalvarSoAPrimeiraVacinaDeHojeMasODuploCliqueGravaCadaUma()
         Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
-        Banco.Executar("INSERT INTO vacinasaplicadas (id_assinante, Codigo_Animal, Data, VacinaAplicada) VALUES (1, @p0, @p1, 'V10')", animal, Today.ToString("yyyyMMdd"))
         Using f = Abrir(animal, cliente)
-            f.DataDaUltimaVacina2TextBox.Text = Today.ToShortDateString
+            Disparar(f.DataDaUltimaVacina1TextBox, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+            f.UltimaVacina1ComboBox.Text = "V8"
+            Modais.Executar(Sub() f.btnSalvar.PerformClick())
+            Assert.Equal({Today.ToShortDateString, "V8"}, {f.DataGridViewRelatVac.Rows(0).Cells(0).Value, f.DataGridViewRelatVac.Rows(0).Cells(1).Value})
+            Disparar(f.DataDaUltimaVacina2TextBox, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
             f.UltimaVacina2ComboBox.Text = "Giárdia"
             Modais.Executar(Sub() f.btnSalvar.PerformClick())
             Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
             Disparar(f.DataGridViewRelatVac, "OnDoubleClick", EventArgs.Empty)
             Disparar(f.DataGridViewRelatVac, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal(2, f.DataGridViewRelatVac.Rows.Cast(Of DataGridViewRow).Count(Function(l) Not l.IsNewRow))
-            Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0 AND VacinaAplicada = 'Giárdia'", animal))
         End Using
+        Assert.Equal("V8,Giárdia", Banco.Valor("SELECT GROUP_CONCAT(VacinaAplicada ORDER BY Codigo_VacinaAplicada) FROM vacinasaplicadas WHERE Codigo_Animal = @p0 AND Data = @p1", animal, Today.ToString("yyyyMMdd")))
     End Sub
 
     <Fact>
@@ -278,31 +312,6 @@ Public Class TestesAnimais
             Dim texto = File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", nome & ".rtf"))
             Assert.False(Regex.IsMatch(texto, "Vdados\d|X[A-Z_]{4,}|[~¨]"), nome & ": " & texto)
         Next
-    End Sub
-
-    <Fact>
-    Public Sub A4_VacinaAplicadaAdicionadaEEditada()
-        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
-        Using f = Abrir(animal, cliente)
-            f.TabControlanimais.SelectedTab = f.TabPageVacinas
-            Modais.Executar(Sub() f.ButtonVacAdicionar.PerformClick(),
-                Sub(v)
-                    Dim va = CType(v, FormCadastroVacAplic)
-                    Assert.Equal("V10", va.VacinaComboBox.Text)
-                    va.DataTextBox.Text = "09/01/2024"
-                    va.btnFechar.PerformClick()
-                End Sub)
-            Dim linha = f.DataGridViewRelatVac.Rows.Cast(Of DataGridViewRow).First(Function(l) Not l.IsNewRow)
-            Assert.Equal({"09/01/2024", "V10"}, {linha.Cells(0).Value, linha.Cells(1).Value})
-            f.DataGridViewRelatVac.CurrentCell = linha.Cells(0)
-            Modais.Executar(Sub() f.ButtonVacAplicEditar.PerformClick(),
-                Sub(v)
-                    CType(v, FormCadastroVacAplic).VacinaComboBox.Text = "V8"
-                    CType(v, FormCadastroVacAplic).btnFechar.PerformClick()
-                End Sub)
-            Assert.Equal("V8", f.DataGridViewRelatVac.Rows(0).Cells(1).Value)
-        End Using
-        Assert.Equal("20240109 V8", Banco.Valor("SELECT CONCAT(Data, ' ', VacinaAplicada) FROM vacinasaplicadas WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
     End Sub
 
     <Fact>
