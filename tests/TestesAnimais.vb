@@ -3,8 +3,9 @@ Imports System.Text.RegularExpressions
 
 Public Class TestesAnimais
 
-    ' Where the program writes Arquivos\... (the folder an installation ships).
-    Private ReadOnly Pasta As String = Velneza.My.MyProject.Application.Info.DirectoryPath
+    ' Where the program writes Arquivos\... (its own folder; My.Application.Info is left alone: its
+    ' assembly is fixed by the first caller).
+    Private ReadOnly Pasta As String = Path.GetDirectoryName(GetType(FormCadastroAnimais).Assembly.Location)
 
     Private Shared Falhas As Boolean
 
@@ -351,14 +352,14 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub Impressos_OsModelosSemPerguntasFicamSemMarcas()
+    Public Sub Impressos_CadaModeloSemPerguntasTemTodasAsMarcasPreenchidas()
         Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "Impressos"))
         Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "svt"))
         File.WriteAllText(Path.Combine(Pasta, "Arquivos", "svt", "Lab_Part.svt"), "Lab Teste" & vbNewLine & "P-01")
         Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
-        Dim nomes = Banco.Valor("SELECT GROUP_CONCAT(nome SEPARATOR '|') FROM impressos WHERE id_assinante = 1 AND nome NOT IN ('Nota Promissória', 'Cobrança com Nota')").ToString.Split("|"c)
-        Assert.Equal(14, nomes.Length)
-        For Each nome In nomes
+        For Each nome In {"Cabeçalho", "Recibo", "Atestado de Saúde", "Aviso de Vencimento de Vacinas", "Atestado Vacinação Antirrábica",
+                "Carteira de Vacina Descartável", "Aviso de Honorários", "Carta de Cobrança", "Cobrança sem Nota", "Termo de Responsabilidade",
+                "Eutanásia", "Endereçamento", "Remetente", "Ficha"}
             Modais.Executar(Sub() Call New ClasseVisualizarImpPadrao(animal, nome).VisualizarImpresso())
             Dim texto = File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", nome & ".rtf"))
             Assert.False(Regex.IsMatch(texto, "Vdados\d|X[A-Z_]{4,}|[~¨]"), nome & ": " & texto)
@@ -395,13 +396,13 @@ Public Class TestesAnimais
                 Sub(v)
                     Dim lc = CType(v, FormCadastroLivroCaixa)
                     Assert.Equal("Ana Lima", lc.ClienteTextBox.Text)
-                    lc.ReferenteTextBox.Text = "Vacina"
+                    lc.ReferenteTextBox.Text = "Exame de sangue"
                     lc.EntradaTextBox.Text = "80,00"
                     lc.btnFechar.PerformClick()
                 End Sub)
             Assert.Equal(2, f.DataGridViewRelatFinanc.Rows.Cast(Of DataGridViewRow).Count(Function(l) Not l.IsNewRow))
         End Using
-        Assert.Equal("Ana Lima 80,00", Banco.Valor("SELECT CONCAT(Cliente, ' ', Entrada) FROM livrocaixa WHERE Codigo_Proprietario = @p0 AND Referente = 'Vacina'", cliente))
+        Assert.Equal("Ana Lima 80,00", Banco.Valor("SELECT CONCAT(Cliente, ' ', Entrada) FROM livrocaixa WHERE Codigo_Proprietario = @p0 AND Referente = 'Exame de sangue'", cliente))
     End Sub
 
     <Fact>
