@@ -1746,6 +1746,7 @@ Partial Class FormCadastroAnimais
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.TextBoxNomeCompleto)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
         Me.Name = "FormCadastroAnimais"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Cadastro - Animais"

@@ -49,10 +49,11 @@ Public Class TestesAnimais
         c.GetType.GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType}, Nothing).Invoke(c, {e})
     End Sub
 
+    ''' <summary>Types a character as the system delivers it (to the form first, as it has KeyPreview, then to the control); returns what is left of it.</summary>
     Private Shared Function Tecla(c As Control, k As Char) As Char
-        Dim e As New KeyPressEventArgs(k)
-        Disparar(c, "OnKeyPress", e)
-        Return e.KeyChar
+        Dim m As Object() = {Message.Create(c.Handle, &H102, New IntPtr(AscW(k)), IntPtr.Zero)}
+        GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, m)
+        Return ChrW(CType(m(0), Message).WParam.ToInt32)
     End Function
 
     ''' <summary>The holiday cache file that EFeriado reads (as the web service writes it): "date;type" each.</summary>
@@ -121,6 +122,7 @@ Public Class TestesAnimais
             Assert.Equal(ChrW(0), Tecla(f.PesoTextBox, "a"c))
             Assert.Equal(ChrW(0), Tecla(f.txtIdade, "x"c))
             Assert.Equal(ChrW(0), Tecla(f.RelatorioClinicoTextBox, "'"c))
+            Assert.Equal({ChrW(0), "b"c}, {Tecla(f.NomeAnimalTextBox, """"c), Tecla(f.NomeAnimalTextBox, "b"c)})
         End Using
     End Sub
 
