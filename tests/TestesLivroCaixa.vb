@@ -84,6 +84,7 @@ Public Class TestesLivroCaixa
 
     <Fact>
     Public Sub L3_AdicionaComClienteEscolhidoEEditaPelaListagem()
+        Banco.Executar("DELETE FROM livrocaixa WHERE id_assinante = 1") ' abaixo do limite da demonstração
         Dim cliente = Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto, Cidade) VALUES (1, 'CARLOS SOUZA', 'JUNDIAÍ'), (1, 'DORA MELO', 'ITU')")
         Using f As New FormListagemLivroCaixa
             f.Show()
@@ -101,13 +102,13 @@ Public Class TestesLivroCaixa
             Assert.Equal("CARLOS SOUZA", c.ClienteTextBox.Text)
             c.DataTextBox.Text = "15/06/2004"
             c.EntradaTextBox.Text = "80,00"
-            c.ReferenteTextBox.Text = "VACINA"
+            c.ReferenteTextBox.Text = "VACINA L3"
             Dim msgs = Modais.Executar(Sub() Botao(c, "btnAdicionar").PerformClick())
             Assert.Matches("Cadastro n° \d+ de 20 registros permitidos", msgs.Single)
             Assert.Equal("", c.ClienteTextBox.Text)
             Botao(c, "btnCancelar").PerformClick()
             Assert.Equal(cliente.ToString & "|20040615|CARLOS SOUZA|80,00",
-                         Banco.Valor("SELECT CONCAT_WS('|', Codigo_Proprietario, Data, Cliente, Entrada) FROM livrocaixa WHERE Referente = 'VACINA'"))
+                         Banco.Valor("SELECT CONCAT_WS('|', Codigo_Proprietario, Data, Cliente, Entrada) FROM livrocaixa WHERE Referente = 'VACINA L3'"))
 
             f.ToolStripTextBoxData1.Text = "01/06/2004"
             f.ToolStripTextBoxData2.Text = "30/06/2004"

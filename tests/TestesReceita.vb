@@ -60,7 +60,6 @@ Public Class TestesReceita
         Dim id = Animal("10")
         Medicamento("Amoxiquenta Rx", "amoxicilina", "", "10", "MG/KG", "50", "MG", "Oral", "comprimido", "12", "horas", "por 7 dias")
         Medicamento("Meloxirx Gotas", "meloxicam", "", "5", "MG/KG", "25", "MG", "Oral", "ml", "24", "horas", "por 5 dias")
-        Banco.Executar("INSERT INTO impressos (id_assinante, nome, rtf) SELECT 1, 'Cabeçalho', '{~rtf1 Clinica de teste~par }' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM impressos WHERE nome = 'Cabeçalho')")
         Dim f As New FormRecRapida(id)
         f.Show()
         Assert.Equal("10", f.PesoTextBox.Text)

@@ -108,7 +108,6 @@ Public Class TestesSistema
     <Fact>
     Public Sub Y3_ImpressoCadastradoEditadoEUsadoNoDocumento()
         Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "Impressos"))
-        Banco.Executar("INSERT INTO impressos (id_assinante, nome, rtf) SELECT 1, 'Cabeçalho', '{~rtf1 Clínica~par}' FROM DUAL WHERE NOT EXISTS (SELECT * FROM impressos WHERE nome = 'Cabeçalho')")
         Dim cliente = Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto) VALUES (1, 'Carla Reis')")
         Dim animal = Banco.Executar("INSERT INTO animais (id_assinante, Codigo_Proprietario, NomeAnimal) VALUES (1, @p0, 'Totó')", cliente)
         Dim imprimir = Sub() Call New ClasseVisualizarImpPadrao(animal.ToString, "Declaração").VisualizarImpresso()
@@ -130,6 +129,7 @@ Public Class TestesSistema
             Dim documento = File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Declaração.rtf"))
             Assert.Contains(salvo.Replace("XNOMEANIMAL", "Tot\'f3").Replace("XNOMECOMPLETO", "Carla Reis"), documento)
         End Using
+        Banco.Executar("DELETE FROM impressos WHERE nome = 'Declaração'")
     End Sub
 
 End Class
