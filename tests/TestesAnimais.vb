@@ -33,6 +33,10 @@ Public Class TestesAnimais
         Modais.Executar(Sub() f.TabControlanimais.SelectedTab = f.TabPageAnexos)
     End Sub
 
+    Private Shared Function Todos(c As Control) As List(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Todos(x))).ToList
+    End Function
+
     Private Function Abrir(animal As String, cliente As String) As FormCadastroAnimais
         Dim f As New FormCadastroAnimais(animal, cliente)
         f.Show()
@@ -83,7 +87,7 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A1_NovoAnimalDoClienteComSalvarEAdicionar()
+    Public Sub NovoAnimal_LimiteDaDemonstracaoAvisaESalvarEAdicionarLimpaOsCampos()
         Dim cliente = NovoCliente()
         Using f = Abrir("0", cliente)
             Assert.Equal("", f.UltimaVacina1ComboBox.Text)
@@ -116,6 +120,29 @@ Public Class TestesAnimais
             Assert.Equal(ChrW(0), Tecla(f.PesoTextBox, "a"c))
             Assert.Equal(ChrW(0), Tecla(f.txtIdade, "x"c))
             Assert.Equal(ChrW(0), Tecla(f.RelatorioClinicoTextBox, "'"c))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CalcularIdade_EmAnosMesesEDiasERecusaDataInvalida()
+        Dim cliente = NovoCliente()
+        Using f = Abrir("0", cliente)
+            Dim nasc = Today.AddDays(-730)
+            f.NascDiaTextBox.Text = nasc.Day
+            f.NascMesTextBox.Text = nasc.Month
+            f.NascAnoTextBox.Text = nasc.Year
+            Dim idades As New List(Of String) From {f.txtIdade.Text}
+            For Each unidade In {1, 2}
+                f.cmbAnos.SelectedIndex = unidade
+                idades.Add(f.txtIdade.Text)
+            Next
+            Assert.Equal({"2,0", "24,3", "730"}, idades)
+            f.NascDiaTextBox.Text = "31"
+            f.NascMesTextBox.Text = "2"
+            Dim msgs = Modais.Executar(Sub() f.NascAnoTextBox.Text = "2020")
+            Assert.Single(msgs)
+            Assert.EndsWith("A data de nascimento não é valida", msgs(0))
+            Assert.Equal({"", "", "", ""}, {f.NascDiaTextBox.Text, f.NascMesTextBox.Text, f.NascAnoTextBox.Text, f.txtIdade.Text})
         End Using
     End Sub
 
@@ -163,37 +190,48 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A4_VacinaDeHojeGravadaAoSalvarEExcluida()
+    Public Sub A4_VacinaAplicadaAdicionadaEditadaEExcluida()
         Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
         Using f = Abrir(animal, cliente)
-            Disparar(f.DataDaUltimaVacina1TextBox, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
-            Assert.Equal(Today.ToShortDateString, f.DataDaUltimaVacina1TextBox.Text)
-            f.UltimaVacina1ComboBox.Text = "V8"
-            Modais.Executar(Sub() f.btnSalvar.PerformClick())
-            Assert.Equal("V8", Banco.Valor("SELECT VacinaAplicada FROM vacinasaplicadas WHERE Codigo_Animal = @p0 AND Data = @p1", animal, Today.ToString("yyyyMMdd")))
-            Assert.Equal(Today.ToShortDateString, f.DataGridViewRelatVac.Rows(0).Cells(0).Value)
             f.TabControlanimais.SelectedTab = f.TabPageVacinas
+            Modais.Executar(Sub() f.ButtonVacAdicionar.PerformClick(),
+                Sub(v)
+                    Assert.Equal("V10", CType(v, FormCadastroVacAplic).VacinaComboBox.Text)
+                    CType(v, FormCadastroVacAplic).DataTextBox.Text = "09/01/2024"
+                    CType(v, FormCadastroVacAplic).btnFechar.PerformClick()
+                End Sub)
+            f.DataGridViewRelatVac.CurrentCell = f.DataGridViewRelatVac.Rows(0).Cells(0)
+            Modais.Executar(Sub() f.ButtonVacAplicEditar.PerformClick(),
+                Sub(v)
+                    CType(v, FormCadastroVacAplic).VacinaComboBox.Text = "V8"
+                    CType(v, FormCadastroVacAplic).btnFechar.PerformClick()
+                End Sub)
+            Assert.Equal("20240109 V8", Banco.Valor("SELECT CONCAT(Data, ' ', VacinaAplicada) FROM vacinasaplicadas WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
             f.DataGridViewRelatVac.CurrentCell = f.DataGridViewRelatVac.Rows(0).Cells(0)
             Dim msgs = Modais.Executar(Sub() f.ButtonVacExcluir.PerformClick(), Modais.Responder(DialogResult.Yes))
-            Assert.Equal({"Vacinas - Exclusão registro: Excluir V8 de " & Today.ToShortDateString & "?"}, msgs)
-            Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
+            Assert.Equal({"Vacinas - Exclusão registro: Excluir V8 de 09/01/2024?"}, msgs)
+            Assert.Equal(0, f.DataGridViewRelatVac.Rows.Cast(Of DataGridViewRow).Count(Function(l) Not l.IsNewRow))
         End Using
+        Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
     End Sub
 
     <Fact>
-    Public Sub JaGravadaAplicVac_UmaVacinaDeHojeBastaAoSalvarMasODuploCliqueGravaCadaUma()
+    Public Sub JaGravadaAplicVac_AoSalvarSoAPrimeiraVacinaDeHojeMasODuploCliqueGravaCadaUma()
         Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
-        Banco.Executar("INSERT INTO vacinasaplicadas (id_assinante, Codigo_Animal, Data, VacinaAplicada) VALUES (1, @p0, @p1, 'V10')", animal, Today.ToString("yyyyMMdd"))
         Using f = Abrir(animal, cliente)
-            f.DataDaUltimaVacina2TextBox.Text = Today.ToShortDateString
+            Disparar(f.DataDaUltimaVacina1TextBox, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
+            f.UltimaVacina1ComboBox.Text = "V8"
+            Modais.Executar(Sub() f.btnSalvar.PerformClick())
+            Assert.Equal({Today.ToShortDateString, "V8"}, {f.DataGridViewRelatVac.Rows(0).Cells(0).Value, f.DataGridViewRelatVac.Rows(0).Cells(1).Value})
+            Disparar(f.DataDaUltimaVacina2TextBox, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
             f.UltimaVacina2ComboBox.Text = "Giárdia"
             Modais.Executar(Sub() f.btnSalvar.PerformClick())
             Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0", animal))
             Disparar(f.DataGridViewRelatVac, "OnDoubleClick", EventArgs.Empty)
             Disparar(f.DataGridViewRelatVac, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal(2, f.DataGridViewRelatVac.Rows.Cast(Of DataGridViewRow).Count(Function(l) Not l.IsNewRow))
-            Assert.Equal(1L, Banco.Valor("SELECT COUNT(*) FROM vacinasaplicadas WHERE Codigo_Animal = @p0 AND VacinaAplicada = 'Giárdia'", animal))
         End Using
+        Assert.Equal("V8,Giárdia", Banco.Valor("SELECT GROUP_CONCAT(VacinaAplicada ORDER BY Codigo_VacinaAplicada) FROM vacinasaplicadas WHERE Codigo_Animal = @p0 AND Data = @p1", animal, Today.ToString("yyyyMMdd")))
     End Sub
 
     <Fact>
@@ -224,6 +262,53 @@ Public Class TestesAnimais
             Assert.True(c.IsDisposed)
         End Using
         Assert.Equal("20240310 Orquiectomia", Banco.Valor("SELECT CONCAT(DataCastracao, ' ', Obs) FROM castracoes WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
+    End Sub
+
+    <Fact>
+    Public Sub A7_AnexosDoFtpListadosEVistos()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Dim pastaFtp = Path.Combine(Environment.GetEnvironmentVariable("VELNEZA_FTP"), "html", "assinantes", "anexos", "1")
+        File.WriteAllText(Path.Combine(pastaFtp, animal & "_exame.pdf"), "%PDF-1.4")
+        Using f = Abrir(animal, cliente)
+            AbaAnexos(f)
+            File.Delete(Path.Combine(pastaFtp, animal & "_exame.pdf"))
+            Assert.Contains(animal & "_exame.pdf", f.ComboBoxAnexos.Items.Cast(Of String))
+            f.ComboBoxAnexos.Text = animal & "_exame.pdf"
+            f.BtnVisualizarAnexo.PerformClick()
+            Assert.Contains("anexos/1/" & animal & "_exame.pdf", Banco.Abertos(animal & "_exame.pdf"))
+            Dim pdf = Path.Combine(Path.GetTempPath(), "laudo.pdf")
+            File.WriteAllText(pdf, "%PDF-1.4")
+            Modais.Executar(Sub() f.btnInserirAnexo.PerformClick(),
+                Sub(d)
+                    Dim controles = Todos(d)
+                    controles.OfType(Of ComboBox).First(Function(c) c.Text = "*.pdf").Text = pdf
+                    controles.OfType(Of Button).First(Function(b) b.Text.Contains("Open") OrElse b.Text.Contains("Abrir")).PerformClick()
+                End Sub, Modais.Responder(DialogResult.Yes))
+            Assert.True(File.Exists(Path.Combine(pastaFtp, animal & "_laudo.pdf")))
+            Assert.Contains(animal & "_laudo.pdf", f.ComboBoxAnexos.Items.Cast(Of String))
+            File.Delete(Path.Combine(pastaFtp, animal & "_laudo.pdf"))
+            Assert.Equal({"Está rotina necessita ainda de implementação"}, Modais.Executar(Sub() f.btnExcluirAnexo.PerformClick()).Select(Function(m) m.Substring(m.IndexOf(": ") + 2)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A8_AvisoDeVacinasPorEmail()
+        Banco.Executar("UPDATE assinantes SET gmail_email = 'clinica@example.com', gmail_senha = 'velneza' WHERE id_assinante = 1")
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Banco.Executar("UPDATE clientes SET Email = 'ana@example.com' WHERE Codigo_Proprietario = @p0", cliente)
+        Dim caixa = Path.Combine(Environment.GetEnvironmentVariable("VELNEZA_SMTP"), "new")
+        Dim antes = If(Directory.Exists(caixa), Directory.GetFiles(caixa).Length, 0)
+        Using f = Abrir(animal, cliente)
+            f.ProximaVacina1ComboBox.Text = "V10"
+            Dim msgs = Modais.Executar(Sub() f.btnEmailVac.PerformClick(), Modais.Responder(DialogResult.Yes))
+            Assert.Equal("Aviso venc. de vacinas: Enviar e-mail para Ana Lima", msgs(0))
+            Assert.EndsWith("E-mail enviado com sucesso", msgs(1))
+            Assert.EndsWith(". ENVIADO E-MAIL DE AVISO DE VENCIMENTO DE vacinas DE BIDU", f.RelatorioClinicoTextBox.Text)
+        End Using
+        Dim mensagem = File.ReadAllText(Directory.GetFiles(caixa).OrderBy(Function(a) File.GetLastWriteTime(a)).Last)
+        Assert.Equal(antes + 1, Directory.GetFiles(caixa).Length)
+        Assert.Contains("ana@example.com", mensagem)
+        Banco.Executar("UPDATE assinantes SET gmail_email = NULL, gmail_senha = NULL")
     End Sub
 
     <Fact>
@@ -278,31 +363,6 @@ Public Class TestesAnimais
             Dim texto = File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", nome & ".rtf"))
             Assert.False(Regex.IsMatch(texto, "Vdados\d|X[A-Z_]{4,}|[~¨]"), nome & ": " & texto)
         Next
-    End Sub
-
-    <Fact>
-    Public Sub A4_VacinaAplicadaAdicionadaEEditada()
-        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
-        Using f = Abrir(animal, cliente)
-            f.TabControlanimais.SelectedTab = f.TabPageVacinas
-            Modais.Executar(Sub() f.ButtonVacAdicionar.PerformClick(),
-                Sub(v)
-                    Dim va = CType(v, FormCadastroVacAplic)
-                    Assert.Equal("V10", va.VacinaComboBox.Text)
-                    va.DataTextBox.Text = "09/01/2024"
-                    va.btnFechar.PerformClick()
-                End Sub)
-            Dim linha = f.DataGridViewRelatVac.Rows.Cast(Of DataGridViewRow).First(Function(l) Not l.IsNewRow)
-            Assert.Equal({"09/01/2024", "V10"}, {linha.Cells(0).Value, linha.Cells(1).Value})
-            f.DataGridViewRelatVac.CurrentCell = linha.Cells(0)
-            Modais.Executar(Sub() f.ButtonVacAplicEditar.PerformClick(),
-                Sub(v)
-                    CType(v, FormCadastroVacAplic).VacinaComboBox.Text = "V8"
-                    CType(v, FormCadastroVacAplic).btnFechar.PerformClick()
-                End Sub)
-            Assert.Equal("V8", f.DataGridViewRelatVac.Rows(0).Cells(1).Value)
-        End Using
-        Assert.Equal("20240109 V8", Banco.Valor("SELECT CONCAT(Data, ' ', VacinaAplicada) FROM vacinasaplicadas WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
     End Sub
 
     <Fact>
