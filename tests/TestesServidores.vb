@@ -35,4 +35,108 @@ Public Class TestesServidores
         End Using
     End Sub
 
+    ''' <summary>The animal screen of a new animal TOBY of Ana Lima, shown.</summary>
+    Private Function AbrirAnimal(email As String, proxima As String, ByRef animal As String) As FormCadastroAnimais
+        Dim cliente = Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto, Email) VALUES (1, 'Ana Lima', @p0)", email).ToString
+        animal = Banco.Executar("INSERT INTO animais (id_assinante, Codigo_Proprietario, NomeAnimal, UltimaVacina1, DataDaUltimaVacina1, " &
+            "ProximaVacina1, DataDaProximaVacina1) VALUES (1, @p0, 'TOBY', 'V8', '20240110', @p1, '20250110')", cliente, proxima).ToString
+        Dim f As New FormCadastroAnimais(animal, cliente)
+        f.Show()
+        Return f
+    End Function
+
+    ''' <summary>Mono's file dialog: the file typed in its "File name" box, then Open.</summary>
+    Private Shared Function Escolher(arquivo As String) As Action(Of Form)
+        Return Sub(d)
+                   d.Controls.OfType(Of ComboBox).First(Function(c) c.Text = "*.pdf").Text = arquivo
+                   d.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub A7_AnexoPdfInseridoNoFtpListadoEVisto()
+        Dim pdf = Path.Combine(Path.GetTempPath(), "exame.pdf")
+        File.WriteAllText(pdf, "%PDF-1.4 exame")
+        Dim animal As String = ""
+        Using f = AbrirAnimal("", "", animal)
+            Dim pasta = Path.Combine(Environment.GetEnvironmentVariable("VELNEZA_FTP"), "html", "assinantes", "anexos", "1")
+            Dim anexo = Path.Combine(pasta, animal & "_exame.pdf")
+            For Each velho In Directory.GetFiles(pasta, animal & "_*") : File.Delete(velho) : Next
+            Try
+                Modais.Executar(Sub() f.TabControlanimais.SelectedIndex = 6) ' says where it made the local folder, the first time
+                Assert.Empty(f.ComboBoxAnexos.Items)
+                Dim msgs = Modais.Executar(Sub() f.btnInserirAnexo.PerformClick(), Escolher(pdf), Modais.Responder(DialogResult.Yes))
+                Assert.Single(msgs)
+                Assert.StartsWith("Copiar arquivo: Salvar o arquivo " & pdf, msgs(0))
+                Assert.Equal("%PDF-1.4 exame", File.ReadAllText(anexo))
+                Assert.Equal({animal & "_exame.pdf"}, f.ComboBoxAnexos.Items.Cast(Of String))
+                f.BtnVisualizarAnexo.PerformClick()
+                Assert.Contains("http://clinic-files.example/assinantes/anexos/1/" & animal & "_exame.pdf", Banco.Abertos("_exame.pdf"))
+            Finally
+                File.Delete(anexo)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A7_PdfAcimaDe300KbRecusadoEExcluirNaoFeitoNaNuvem()
+        Dim grande = Path.Combine(Path.GetTempPath(), "grande.pdf")
+        File.WriteAllBytes(grande, New Byte(300000) {})
+        Dim animal As String = ""
+        Using f = AbrirAnimal("", "", animal)
+            Modais.Executar(Sub() f.TabControlanimais.SelectedIndex = 6)
+            Dim msgs = Modais.Executar(Sub() f.btnInserirAnexo.PerformClick(), Escolher(grande))
+            Assert.Equal({"Upload de Arquivos PDF menores de 300 Kb: Parâmetros incorretos"}, msgs)
+            msgs = Modais.Executar(Sub() f.btnExcluirAnexo.PerformClick())
+            Assert.Single(msgs)
+            Assert.EndsWith("Está rotina necessita ainda de implementação", msgs(0))
+        End Using
+    End Sub
+
+    Private Shared Function Recebidos() As String()
+        Dim caixa = Path.Combine(Environment.GetEnvironmentVariable("VELNEZA_SMTP"), "new")
+        Return If(Directory.Exists(caixa), Directory.GetFiles(caixa), {})
+    End Function
+
+    <Fact>
+    Public Sub A8_AvisoDeVacinasChegaAoServidorSmtp()
+        Banco.Executar("UPDATE assinantes SET gmail_email = 'clinica@example.com', gmail_senha = 'velneza' WHERE id_assinante = 1")
+        Dim antes = Recebidos()
+        Dim animal As String = ""
+        Using f = AbrirAnimal("ana@example.org", "V10", animal)
+            Dim msgs = Modais.Executar(Sub() f.btnEmailVac.PerformClick(), Modais.Responder(DialogResult.Yes))
+            Assert.Equal(2, msgs.Count)
+            Assert.Equal("Aviso venc. de vacinas: Enviar e-mail para Ana Lima", msgs(0))
+            Assert.EndsWith("E-mail enviado com sucesso", msgs(1))
+            Assert.EndsWith(Today.ToShortDateString & ". ENVIADO E-MAIL DE AVISO DE VENCIMENTO DE vacinas DE TOBY", f.RelatorioClinicoTextBox.Text)
+        End Using
+        Dim mensagem = File.ReadAllText(Recebidos().Except(antes).Single())
+        Assert.Contains("To: ana@example.org", mensagem)
+        Assert.Contains("Subject: AVISO DE VENCIMENTO DE vacinas - TOBY", mensagem)
+        Dim corpo = Text.Encoding.UTF8.GetString(Convert.FromBase64String(mensagem.Substring(mensagem.IndexOf(vbLf & vbLf))))
+        Assert.Contains("<td><strong>TOBY </td>        <td><strong>10/01/2024 </td>        <td><strong>V8 </td>        <td><strong>10/01/2025 </td>        <td><strong>V10 </td>", corpo)
+    End Sub
+
+    <Fact>
+    Public Sub A8_SemEmailDoClienteSemProximaVacinaOuLoginRecusado()
+        Banco.Executar("UPDATE assinantes SET gmail_email = 'clinica@example.com', gmail_senha = 'errada' WHERE id_assinante = 1")
+        Dim animal As String = ""
+        Using f = AbrirAnimal("", "V10", animal)
+            Assert.Equal({"Preencha o campo Email: O campo Email está vazio"}, Modais.Executar(Sub() f.btnEmailVac.PerformClick()))
+        End Using
+        Using f = AbrirAnimal("ana@example.org", "", animal)
+            Dim msgs = Modais.Executar(Sub() f.btnEmailVac.PerformClick())
+            Assert.Single(msgs)
+            Assert.EndsWith("Não há vacinas para avisar vencimento", msgs(0))
+        End Using
+        Dim antes = Recebidos()
+        Using f = AbrirAnimal("ana@example.org", "V10", animal)
+            Dim msgs = Modais.Executar(Sub() f.btnEmailVac.PerformClick(), Modais.Responder(DialogResult.Yes))
+            Assert.Equal(2, msgs.Count)
+            Assert.StartsWith("Erro ao enviar e-mail: Verifique: ", msgs(1))
+            Assert.DoesNotContain("ENVIADO E-MAIL", f.RelatorioClinicoTextBox.Text)
+        End Using
+        Assert.Empty(Recebidos().Except(antes))
+    End Sub
+
 End Class

@@ -98,7 +98,7 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
-         Global.System.Configuration.DefaultSettingValueAttribute("Arquivos\Anexos")>
+         Global.System.Configuration.DefaultSettingValueAttribute("Arquivos/Anexos")>
         Public ReadOnly Property LocalPastaAnexos() As String
             Get
                 Return CType(Me("LocalPastaAnexos"), String)

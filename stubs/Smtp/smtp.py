@@ -15,7 +15,8 @@ tls.set_ciphers("DEFAULT:@SECLEVEL=0")
 tls.load_cert_chain(certificado, chave)
 
 def autenticar(servidor, sessao, envelope, mecanismo, dados):
-    return AuthResult(success=dados.login.decode() == endereco and dados.password.decode() == senha)
+    ok = dados.login.decode() == endereco and dados.password.decode() == senha
+    return AuthResult(success=ok, handled=False)  # refused: 535
 
 Controller(Mailbox(caixa), hostname="127.0.0.1", port=587, tls_context=tls, require_starttls=True,
            auth_required=True, authenticator=autenticar).start()
