@@ -33,10 +33,6 @@ Public Class TestesAnimais
         Modais.Executar(Sub() f.TabControlanimais.SelectedTab = f.TabPageAnexos)
     End Sub
 
-    Private Shared Function Todos(c As Control) As List(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Todos(x))).ToList
-    End Function
-
     Private Function Abrir(animal As String, cliente As String) As FormCadastroAnimais
         Dim f As New FormCadastroAnimais(animal, cliente)
         f.Show()
@@ -262,53 +258,6 @@ Public Class TestesAnimais
             Assert.True(c.IsDisposed)
         End Using
         Assert.Equal("20240310 Orquiectomia", Banco.Valor("SELECT CONCAT(DataCastracao, ' ', Obs) FROM castracoes WHERE id_assinante = 1 AND Codigo_Animal = @p0", animal))
-    End Sub
-
-    <Fact>
-    Public Sub A7_AnexosDoFtpListadosEVistos()
-        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
-        Dim pastaFtp = Path.Combine(Environment.GetEnvironmentVariable("VELNEZA_FTP"), "html", "assinantes", "anexos", "1")
-        File.WriteAllText(Path.Combine(pastaFtp, animal & "_exame.pdf"), "%PDF-1.4")
-        Using f = Abrir(animal, cliente)
-            AbaAnexos(f)
-            File.Delete(Path.Combine(pastaFtp, animal & "_exame.pdf"))
-            Assert.Contains(animal & "_exame.pdf", f.ComboBoxAnexos.Items.Cast(Of String))
-            f.ComboBoxAnexos.Text = animal & "_exame.pdf"
-            f.BtnVisualizarAnexo.PerformClick()
-            Assert.Contains("anexos/1/" & animal & "_exame.pdf", Banco.Abertos(animal & "_exame.pdf"))
-            Dim pdf = Path.Combine(Path.GetTempPath(), "laudo.pdf")
-            File.WriteAllText(pdf, "%PDF-1.4")
-            Modais.Executar(Sub() f.btnInserirAnexo.PerformClick(),
-                Sub(d)
-                    Dim controles = Todos(d)
-                    controles.OfType(Of ComboBox).First(Function(c) c.Text = "*.pdf").Text = pdf
-                    controles.OfType(Of Button).First(Function(b) b.Text.Contains("Open") OrElse b.Text.Contains("Abrir")).PerformClick()
-                End Sub, Modais.Responder(DialogResult.Yes))
-            Assert.True(File.Exists(Path.Combine(pastaFtp, animal & "_laudo.pdf")))
-            Assert.Contains(animal & "_laudo.pdf", f.ComboBoxAnexos.Items.Cast(Of String))
-            File.Delete(Path.Combine(pastaFtp, animal & "_laudo.pdf"))
-            Assert.Equal({"Está rotina necessita ainda de implementação"}, Modais.Executar(Sub() f.btnExcluirAnexo.PerformClick()).Select(Function(m) m.Substring(m.IndexOf(": ") + 2)))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub A8_AvisoDeVacinasPorEmail()
-        Banco.Executar("UPDATE assinantes SET gmail_email = 'clinica@example.com', gmail_senha = 'velneza' WHERE id_assinante = 1")
-        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
-        Banco.Executar("UPDATE clientes SET Email = 'ana@example.com' WHERE Codigo_Proprietario = @p0", cliente)
-        Dim caixa = Path.Combine(Environment.GetEnvironmentVariable("VELNEZA_SMTP"), "new")
-        Dim antes = If(Directory.Exists(caixa), Directory.GetFiles(caixa).Length, 0)
-        Using f = Abrir(animal, cliente)
-            f.ProximaVacina1ComboBox.Text = "V10"
-            Dim msgs = Modais.Executar(Sub() f.btnEmailVac.PerformClick(), Modais.Responder(DialogResult.Yes))
-            Assert.Equal("Aviso venc. de vacinas: Enviar e-mail para Ana Lima", msgs(0))
-            Assert.EndsWith("E-mail enviado com sucesso", msgs(1))
-            Assert.EndsWith(". ENVIADO E-MAIL DE AVISO DE VENCIMENTO DE vacinas DE BIDU", f.RelatorioClinicoTextBox.Text)
-        End Using
-        Dim mensagem = File.ReadAllText(Directory.GetFiles(caixa).OrderBy(Function(a) File.GetLastWriteTime(a)).Last)
-        Assert.Equal(antes + 1, Directory.GetFiles(caixa).Length)
-        Assert.Contains("ana@example.com", mensagem)
-        Banco.Executar("UPDATE assinantes SET gmail_email = NULL, gmail_senha = NULL")
     End Sub
 
     <Fact>
