@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Public Class TestesAnimais
 
     ' Where the program writes Arquivos\... (the folder an installation ships).
-    Private ReadOnly Pasta As String = Velneza.My.MyProject.Application.Info.DirectoryPath
+    Private ReadOnly Pasta As String = Path.GetDirectoryName(GetType(FormCadastroAnimais).Assembly.Location)
 
     Private Shared Falhas As Boolean
 
