@@ -99,11 +99,11 @@ Partial Public Class ClasseRotinas
         Try
             ' Opens the file with its associated program. Every failure shows the already-open
             ' message with the error text. Mono's shell execute never reaches the desktop's opener,
-            ' so there the file goes to xdg-open itself.
+            ' so there the file goes to xdg-open itself, with the path's backslashes as slashes.
             If Type.GetType("Mono.Runtime") Is Nothing Then
                 Process.Start(Arquivo)
             Else
-                Process.Start("xdg-open", """" & Arquivo & """")
+                Process.Start("xdg-open", """" & Arquivo.Replace("\", "/") & """")
             End If
         Catch ex As Exception
             MsgBox("Arquivo já aberto" & vbCrLf & Err.Description)

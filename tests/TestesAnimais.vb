@@ -296,7 +296,7 @@ Public Class TestesAnimais
         Assert.StartsWith("{\rtf1", recibo)
         Assert.Contains("MASCULINO", File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Atestado de Saúde.rtf")))
         Assert.Contains("BIDU                 08/01/2024 V10                  08/01/2025 V10", File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Aviso de Vencimento de Vacinas.rtf")))
-        Assert.Contains("Impressos\Recibo.rtf", Banco.Abertos("Recibo.rtf"))
+        Assert.Contains("Arquivos/Impressos/Recibo.rtf", Banco.Abertos("Recibo.rtf"))
     End Sub
 
     <Fact>

@@ -76,7 +76,7 @@ Public Class TestesReceita
             Dim arquivo = Path.Combine(Path.GetDirectoryName(GetType(FormImprimeReceita).Assembly.Location), "Arquivos", "Impressos", "Receita.rtf")
             File.Delete(arquivo)
             Assert.Empty(Modais.Executar(Sub() imp.btnImprimir.PerformClick()))
-            Assert.Contains("Impressos\Receita.rtf", Banco.Abertos("Receita.rtf"))
+            Assert.Contains("Arquivos/Impressos/Receita.rtf", Banco.Abertos("Receita.rtf"))
             Dim cabecalho = New ClasseRotinas().RetornaTextoCabecalho.Trim
             Dim rtf = File.ReadAllText(arquivo)
             Assert.StartsWith(cabecalho.Substring(0, cabecalho.Length - 1) & "Uso Oral\par ", rtf)
