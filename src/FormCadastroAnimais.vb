@@ -229,9 +229,9 @@ Partial Public Class FormCadastroAnimais
     Private Function SalvarAlteracoes(aviso As Boolean) As Boolean
         'aviso quando verdadeiro mostra avisos de sucesso no salvamento
         Dim salvou As Boolean = False
-        Dim Acao As String = "ADICIONAR"
-        If Val(id_Animal) > 0 Then Acao = "EDITAR"
-        If Acao = "ADICIONAR" AndAlso Not r.PodeCadastrar("animais") Then Return False
+        Dim Operacao As String = "ADICIONAR"
+        If Val(id_Animal) > 0 Then Operacao = "EDITAR"
+        If Operacao = "ADICIONAR" AndAlso Not r.PodeCadastrar("animais") Then Return False
 
         Dim Campos() As String = {"NomeCompleto", "NomeAnimal", "Sexo", "NascDia", "NascMes", "NascAno", "Especie", "Raca",
             "Codigo_Raca", "Peso", "Pelagem", "Identificacao", "DataAlteracao", "RelatorioClinico", "UltimaVacina1",
@@ -248,7 +248,7 @@ Partial Public Class FormCadastroAnimais
 
         Dim BD As New ClasseBancoDados("")
         BD.Abrir()
-        If Acao = "EDITAR" Then
+        If Operacao = "EDITAR" Then
             BD.ComandoSQL = "UPDATE animais SET " & String.Join(", ", Campos.Select(Function(c) c & " = @" & c)) &
                             " WHERE id_assinante = @id_assinante AND Codigo_Animal = @Codigo_Animal"
         Else
@@ -264,8 +264,8 @@ Partial Public Class FormCadastroAnimais
         Next
         If BD.ExecutaSQL() Then
             'Pegar codigo gerado para o animal adicionado
-            If Acao = "ADICIONAR" Then id_Animal = BD.UltimoId()
-            If aviso Then MsgBox(IIf(Acao = "ADICIONAR", "Registro adicionado com sucesso", "Registro editado com sucesso"), , "Animais - Cadastro")
+            If Operacao = "ADICIONAR" Then id_Animal = BD.UltimoId()
+            If aviso Then MsgBox(IIf(Operacao = "ADICIONAR", "Registro adicionado com sucesso", "Registro editado com sucesso"), , "Animais - Cadastro")
             salvou = True
         Else
             MsgBox("Falha ao executar comando.")

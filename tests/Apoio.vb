@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports MySql.Data.MySqlClient
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Text.RegularExpressions
-
 Public Class TestesAnimais
 
     ' Where the program writes Arquivos\... (its own folder; My.Application.Info is left alone: its

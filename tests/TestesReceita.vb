@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class TestesReceita
 
     Public Sub New()

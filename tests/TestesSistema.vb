@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports System.Xml.Linq
-
 Public Class TestesSistema
 
     Private ReadOnly Pasta As String = Path.GetDirectoryName(GetType(FormSistema).Assembly.Location)

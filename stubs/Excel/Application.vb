@@ -1,9 +1,6 @@
 ' Stand-in for Microsoft Excel's automation object (Microsoft.Office.Interop.Excel.Application),
 ' a host program that cannot run here. It keeps the cells it is given and, when made visible,
 ' writes them as a CSV file (Pasta1.csv in the temporary folder) where a reader can see them.
-Imports System.Collections.Generic
-Imports System.IO
-Imports System.Text
 
 Namespace Microsoft.Office.Interop.Excel
 

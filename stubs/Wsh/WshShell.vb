@@ -1,6 +1,5 @@
 ' Stand-in for the Windows Script Host shell (IWshRuntimeLibrary.WshShell and IWshShortcut),
 ' which only Windows has. A shortcut's Save writes its fields to the shortcut's path as text.
-Imports System.IO
 
 Namespace IWshRuntimeLibrary
 

@@ -1,7 +1,6 @@
 ' Stand-in for the desktop's file and URL opener (xdg-open), which this machine lacks. Mono's
 ' Process.Start hands a file or URL to xdg-open; this one appends what it was asked to open, one
 ' line each, to the file named by XDG_OPEN_LOG (xdg-open.log in the temporary folder by default).
-Imports System.IO
 
 Module Program
     Function Main(args As String()) As Integer
