@@ -14,7 +14,15 @@ Public Class FormPrincipal
     Private Sub btnAnimal_Click(sender As Object, e As EventArgs) Handles btnAnimal.Click
         If ComboBoxAnimais.SelectedValue Is Nothing Then Exit Sub
         Dim id_Animal As String = ComboBoxAnimais.SelectedValue.ToString
-        AbrirAnimal(id_Animal, r.RetornaConteudoCampo("SELECT Codigo_Proprietario FROM animais WHERE id_assinante = " & VG.Id_do_Assinante & " AND Codigo_Animal = " & id_Animal))
+        Dim bd As New ClasseBancoDados
+        bd.Abrir()
+        bd.ComandoSQL = "SELECT Codigo_Proprietario FROM animais WHERE id_assinante = @id_assinante AND Codigo_Animal = @Codigo_Animal"
+        bd.CriaComandoSQL()
+        bd.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
+        bd.AdicionaParametros("@Codigo_Animal", id_Animal)
+        Dim id_Cliente As String = bd.Comandos.ExecuteScalar().ToString
+        bd.Fechar()
+        AbrirAnimal(id_Animal, id_Cliente)
     End Sub
 
     Private Sub btnNovoAnimal_Click(sender As Object, e As EventArgs) Handles btnNovoAnimal.Click
