@@ -29,29 +29,29 @@ Public Module Banco
         End Using
         VG.strConexaoCloud = servidor & ";database=" & nome
         Environment.SetEnvironmentVariable("XDG_OPEN_LOG", Path.Combine(Path.GetTempPath(), nome & "_xdg-open.log"))
+        File.Delete(Environment.GetEnvironmentVariable("XDG_OPEN_LOG"))
         Preparado = True
     End Sub
 
     Public Function Executar(sql As String, ParamArray valores() As Object) As Long
-        Using c As New MySqlConnection(VG.strConexaoCloud)
-            c.Open()
-            Dim cmd As New MySqlCommand(sql, c)
-            For i As Integer = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            cmd.ExecuteNonQuery()
-            Return cmd.LastInsertedId
-        End Using
+        Return Rodar(sql, valores, Function(cmd)
+                                       cmd.ExecuteNonQuery()
+                                       Return cmd.LastInsertedId
+                                   End Function)
     End Function
 
     Public Function Valor(sql As String, ParamArray valores() As Object) As Object
+        Return Rodar(sql, valores, Function(cmd) cmd.ExecuteScalar())
+    End Function
+
+    Private Function Rodar(Of T)(sql As String, valores() As Object, acao As Func(Of MySqlCommand, T)) As T
         Using c As New MySqlConnection(VG.strConexaoCloud)
             c.Open()
             Dim cmd As New MySqlCommand(sql, c)
             For i As Integer = 0 To valores.Length - 1
                 cmd.Parameters.AddWithValue("@p" & i, valores(i))
             Next
-            Return cmd.ExecuteScalar()
+            Return acao(cmd)
         End Using
     End Function
 
