@@ -79,7 +79,7 @@ elif [ ! -f "$VELNEZA_FTP/html/Velneza.exe" ]; then
     echo "Velneza.exe publicado no servidor FTP" > "$VELNEZA_FTP/html/Velneza.exe"
 fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null; then
-    (setsid /usr/bin/python3 "$RAIZ/stubs/Ftp/ftp.py" "$VELNEZA_FTP" >/tmp/velneza-ftp.log 2>&1 &)
+    (cd / && setsid /usr/bin/python3 "$RAIZ/stubs/Ftp/ftp.py" "$VELNEZA_FTP" >/tmp/velneza-ftp.log 2>&1 &)
 fi
 grep -q " smtp.example.com$" /etc/hosts || echo "127.0.0.1 smtp.example.com" >> /etc/hosts
 CERT=/usr/local/share/ca-certificates/velneza-smtp.crt CHAVE=/etc/ssl/private/velneza-smtp.key
@@ -89,7 +89,7 @@ if [ ! -f "$CERT" ]; then
     update-ca-certificates >/dev/null 2>&1
 fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/587) 2>/dev/null; then
-    (setsid /usr/bin/python3 "$RAIZ/stubs/Smtp/smtp.py" "$VELNEZA_SMTP" "$CERT" "$CHAVE" \
+    (cd / && setsid /usr/bin/python3 "$RAIZ/stubs/Smtp/smtp.py" "$VELNEZA_SMTP" "$CERT" "$CHAVE" \
         clinica@example.com velneza >/tmp/velneza-smtp.log 2>&1 &)
 fi
 for i in $(seq 1 50); do
