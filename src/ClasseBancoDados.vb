@@ -589,6 +589,24 @@ Public Class ClasseBancoDados
         End Try
     End Function
 
+    ''' <summary>
+    ''' RetornaTable with the values as parameters: @id_assinante is the current subscriber, and
+    ''' NomesEValores holds further pairs of name and value.
+    ''' </summary>
+    Public Function RetornaTableDoAssinante(sql As String, ParamArray NomesEValores() As String) As DataTable
+        Dim MeuDataTable As New DataTable
+        strComandoSQL = sql
+        CriaComandoSQL()
+        AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
+        For i As Integer = 0 To NomesEValores.Length - 2 Step 2
+            AdicionaParametros(NomesEValores(i), NomesEValores(i + 1))
+        Next
+        CriaDataAdapter()
+        DataAdapterComando()
+        PreencherDataSet(MeuDataTable)
+        Return MeuDataTable
+    End Function
+
     Public Function TotalDeRegistros(Tabela As String) As Integer
 
         Dim ret As Integer = 0

@@ -284,16 +284,7 @@ Partial Public Class FormCadastroAnimais
 
     Private Function RetornaTabela(SQL As String, Codigo As String) As DataTable
         'tabela do assinante filtrada pelo código (@Codigo) do animal ou do cliente
-        Dim Bd As New ClasseBancoDados("")
-        Dim Tabela As New DataTable
-        Bd.CriaDataAdapter()
-        Bd.ComandoSQL = SQL
-        Bd.CriaComandoSQL()
-        Bd.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        Bd.AdicionaParametros("@Codigo", Codigo)
-        Bd.DataAdapterComando()
-        Bd.PreencherDataSet(Tabela)
-        Return Tabela
+        Return New ClasseBancoDados("").RetornaTableDoAssinante(SQL, "@Codigo", Codigo)
     End Function
 
     Private Sub CarregaTabelaVacAplic()

@@ -18,29 +18,15 @@ Public Class FormCadastroVacAplic
 
     Private Sub FormCadastroVacAplic_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         VacinaComboBox.DisplayMember = "Vacina"
-        VacinaComboBox.DataSource = Tabela("SELECT Vacina FROM vacinas WHERE id_assinante = @id_assinante ORDER BY Vacina")
+        VacinaComboBox.DataSource = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT Vacina FROM vacinas WHERE id_assinante = @id_assinante ORDER BY Vacina")
         VacinaComboBox.SelectedIndex = -1
         DataTextBox.Text = Today.ToShortDateString
         VacinaComboBox.Text = Vacina
         If Operacao = "EDITAR" Then PreencherCampos()
     End Sub
 
-    Private Function Tabela(sql As String) As DataTable
-        'Consulta com os valores como parâmetros
-        Dim resultado As New DataTable
-        Dim BD As New ClasseBancoDados("")
-        BD.ComandoSQL = sql
-        BD.CriaComandoSQL()
-        BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        BD.AdicionaParametros("@id", id)
-        BD.CriaDataAdapter()
-        BD.DataAdapterComando()
-        BD.PreencherDataSet(resultado)
-        Return resultado
-    End Function
-
     Private Sub PreencherCampos()
-        Dim registro As DataTable = Tabela("SELECT Data, VacinaAplicada, Codigo_Animal FROM vacinasaplicadas WHERE id_assinante = @id_assinante AND Codigo_VacinaAplicada = @id")
+        Dim registro As DataTable = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT Data, VacinaAplicada, Codigo_Animal FROM vacinasaplicadas WHERE id_assinante = @id_assinante AND Codigo_VacinaAplicada = @id", "@id", id)
         If registro.Rows.Count > 0 Then
             DataTextBox.Text = r.DesinverteData(registro.Rows(0)(0).ToString)
             VacinaComboBox.Text = registro.Rows(0)(1).ToString

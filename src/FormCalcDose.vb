@@ -2,24 +2,10 @@ Public Class FormCalcDose
 
     Dim r As New ClasseRotinas
 
-    Private Function Tabela(sql As String, id As String) As DataTable
-        'Consulta com os valores como parâmetros
-        Dim resultado As New DataTable
-        Dim BD As New ClasseBancoDados("")
-        BD.ComandoSQL = sql
-        BD.CriaComandoSQL()
-        BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        BD.AdicionaParametros("@id", id)
-        BD.CriaDataAdapter()
-        BD.DataAdapterComando()
-        BD.PreencherDataSet(resultado)
-        Return resultado
-    End Function
-
     Private Sub FormCalcDose_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         MedicamentoComboBox.DisplayMember = "NOME"
         MedicamentoComboBox.ValueMember = "Codigo_Medicamento"
-        MedicamentoComboBox.DataSource = Tabela("SELECT NOME, Codigo_Medicamento FROM medicamentos WHERE id_assinante = @id_assinante ORDER BY NOME", "0")
+        MedicamentoComboBox.DataSource = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT NOME, Codigo_Medicamento FROM medicamentos WHERE id_assinante = @id_assinante ORDER BY NOME")
     End Sub
 
     Private Sub btnCalcular_Click(sender As Object, e As EventArgs) Handles btnCalcular.Click
@@ -48,7 +34,7 @@ Public Class FormCalcDose
         Dim Doseapres As String = ""
         ' With Resume Next, a field that fails to convert leaves its default in place.
         On Error Resume Next
-        Dim medicamento As DataRow = Tabela("SELECT DOSEEM, UNIDADE_EM, DOSEVALOR, UNIDADE_CONTEM, DOSEAPRES FROM medicamentos WHERE id_assinante = @id_assinante AND Codigo_Medicamento = @id", Registro).Rows(0)
+        Dim medicamento As DataRow = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT DOSEEM, UNIDADE_EM, DOSEVALOR, UNIDADE_CONTEM, DOSEAPRES FROM medicamentos WHERE id_assinante = @id_assinante AND Codigo_Medicamento = @id", "@id", Registro).Rows(0)
         DoseEm = medicamento("DOSEEM").ToString.Trim
         UnidadeEm = medicamento("UNIDADE_EM").ToString.Trim
         DoseValor = medicamento("DOSEVALOR")

@@ -1,14 +1,7 @@
 Public Class FormListagemEstudos
 
     Private Sub FormListagemEstudos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim tabela As New DataTable
-        Dim banco = New ClasseBancoDados("")
-        banco.ComandoSQL = "SELECT Especialidade, Titulo, Estudo FROM estudos WHERE id_assinante = @id_assinante ORDER BY Especialidade, Titulo"
-        banco.CriaComandoSQL()
-        banco.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        banco.CriaDataAdapter()
-        banco.DataAdapterComando()
-        banco.PreencherDataSet(tabela)
+        Dim tabela As DataTable = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT Especialidade, Titulo, Estudo FROM estudos WHERE id_assinante = @id_assinante ORDER BY Especialidade, Titulo")
 
         With estudosDataGridView
             .DataSource = tabela

@@ -1,14 +1,7 @@
 Public Class FormListagemHonorarios
 
     Private Sub FormListagemHonorarios_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim tabela As New DataTable
-        Dim banco = New ClasseBancoDados("")
-        banco.ComandoSQL = "SELECT Categoria, Procedimento, Valor FROM honorarios WHERE id_assinante = @id_assinante ORDER BY Categoria, Procedimento"
-        banco.CriaComandoSQL()
-        banco.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        banco.CriaDataAdapter()
-        banco.DataAdapterComando()
-        banco.PreencherDataSet(tabela)
+        Dim tabela As DataTable = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT Categoria, Procedimento, Valor FROM honorarios WHERE id_assinante = @id_assinante ORDER BY Categoria, Procedimento")
 
         With honorariosDataGridView
             .DataSource = tabela

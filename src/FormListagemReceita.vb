@@ -12,17 +12,9 @@ Public Class FormListagemReceita
 
     Private Sub FormListagemReceita_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim r As New ClasseRotinas
-        Dim banco As New ClasseBancoDados("")
-        Dim tabela As New DataTable
-        banco.ComandoSQL = "SELECT rr.Data, m.NOME AS Medicamento, m.PRINCATIVO AS `Princípio Ativo` FROM relat_receitas AS rr " &
+        Dim tabela As DataTable = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT rr.Data, m.NOME AS Medicamento, m.PRINCATIVO AS `Princípio Ativo` FROM relat_receitas AS rr " &
                            "INNER JOIN medicamentos AS m ON m.Codigo_Medicamento = rr.Codigo_Medicamento AND m.id_assinante = rr.id_assinante " &
-                           "WHERE rr.id_assinante = @id_assinante AND rr.Codigo_Animal = @Codigo_Animal ORDER BY rr.Data, m.NOME"
-        banco.CriaComandoSQL()
-        banco.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        banco.AdicionaParametros("@Codigo_Animal", Id_Animal)
-        banco.CriaDataAdapter()
-        banco.DataAdapterComando()
-        banco.PreencherDataSet(tabela)
+                           "WHERE rr.id_assinante = @id_assinante AND rr.Codigo_Animal = @Codigo_Animal ORDER BY rr.Data, m.NOME", "@Codigo_Animal", Id_Animal)
         For Each linha As DataRow In tabela.Rows
             linha("Data") = r.DesinverteData(linha("Data").ToString)
         Next

@@ -11,14 +11,7 @@ Public Class FormPetShopVendas
     End Sub
 
     Private Sub FormPetShopVendas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim tabela As New DataTable
-        Dim BD As New ClasseBancoDados("")
-        BD.ComandoSQL = "SELECT Produto, Codigo_Item FROM petshop WHERE id_assinante = @id_assinante ORDER BY Produto"
-        BD.CriaComandoSQL()
-        BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        BD.CriaDataAdapter()
-        BD.DataAdapterComando()
-        BD.PreencherDataSet(tabela)
+        Dim tabela As DataTable = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT Produto, Codigo_Item FROM petshop WHERE id_assinante = @id_assinante ORDER BY Produto")
         ProdutoComboBox.DisplayMember = "Produto"
         ProdutoComboBox.ValueMember = "Codigo_Item"
         ProdutoComboBox.DataSource = tabela

@@ -14,16 +14,8 @@ Public Class FormRetornaCodigo_Proprietario
 
     Private Sub CarregaClientes()
         'Clientes do assinante cujo nome contém o texto da pesquisa
-        Dim BD As New ClasseBancoDados("")
-        Dim tabela As New DataTable
-        BD.ComandoSQL = "SELECT NomeCompleto AS Nome, Cidade, Codigo_Proprietario FROM clientes " &
-                        "WHERE id_assinante = @id_assinante AND NomeCompleto LIKE @nome ORDER BY NomeCompleto"
-        BD.CriaComandoSQL()
-        BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        BD.AdicionaParametros("@nome", "%" & TextBoxPesquisa.Text & "%")
-        BD.CriaDataAdapter()
-        BD.DataAdapterComando()
-        BD.PreencherDataSet(tabela)
+        Dim tabela As DataTable = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT NomeCompleto AS Nome, Cidade, Codigo_Proprietario FROM clientes " &
+                        "WHERE id_assinante = @id_assinante AND NomeCompleto LIKE @nome ORDER BY NomeCompleto", "@nome", "%" & TextBoxPesquisa.Text & "%")
         ClientesDataGridView.DataSource = tabela
         ClientesDataGridView.Columns(2).Visible = False
     End Sub

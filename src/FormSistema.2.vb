@@ -53,7 +53,7 @@ Partial Public Class FormSistema
     End Sub
 
     Private Sub BtnCarregar_Click(sender As Object, e As EventArgs) Handles BtnCarregar.Click
-        DataGridView1.DataSource = TabelaDoAssinante("SELECT * FROM " & ComboBoxBackup.Text & " WHERE id_assinante = @id_assinante")
+        DataGridView1.DataSource = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT * FROM " & ComboBoxBackup.Text & " WHERE id_assinante = @id_assinante")
     End Sub
 
     Private Sub BtnExcel_Click(sender As Object, e As EventArgs) Handles BtnExcel.Click
@@ -76,20 +76,8 @@ Partial Public Class FormSistema
     End Sub
 
     Private Sub CarregaImpressos()
-        ImpressosDataGridView.DataSource = TabelaDoAssinante("SELECT id_impresso, nome, rtf FROM impressos WHERE id_assinante = @id_assinante ORDER BY nome")
+        ImpressosDataGridView.DataSource = New ClasseBancoDados("").RetornaTableDoAssinante("SELECT id_impresso, nome, rtf FROM impressos WHERE id_assinante = @id_assinante ORDER BY nome")
     End Sub
-
-    Private Function TabelaDoAssinante(SQL As String) As DataTable
-        Dim banco As New ClasseBancoDados("")
-        Dim tabela As New DataTable
-        banco.ComandoSQL = SQL
-        banco.CriaComandoSQL()
-        banco.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
-        banco.CriaDataAdapter()
-        banco.DataAdapterComando()
-        banco.PreencherDataSet(tabela)
-        Return tabela
-    End Function
 
     Private Sub ImpressosDataGridView_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles ImpressosDataGridView.DataBindingComplete
         ImpressosDataGridView.Columns(0).Visible = False
