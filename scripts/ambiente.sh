@@ -51,9 +51,11 @@ lpstat -p Velneza >/dev/null 2>&1 || { lpadmin -p Velneza -E -v file:///dev/null
 
 if [ -z "${DISPLAY:-}" ]; then
     export DISPLAY=:99
-    if ! xdpyinfo -display :99 >/dev/null 2>&1 && [ ! -e /tmp/.X11-unix/X99 ]; then
+    # A lock or socket that an ended Xvfb left behind would stop a new one: they go first.
+    if ! pgrep -f "Xvfb :99" >/dev/null; then
+        rm -f /tmp/.X99-lock /tmp/.X11-unix/X99
         (Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &)
-        sleep 2
+        for i in $(seq 1 50); do [ -e /tmp/.X11-unix/X99 ] && break; sleep 0.2; done
     fi
 fi
 export LANG=pt_BR.UTF-8 LC_ALL=pt_BR.UTF-8 MONO_IOMAP=all
