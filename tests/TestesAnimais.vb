@@ -52,6 +52,9 @@ Public Class TestesAnimais
     ''' <summary>The holiday cache file that EFeriado reads (as the web service writes it): "date;type" each.</summary>
     Private Sub Feriados(ano As Integer, ParamArray eventos() As String)
         Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "xml"))
+        ' FeriadosTabela leaves its XmlReader open: the file is free again once the collector has run.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         File.WriteAllText(Path.Combine(Pasta, "Arquivos", "xml", ano & "_feriados.xml"),
             "<?xml version=""1.0"" encoding=""UTF-8""?><events><location>SAO PAULO-SP</location>" & String.Concat(eventos.Select(Function(ev) _
                 "<event><date>" & ev.Split(";"c)(0) & "</date><name>Dia</name><link>http://feriados.example</link><type>" & ev.Split(";"c)(1) & "</type><type_code>3</type_code></event>")) & "</events>")
