@@ -362,10 +362,10 @@ Public Class ClasseVisualizarImpPadrao
 
         Assinante = Nothing
 
-        ' XVARIAVEL
-        Texto = rotina.LocalizarSubstituir(Texto, "XVARIAVEL1", xVar1)
-        Texto = rotina.LocalizarSubstituir(Texto, "XVARIAVEL2", xVar2)
-        Texto = rotina.LocalizarSubstituir(Texto, "XVARIAVEL3", xVar3)
+        ' XVARIAVEL (TransformaRtf leaves values that it has already escaped as they are)
+        Texto = rotina.LocalizarSubstituir(Texto, "XVARIAVEL1", rotina.TransformaRtf(xVar1))
+        Texto = rotina.LocalizarSubstituir(Texto, "XVARIAVEL2", rotina.TransformaRtf(xVar2))
+        Texto = rotina.LocalizarSubstituir(Texto, "XVARIAVEL3", rotina.TransformaRtf(xVar3))
 
 
         ' Variaveis para pasta animais

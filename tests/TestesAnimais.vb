@@ -284,21 +284,31 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A10_ReciboAtestadoEAvisoDeVencimentoDosModelos()
+    Public Sub A10_ReciboAtestadoAvisoDeVencimentoECarteiraComAcentosEscapados()
         Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
-        Banco.Executar("UPDATE animais SET ProximaVacina1 = 'V10', DataDaProximaVacina1 = '20250108' WHERE Codigo_Animal = @p0", animal)
+        Banco.Executar("UPDATE clientes SET NomeCompleto = 'João', Credito = '3' WHERE Codigo_Proprietario = @p0", cliente)
+        Banco.Executar("UPDATE animais SET NomeCompleto = 'João', NomeAnimal = 'TIÇÃO', UltimaVacina1 = 'Antirrábica', ProximaVacina1 = 'Antirrábica', " &
+            "DataDaProximaVacina1 = '20250108' WHERE Codigo_Animal = @p0", animal)
+        Banco.Executar("INSERT INTO vacinasaplicadas (id_assinante, Codigo_Animal, VacinaAplicada, Data) VALUES (1, @p0, 'Antirrábica', '20240108')", animal)
+        Dim nomes = {"Recibo", "Atestado de Saúde", "Aviso de Vencimento de Vacinas", "Carteira de Vacina Descartável"}
         Using f = Abrir(animal, cliente)
             AbaAnexos(f)
-            For Each nome In {"Recibo", "Atestado de Saúde", "Aviso de Vencimento de Vacinas"}
+            For Each nome In nomes
                 f.ComboBoxImpressos.Text = nome
                 Modais.Executar(Sub() f.btnVisualizarImpresso.PerformClick())
             Next
         End Using
-        Dim recibo = File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Recibo.rtf"))
-        Assert.Contains("Recebi de Ana Lima a import\'e2ncia de R$ 150,00 ( CENTO E CINQUENTA REAIS  E ZERO CENTAVOS ), referente", recibo)
+        Dim textos = nomes.Select(Function(n) File.ReadAllBytes(Path.Combine(Pasta, "Arquivos", "Impressos", n & ".rtf"))).ToArray
+        For i = 0 To nomes.Length - 1
+            Assert.True(textos(i).All(Function(b) b < 128), nomes(i))
+        Next
+        Dim recibo = Text.Encoding.ASCII.GetString(textos(0))
+        Assert.Contains("Recebi de Jo\'e3o a import\'e2ncia de R$ 3,00 ( TRES REAIS  E ZERO CENTAVOS ), referente", recibo)
         Assert.StartsWith("{\rtf1", recibo)
-        Assert.Contains("MASCULINO", File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Atestado de Saúde.rtf")))
-        Assert.Contains("BIDU                 08/01/2024 V10                  08/01/2025 V10", File.ReadAllText(Path.Combine(Pasta, "Arquivos", "Impressos", "Aviso de Vencimento de Vacinas.rtf")))
+        Assert.Contains("MASCULINO", Text.Encoding.ASCII.GetString(textos(1)))
+        Assert.Contains("Jo\'e3o", Text.Encoding.ASCII.GetString(textos(2)))
+        Assert.Contains("TI\'c7\'c3O                08/01/2024 Antirr\'e1bica          08/01/2025 Antirr\'e1bica", Text.Encoding.ASCII.GetString(textos(2)))
+        Assert.Contains("08/01/2024         Antirr\'e1bica\par", Text.Encoding.ASCII.GetString(textos(3)))
         Assert.Contains("Arquivos/Impressos/Recibo.rtf", Banco.Abertos("Recibo.rtf"))
     End Sub
 
