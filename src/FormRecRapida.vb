@@ -264,8 +264,8 @@ Public Class FormRecRapida
         While dbRotina2.rdrRegistro.Read
 
             CodigoVariavel = dbRotina2.rdrRegistro("Codigo_Medicamento")
-            Receita = IIf(Receita.Length > 0, Receita & vbCrLf & EscreveReceita(CodigoVariavel, xPeso, N_Itens),
-                            EscreveReceita(dbRotina2.rdrRegistro("Codigo_Medicamento"), xPeso, N_Itens))
+            Receita = IIf(Receita.Length > 0, Receita & vbCrLf & EscreveReceita(CodigoVariavel, Val(Replace(xPeso, ",", ".")), N_Itens),
+                            EscreveReceita(dbRotina2.rdrRegistro("Codigo_Medicamento"), Val(Replace(xPeso, ",", ".")), N_Itens))
             X2 = "INSERT INTO relat_receitas (Codigo_Medicamento,id_assinante,Codigo_Animal,Data) "
             X2 = X2 & " VALUES ("
             X2 = X2 & CodigoVariavel & ", "
@@ -534,9 +534,9 @@ Public Class FormRecRapida
     End Sub
 
     Private Sub TextSelecMed_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextSelecMed.KeyPress
-        ' Runs the same search as btnSeleciona, but without its empty-text check.
+        ' Enter does what btnSeleciona does, its empty-text check included.
         If (e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter)) Then
-            Listagemmedicamentos("")
+            btnSeleciona_Click(sender, e)
             Exit Sub
         End If
     End Sub

@@ -43,7 +43,7 @@ Public Class TestesAnimais
     End Sub
 
     ''' <summary>Types a character as the system delivers it (to the form first, as it has KeyPreview, then to the control); returns what is left of it.</summary>
-    Private Shared Function Tecla(c As Control, k As Char) As Char
+    Friend Shared Function Tecla(c As Control, k As Char) As Char
         Dim m As Object() = {Message.Create(c.Handle, &H102, New IntPtr(AscW(k)), IntPtr.Zero)}
         GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, m)
         Return ChrW(CType(m(0), Message).WParam.ToInt32)

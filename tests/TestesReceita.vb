@@ -84,6 +84,24 @@ Public Class TestesReceita
     End Sub
 
     <Fact>
+    Public Sub R1_R2_EnterNaBuscaVaziaAvisaEPesoComPontoDaAMesmaDoseQueComVirgula()
+        Medicamento("Dosavet Teste", "dosamina", "", "10", "MG/KG", "50", "MG", "Oral", "comprimido", "", "", "")
+        For Each peso In {"12.5", "12,5"}
+            Dim f As New FormRecRapida("0")
+            f.Show()
+            f.PesoTextBox.Text = peso
+            Assert.Contains(Modais.Executar(Sub() TestesAnimais.Tecla(f.TextSelecMed, ChrW(Keys.Enter))), Function(m) m.EndsWith("Escolha um medicamento"))
+            f.TextSelecMed.Text = "dosavet"
+            TestesAnimais.Tecla(f.TextSelecMed, ChrW(Keys.Enter))
+            f.btnTodos.PerformClick()
+            f.btnOkFinalizar.PerformClick()
+            Using imp = Application.OpenForms.OfType(Of FormImprimeReceita).Last
+                Assert.Contains("Dosavet Teste --------------" & vbCrLf & "Dê 2,5 comprimidos.", imp.ReceitaTextBox.Text)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
     Public Sub R3_ListagensDoAnimalEDosMedicamentos()
         Dim id = Animal("4")
         Dim med = Medicamento("Ivertrix", "ivermectina", "", "", "", "", "", "Oral", "", "", "", "")
