@@ -90,7 +90,7 @@ Public Class ClasseVisualizarImpPadrao
 
         If Me.NomeImpresso = "Nota Promissória" Then
             xVar1 = InputBox("Confirme o valor: R$ ", "Nota Promissória", "")
-            If xVar1 = 0 Then Exit Sub
+            If xVar1 = "" OrElse xVar1 = 0 Then Exit Sub
             ' The confirmed amount is shown with two decimals, e.g. 250 becomes "250,00" under
             ' pt-BR.
             xVar1 = Format(CDbl(xVar1), "##,###.00")
@@ -121,6 +121,7 @@ Public Class ClasseVisualizarImpPadrao
 
         If Me.NomeImpresso = "Cobrança com Nota" Then
             xVar1 = InputBox("Vencimento", "Nota Promissória", CStr(Today))
+            If xVar1 = "" Then Exit Sub
             xVar2 = r.TransformaRtf(CDate(xVar1).ToLongDateString)
             Cabecalho = False
         End If

@@ -303,6 +303,19 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
+    Public Sub A10_CancelarOValorDaPromissoriaOuOVencimentoDaCobrancaNaoFechaATela()
+        Dim cliente = NovoCliente()
+        Using f = Abrir(NovoAnimal(cliente), cliente)
+            AbaAnexos(f)
+            For Each nome In {"Nota Promissória", "Cobrança com Nota"}
+                f.ComboBoxImpressos.Text = nome
+                Assert.Empty(Modais.Executar(Sub() f.btnVisualizarImpresso.PerformClick(), Modais.Responder(DialogResult.Cancel)))
+            Next
+            Assert.True(f.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Impressos_CadaModeloSemPerguntasTemTodasAsMarcasPreenchidas()
         Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "Impressos"))
         Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "svt"))
