@@ -225,11 +225,11 @@ Partial Public Class FormCadastroAnimais
 
             Select Case cmbAnos.Text
                 Case "anos"
-                    dias = Int(Val(txtIdade.Text) * 365)
+                    dias = Int(Val(Replace(txtIdade.Text, ",", ".")) * 365)
                 Case "meses"
-                    dias = Int(Val(txtIdade.Text) * 30)
+                    dias = Int(Val(Replace(txtIdade.Text, ",", ".")) * 30)
                 Case "dias"
-                    dias = Int(Val(txtIdade.Text))
+                    dias = Int(Val(Replace(txtIdade.Text, ",", ".")))
             End Select
 
             Try

@@ -104,11 +104,11 @@ Public Class TestesAnimais
     Public Sub A2_IdadeNascimentoSuperficieRacasEFiltros()
         Dim cliente = NovoCliente()
         Using f = Abrir(NovoAnimal(cliente), cliente)
-            f.txtIdade.Text = "2"
+            f.txtIdade.Text = "2,5"
             Tecla(f.txtIdade, ChrW(Keys.Enter))
-            Dim nasc = Today.AddDays(-730)
+            Dim nasc = Today.AddDays(-912)
             Assert.Equal({nasc.Day.ToString, nasc.Month.ToString, nasc.Year.ToString}, {f.NascDiaTextBox.Text, f.NascMesTextBox.Text, f.NascAnoTextBox.Text})
-            Assert.Equal("2,0", f.txtIdade.Text)
+            Assert.Equal("2,5", f.txtIdade.Text)
             f.PesoTextBox.Text = "10"
             Assert.InRange(CDbl(f.SuperficieCorporeaTextBox.Text), 0.46, 0.48)
             f.EspecieComboBox.Text = "FELINA"
