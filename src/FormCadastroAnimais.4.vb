@@ -384,9 +384,9 @@ Partial Public Class FormCadastroAnimais
                 Using reader As StreamReader = New StreamReader(responseStream)
                     Do While reader.Peek <> -1
                         Arquivo = reader.ReadLine
-                        ' Attachments belong to the animal whose id starts the file name;
+                        ' Attachments belong to the animal whose id and "_" start the file name;
                         ' InserirAnexo stores them as id_Animal + "_" + original name.
-                        If Arquivo Like id_Animal + "*" Then
+                        If Arquivo Like id_Animal + "_*" Then
                             ComboBoxAnexos.Items.Add(Arquivo)
                         End If
                     Loop
@@ -407,7 +407,7 @@ Partial Public Class FormCadastroAnimais
                 MsgBox(ex.ToString, MsgBoxStyle.DefaultButton1, "Erro ao abrir pasta de anexos")
             End Try
             Dim myFolder As New IO.DirectoryInfo(LocalPastaAnexos)
-            Dim myFiles() As IO.FileInfo = myFolder.GetFiles(id_Animal + "*.*")
+            Dim myFiles() As IO.FileInfo = myFolder.GetFiles(id_Animal + "_*.*")
             Dim myFile As IO.FileInfo
             For j = 0 To myFiles.Length - 1
                 myFile = myFiles.GetValue(j)
@@ -438,20 +438,20 @@ Partial Public Class FormCadastroAnimais
         ComboBoxImagens.Items.Clear()
         Dim myFolder As New IO.DirectoryInfo(LocalPastaAnexos)
         ' Images are listed in the order png, jpg, JPEG, all in one combo.
-        Dim myFiles() As IO.FileInfo = myFolder.GetFiles(id_Animal + "*.png")
+        Dim myFiles() As IO.FileInfo = myFolder.GetFiles(id_Animal + "_*.png")
         Dim myFile As IO.FileInfo
         For j = 0 To myFiles.Length - 1
             myFile = myFiles.GetValue(j)
             ComboBoxImagens.Items.Add(myFile.Name)
         Next
 
-        myFiles = myFolder.GetFiles(id_Animal + "*.jpg")
+        myFiles = myFolder.GetFiles(id_Animal + "_*.jpg")
         For j = 0 To myFiles.Length - 1
             myFile = myFiles.GetValue(j)
             ComboBoxImagens.Items.Add(myFile.Name)
         Next
 
-        myFiles = myFolder.GetFiles(id_Animal + "*.JPEG")
+        myFiles = myFolder.GetFiles(id_Animal + "_*.JPEG")
         For j = 0 To myFiles.Length - 1
             myFile = myFiles.GetValue(j)
             ComboBoxImagens.Items.Add(myFile.Name)

@@ -79,6 +79,28 @@ Public Class TestesServidores
     End Sub
 
     <Fact>
+    Public Sub A7_SoOsAnexosEImagensDoProprioAnimalENaoOsDeOutroComOMesmoInicio()
+        ' Ids far from those that the tests' animals take: the FTP folder is shared.
+        Dim animal = "86420", outro = "864201"
+        Banco.Executar("INSERT INTO animais (Codigo_Animal, id_assinante, Codigo_Proprietario, NomeAnimal) VALUES (@p0, 1, 0, 'TOBY')", animal)
+        Dim pasta = Path.Combine(Environment.GetEnvironmentVariable("VELNEZA_FTP"), "html", "assinantes", "anexos", "1")
+        Dim arquivos = {Path.Combine(pasta, animal & "_raiox.pdf"), Path.Combine(pasta, outro & "_raiox.pdf"),
+                        Path.Combine(VG.LocalPastaAnexos, animal & "_foto.png"), Path.Combine(VG.LocalPastaAnexos, outro & "_foto.png")}
+        Directory.CreateDirectory(VG.LocalPastaAnexos)
+        Try
+            For Each a In arquivos : File.WriteAllText(a, "") : Next
+            Using f As New FormCadastroAnimais(animal, "0")
+                f.Show()
+                Modais.Executar(Sub() f.TabControlanimais.SelectedIndex = 6)
+                Assert.Equal({animal & "_raiox.pdf"}, f.ComboBoxAnexos.Items.Cast(Of String))
+                Assert.Equal({animal & "_foto.png"}, f.ComboBoxImagens.Items.Cast(Of String))
+            End Using
+        Finally
+            For Each a In arquivos : File.Delete(a) : Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub A7_PdfAcimaDe300KbRecusadoEExcluirNaoFeitoNaNuvem()
         Dim grande = Path.Combine(Path.GetTempPath(), "grande.pdf")
         File.WriteAllBytes(grande, New Byte(300000) {})
