@@ -353,7 +353,7 @@ fim:
                 For Coluna As Integer = 0 To TabelaDoBanco.Columns.Count - 1
                     inssql = inssql & "<" & TabelaDoBanco.Columns.Item(Coluna).ColumnName & ">"
 
-                    inssql = inssql & TabelaDoBanco.Rows(Linha).ItemArray(Coluna).ToString
+                    inssql = inssql & System.Security.SecurityElement.Escape(TabelaDoBanco.Rows(Linha).ItemArray(Coluna).ToString)
                     inssql = inssql & "</" & TabelaDoBanco.Columns.Item(Coluna).ColumnName & ">"
 
                 Next

@@ -26,17 +26,17 @@ Public Class TestesSistema
 
     <Fact>
     Public Sub Y2_CarregaATabelaDoAssinanteEEnviaAPlanilhaEAoXml()
-        Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto) VALUES (1, 'Bruna Dias'), (2, 'De Outro')")
+        Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto) VALUES (1, 'Ana & Cia'), (2, 'De Outro')")
         Using f As New FormSistema
             f.Show()
             f.TabSistema.SelectedTab = f.TabPageBackup
             f.ComboBoxBackup.Text = "clientes"
             f.BtnCarregar.PerformClick()
             Dim nomes = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(l) Not l.IsNewRow).Select(Function(l) l.Cells("NomeCompleto").Value.ToString).ToList
-            Assert.Contains("Bruna Dias", nomes)
+            Assert.Contains("Ana & Cia", nomes)
             Assert.DoesNotContain("De Outro", nomes)
             f.BtnExcel.PerformClick()
-            Assert.Contains("""Bruna Dias""", File.ReadAllText(Microsoft.Office.Interop.Excel.Application.Arquivo))
+            Assert.Contains("""Ana & Cia""", File.ReadAllText(Microsoft.Office.Interop.Excel.Application.Arquivo))
             Dim msgs = Modais.Executar(Sub() f.BtnBackupXML.PerformClick())
             Dim xml = XDocument.Load(msgs.Single.Replace("Backup XML: ", ""))
             Assert.Equal(nomes, xml.Root.Elements("clientes").Select(Function(c) c.Element("NomeCompleto").Value))
