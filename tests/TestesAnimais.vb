@@ -43,7 +43,7 @@ Public Class TestesAnimais
     End Sub
 
     ''' <summary>Types a character as the system delivers it (to the form first, as it has KeyPreview, then to the control); returns what is left of it.</summary>
-    Private Shared Function Tecla(c As Control, k As Char) As Char
+    Friend Shared Function Tecla(c As Control, k As Char) As Char
         Dim m As Object() = {Message.Create(c.Handle, &H102, New IntPtr(AscW(k)), IntPtr.Zero)}
         GetType(Control).GetMethod("ProcessKeyMessage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, m)
         Return ChrW(CType(m(0), Message).WParam.ToInt32)
@@ -104,11 +104,11 @@ Public Class TestesAnimais
     Public Sub A2_IdadeNascimentoSuperficieRacasEFiltros()
         Dim cliente = NovoCliente()
         Using f = Abrir(NovoAnimal(cliente), cliente)
-            f.txtIdade.Text = "2"
+            f.txtIdade.Text = "2,5"
             Tecla(f.txtIdade, ChrW(Keys.Enter))
-            Dim nasc = Today.AddDays(-730)
+            Dim nasc = Today.AddDays(-912)
             Assert.Equal({nasc.Day.ToString, nasc.Month.ToString, nasc.Year.ToString}, {f.NascDiaTextBox.Text, f.NascMesTextBox.Text, f.NascAnoTextBox.Text})
-            Assert.Equal("2,0", f.txtIdade.Text)
+            Assert.Equal("2,5", f.txtIdade.Text)
             f.PesoTextBox.Text = "10"
             Assert.InRange(CDbl(f.SuperficieCorporeaTextBox.Text), 0.46, 0.48)
             f.EspecieComboBox.Text = "FELINA"
@@ -310,6 +310,19 @@ Public Class TestesAnimais
         Assert.Contains("TI\'c7\'c3O                08/01/2024 Antirr\'e1bica          08/01/2025 Antirr\'e1bica", Text.Encoding.ASCII.GetString(textos(2)))
         Assert.Contains("08/01/2024         Antirr\'e1bica\par", Text.Encoding.ASCII.GetString(textos(3)))
         Assert.Contains("Arquivos/Impressos/Recibo.rtf", Banco.Abertos("Recibo.rtf"))
+    End Sub
+
+    <Fact>
+    Public Sub A10_CancelarOValorDaPromissoriaOuOVencimentoDaCobrancaNaoFechaATela()
+        Dim cliente = NovoCliente()
+        Using f = Abrir(NovoAnimal(cliente), cliente)
+            AbaAnexos(f)
+            For Each nome In {"Nota Promissória", "Cobrança com Nota"}
+                f.ComboBoxImpressos.Text = nome
+                Assert.Empty(Modais.Executar(Sub() f.btnVisualizarImpresso.PerformClick(), Modais.Responder(DialogResult.Cancel)))
+            Next
+            Assert.True(f.Visible)
+        End Using
     End Sub
 
     <Fact>
