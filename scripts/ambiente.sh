@@ -5,7 +5,7 @@
 RAIZ=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 
 PACOTES="mono-runtime mono-devel libmono-system-windows-forms4.0-cil mariadb-server xvfb xauth
-    python3-pyftpdlib python3-aiosmtpd ca-certificates-mono openssl"
+    python3-pyftpdlib python3-aiosmtpd python3-holidays ca-certificates-mono openssl"
 FALTAM=$(dpkg-query -W -f='${Package} ${Status}\n' $PACOTES 2>/dev/null | grep -c "install ok installed")
 if [ "$FALTAM" -lt "$(echo $PACOTES | wc -w)" ]; then
     apt-get update -qq
@@ -68,11 +68,13 @@ if [ ! -x "$RAIZ/stubs/XdgOpen/bin/xdg-open" ]; then
 fi
 export PATH="$RAIZ/stubs/XdgOpen/bin:$PATH"
 
-# The FTP and SMTP stand-ins (stubs/Ftp, stubs/Smtp), Debian's pyftpdlib and aiosmtpd, one of each
-# on this machine. FTP: 127.0.0.1:2121 (My.Settings.ServidorFTP) serving $VELNEZA_FTP, whose html/
-# holds Velneza.exe (the update: the program as last built) and assinantes/anexos/<id>/. SMTP:
-# smtp.example.com:587 (put in /etc/hosts as 127.0.0.1, certificate trusted through
-# update-ca-certificates), login clinica@example.com / velneza, messages kept in $VELNEZA_SMTP/new.
+# The FTP, SMTP and holiday stand-ins (stubs/Ftp, stubs/Smtp, stubs/Feriados), Debian's pyftpdlib,
+# aiosmtpd and holidays, one of each on this machine. FTP: 127.0.0.1:2121 (My.Settings.ServidorFTP)
+# serving $VELNEZA_FTP, whose html/ holds Velneza.exe (the update: the program as last built) and
+# assinantes/anexos/<id>/. SMTP: smtp.example.com:587 (put in /etc/hosts as 127.0.0.1, certificate
+# trusted through update-ca-certificates), login clinica@example.com / velneza, messages kept in
+# $VELNEZA_SMTP/new. Holidays: 127.0.0.1:8077 (My.Settings.ServidorFeriados), a year's holidays
+# computed for each query.
 export VELNEZA_FTP=/tmp/velneza-ftp VELNEZA_SMTP=/tmp/velneza-smtp
 mkdir -p "$VELNEZA_FTP/html/assinantes/anexos/1"
 if [ -f "$RAIZ/src/bin/Debug/net48/Velneza.exe" ]; then
@@ -94,7 +96,11 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/587) 2>/dev/null; then
     (cd / && setsid /usr/bin/python3 "$RAIZ/stubs/Smtp/smtp.py" "$VELNEZA_SMTP" "$CERT" "$CHAVE" \
         clinica@example.com velneza >/tmp/velneza-smtp.log 2>&1 &)
 fi
+if ! (exec 3<>/dev/tcp/127.0.0.1/8077) 2>/dev/null; then
+    (cd / && setsid /usr/bin/python3 "$RAIZ/stubs/Feriados/feriados.py" >/tmp/velneza-feriados.log 2>&1 &)
+fi
 for i in $(seq 1 50); do
-    (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null && (exec 3<>/dev/tcp/127.0.0.1/587) 2>/dev/null && break
+    (exec 3<>/dev/tcp/127.0.0.1/2121) 2>/dev/null && (exec 3<>/dev/tcp/127.0.0.1/587) 2>/dev/null &&
+        (exec 3<>/dev/tcp/127.0.0.1/8077) 2>/dev/null && break
     sleep 0.2
 done
