@@ -401,7 +401,7 @@ Partial Public Class ClasseRotinas
 
             Dim WC As New WebClient
 
-            Dim Url As String = "https://api.calendario.com.br/?ano=" & ano & "&estado=" & uf & "&cidade=" & cidade & "&token=SEU_TOKEN_AQUI"
+            Dim Url As String = My.Settings.ServidorFeriados & "/?ano=" & ano & "&estado=" & uf & "&cidade=" & cidade & "&token=SEU_TOKEN_AQUI"
             Clipboard.SetText(Url)
             xml = WC.DownloadString(Url)
 

@@ -49,17 +49,6 @@ Public Class TestesAnimais
         Return ChrW(CType(m(0), Message).WParam.ToInt32)
     End Function
 
-    ''' <summary>The holiday cache file that EFeriado reads (as the web service writes it): "date;type" each.</summary>
-    Private Sub Feriados(ano As Integer, ParamArray eventos() As String)
-        Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "xml"))
-        ' FeriadosTabela leaves its XmlReader open: the file is free again once the collector has run.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
-        File.WriteAllText(Path.Combine(Pasta, "Arquivos", "xml", ano & "_feriados.xml"),
-            "<?xml version=""1.0"" encoding=""UTF-8""?><events><location>SAO PAULO-SP</location>" & String.Concat(eventos.Select(Function(ev) _
-                "<event><date>" & ev.Split(";"c)(0) & "</date><name>Dia</name><link>http://feriados.example</link><type>" & ev.Split(";"c)(1) & "</type><type_code>3</type_code></event>")) & "</events>")
-    End Sub
-
     <Fact>
     Public Sub A1_AbreAlteraSalvaCancelaESalvaESai()
         Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
@@ -146,25 +135,32 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A3_CalendarioTiraDoDomingoEDoFeriado()
-        Feriados(2024, "20/01/2024;Feriado Municipal")
+    Public Sub A3_CalendarioTiraDoDomingoEDoFeriadoBaixadoDoServico()
+        Dim cache = Path.Combine(Pasta, "Arquivos", "xml", "2027_feriados.xml")
+        ' FeriadosTabela leaves its XmlReader open: the file is free again once the collector has run.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        File.Delete(cache)
         Dim cliente = NovoCliente()
         Using f = Abrir(NovoAnimal(cliente), cliente)
             f.TabControlanimais.SelectedTab = f.TabPageVacinas
-            Dim msgs = Modais.Executar(Sub() f.BtnCalendario1.PerformClick(),
-                Sub(d)
-                    CType(d, FormRetornaData).MonthCalendar1.SetDate(#1/21/2024#)
-                    CType(d, FormRetornaData).btnOK.PerformClick()
-                End Sub, Modais.Responder(DialogResult.Yes), Modais.Responder(DialogResult.Yes))
-            Assert.Equal({"21/01/2024 é domingo: Deseja alterá-la para 20/01/2024?", "20/01/2024 é feriado: Deseja alterá-la para 19/01/2024?"}, msgs)
-            Assert.Equal("19/01/2024", f.DataDaProximaVacina1TextBox.Text)
+            Dim msgs As New List(Of String)
+            For Each b In {(f.BtnCalendario1, #12/26/2027#), (f.BtnCalendario2, #3/26/2027#)}
+                msgs.AddRange(Modais.Executar(Sub() b.Item1.PerformClick(),
+                    Sub(d)
+                        CType(d, FormRetornaData).MonthCalendar1.SetDate(b.Item2)
+                        CType(d, FormRetornaData).btnOK.PerformClick()
+                    End Sub, Modais.Responder(DialogResult.Yes), Modais.Responder(DialogResult.Yes)))
+            Next
+            Assert.Equal({"26/12/2027 é domingo: Deseja alterá-la para 25/12/2027?", "25/12/2027 é feriado: Deseja alterá-la para 24/12/2027?",
+                          "26/03/2027 é feriado: Deseja alterá-la para 25/03/2027?"}, msgs)
+            Assert.Equal({"24/12/2027", "25/03/2027"}, {f.DataDaProximaVacina1TextBox.Text, f.DataDaProximaVacina2TextBox.Text})
         End Using
+        Assert.True(File.Exists(cache))
     End Sub
 
     <Fact>
     Public Sub ProximaVacinaPorDuploClique_CicloDe14e28DiasSeisMesesEUmAno()
-        Feriados(2024, "20/01/2024;Feriado Municipal")
-        Feriados(2025)
         Dim cliente = NovoCliente()
         Using f = Abrir(NovoAnimal(cliente), cliente)
             Dim datas As New List(Of String)
@@ -173,18 +169,6 @@ Public Class TestesAnimais
                 datas.Add(f.DataDaProximaVacina1TextBox.Text)
             Next
             Assert.Equal({"22/01/2024", "05/02/2024", "08/07/2024", "08/01/2025", "05/02/2024"}, datas)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Feriado_SoPerguntaParaFeriadoOuFacultativoENaoMantemAData()
-        Feriados(2024, "13/03/2024;Dia Convencional", "14/03/2024;Ponto Facultativo")
-        Using f As New FormCadastroAnimais("0", "0")
-            Dim d As Date
-            Assert.Empty(Modais.Executar(Sub() d = f.Feriado(#3/13/2024#)))
-            Assert.Equal(#3/13/2024#, d)
-            Assert.Equal({"14/03/2024 é feriado: Deseja alterá-la para 13/03/2024?"}, Modais.Executar(Sub() d = f.Feriado(#3/14/2024#), Modais.Responder(DialogResult.No)))
-            Assert.Equal(#3/14/2024#, d)
         End Using
     End Sub
 

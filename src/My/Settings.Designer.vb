@@ -113,6 +113,15 @@ Namespace My
                 Return CType(Me("ServidorFTP"), String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8077")>
+        Public ReadOnly Property ServidorFeriados() As String
+            Get
+                Return CType(Me("ServidorFeriados"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
