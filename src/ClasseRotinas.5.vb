@@ -522,10 +522,11 @@ Partial Public Class ClasseRotinas
             If ctrl.Controls.Count > 0 Then
                 LimparCampos(ctrl)
             Else
-                ' Only the Text is cleared; ComboBox items are kept.
+                ' Only the Text (and a ComboBox's selection) is cleared; ComboBox items are kept.
                 If TypeOf ctrl Is TextBox Or TypeOf ctrl Is MaskedTextBox Or TypeOf ctrl Is ComboBox Then
                     ctrl.Text = ""
                 End If
+                If TypeOf ctrl Is ComboBox Then CType(ctrl, ComboBox).SelectedIndex = -1 'sob o Mono o Text vazio deixa o item escolhido
 
             End If
 

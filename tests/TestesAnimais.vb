@@ -96,6 +96,9 @@ Public Class TestesAnimais
             Assert.Matches("Cadastro n° \d+ de 100 registros permitidos", msgs(0))
             Assert.Equal("", f.NomeAnimalTextBox.Text)
             Assert.Equal("Ana Lima", f.TextBoxNomeCompleto.Text)
+            f.txtIdade.Text = "3"
+            Tecla(f.txtIdade, ChrW(Keys.Enter))
+            Assert.Equal(Today.AddDays(-1095).ToString("d/M/yyyy"), String.Join("/", f.NascDiaTextBox.Text, f.NascMesTextBox.Text, f.NascAnoTextBox.Text))
         End Using
         Assert.Equal("FELINA", Banco.Valor("SELECT Especie FROM animais WHERE NomeAnimal = 'MIMI' AND Codigo_Proprietario = @p0", cliente))
     End Sub

@@ -127,6 +127,23 @@ Public Class TestesLivroCaixa
     End Sub
 
     <Fact>
+    Public Sub L3_OMesmoFuncionarioEscolhidoDepoisDeSalvarEAdicionar()
+        Banco.Executar("DELETE FROM livrocaixa WHERE id_assinante = 1") ' abaixo do limite da demonstração
+        Using f As New FormListagemLivroCaixa
+            f.Show()
+            Botao(f, "btnAdicionar").PerformClick()
+            Dim c = Application.OpenForms.OfType(Of FormCadastroLivroCaixa).Last
+            For Each referente In {"FUNCIONÁRIO 1", "FUNCIONÁRIO 2"}
+                c.VeterinarioComboBox.SelectedIndex = 0
+                c.ReferenteTextBox.Text = referente
+                Modais.Executar(Sub() Botao(c, "btnAdicionar").PerformClick())
+            Next
+            Botao(c, "btnCancelar").PerformClick()
+        End Using
+        Assert.Equal("Administrador|Administrador", Banco.Valor("SELECT GROUP_CONCAT(Veterinario ORDER BY Referente SEPARATOR '|') FROM livrocaixa WHERE Referente LIKE 'FUNCIONÁRIO _'"))
+    End Sub
+
+    <Fact>
     Public Sub L3_RecusaDataQueNaoEData()
         Dim c As New FormCadastroLivroCaixa("0", "0")
         c.Show()
