@@ -436,6 +436,7 @@ Partial Public Class FormCadastroAnimais
             If EspecieComboBox.Text.Length() > 1 Then
 
                 e.KeyChar = ""
+                e.Handled = True 'sob o Mono a tecla que a caixa de texto recebe desfaz a escolha abaixo
 
                 index = EspecieComboBox.FindString(EspecieComboBox.Text)
 

@@ -13,6 +13,7 @@ Partial Public Class FormCadastroAnimais
             ' always gets through so the text can be shortened.
             If RacaComboBox.Text.Length > 2 Then
                 e.KeyChar = ""
+                e.Handled = True 'sob o Mono a tecla que a caixa de texto recebe desfaz a escolha abaixo
                 i = RacaComboBox.FindString(RacaComboBox.Text)
                 If i > -1 Then
                     RacaComboBox.SelectedIndex = i

@@ -49,6 +49,13 @@ Public Class TestesAnimais
         Return ChrW(CType(m(0), Message).WParam.ToInt32)
     End Function
 
+    ''' <summary>Types text as the system delivers it: each character to the control's window procedure.</summary>
+    Private Shared Sub Digitar(c As Control, texto As String)
+        For Each k In texto
+            GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, &H102, New IntPtr(AscW(k)), IntPtr.Zero)})
+        Next
+    End Sub
+
     ''' <summary>The holiday cache file that EFeriado reads (as the web service writes it): "date;type" each.</summary>
     Private Sub Feriados(ano As Integer, ParamArray eventos() As String)
         Directory.CreateDirectory(Path.Combine(Pasta, "Arquivos", "xml"))
@@ -122,6 +129,20 @@ Public Class TestesAnimais
             Assert.Equal(ChrW(0), Tecla(f.txtIdade, "x"c))
             Assert.Equal(ChrW(0), Tecla(f.RelatorioClinicoTextBox, "'"c))
             Assert.Equal({ChrW(0), "b"c}, {Tecla(f.NomeAnimalTextBox, """"c), Tecla(f.NomeAnimalTextBox, "b"c)})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A2_EspecieERacaDigitadasFicamAoSairDaCaixa()
+        Dim cliente = NovoCliente()
+        Using f = Abrir("0", cliente)
+            f.EspecieComboBox.Focus()
+            Digitar(f.EspecieComboBox, "FEL")
+            f.RacaComboBox.Focus()
+            f.RacaComboBox.Text = "" 'apaga a primeira raça, que a troca de espécie mostra
+            Digitar(f.RacaComboBox, "Siam")
+            f.PelagemComboBox.Focus()
+            Assert.Equal({"FELINA", "Siamês"}, {f.EspecieComboBox.Text, f.RacaComboBox.Text})
         End Using
     End Sub
 
