@@ -22,6 +22,8 @@ Public Class FormListagemLivroCaixa
     End Sub
 
     Private Sub Selecionar()
+        'sob o Mono um clique na linha vazia deixa a grade editando a linha nova, e a listagem seguinte tomaria a sua última linha por ela
+        GetType(DataGridView).GetField("new_row_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.SetValue(livrocaixaDataGridView, False)
         livrocaixaDataGridView.Columns.Clear()
         Select Case ToolStripComboBoxRelatorioTipo.SelectedIndex
             Case 0

@@ -167,6 +167,21 @@ Public Class TestesLivroCaixa
     End Sub
 
     <Fact>
+    Public Sub L1_L2_UmCliqueNaLinhaVaziaNaoTiraALinhaDasListagensSeguintes()
+        Lancar("20090101", "10,00", "0,00", "PRIMEIRO")
+        Lancar("20090102", "5,00", "0,00", "ÚLTIMO")
+        Using f = Listagem("01/01/2009", "31/01/2009")
+            Dim g = f.livrocaixaDataGridView
+            g.CurrentCell = g.Rows(g.NewRowIndex).Cells(0)
+            f.FillToolStripButton.PerformClick()
+            Assert.Equal({"PRIMEIRO", "ÚLTIMO"}, g.Rows.Cast(Of DataGridViewRow).Where(Function(l) Not l.IsNewRow).Select(Function(l) CStr(l.Cells(3).Value)))
+            f.ToolStripComboBoxRelatorioTipo.SelectedIndex = 3
+            f.FillToolStripButton.PerformClick()
+            Assert.Equal({"2009|R$ 15,00|R$ 0,00"}, Linhas(g))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub L5_ExportaAGradeListadaParaPlanilha()
         Lancar("20060101", "12,00", "0,00", "BANHO", "ANA LIMA")
         Lancar("20060102", "0,00", "3,50", "TOSA", "BRUNO REIS")
