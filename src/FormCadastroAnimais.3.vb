@@ -436,6 +436,7 @@ Partial Public Class FormCadastroAnimais
             If EspecieComboBox.Text.Length() > 1 Then
 
                 e.KeyChar = ""
+                e.Handled = True ' under Mono the key reaching the text box would undo the choice below
 
                 index = EspecieComboBox.FindString(EspecieComboBox.Text)
 

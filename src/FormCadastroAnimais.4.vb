@@ -13,6 +13,7 @@ Partial Public Class FormCadastroAnimais
             ' always gets through so the text can be shortened.
             If RacaComboBox.Text.Length > 2 Then
                 e.KeyChar = ""
+                e.Handled = True ' under Mono the key reaching the text box would undo the choice below
                 i = RacaComboBox.FindString(RacaComboBox.Text)
                 If i > -1 Then
                     RacaComboBox.SelectedIndex = i

@@ -22,6 +22,9 @@ Public Class FormListagemLivroCaixa
     End Sub
 
     Private Sub Selecionar()
+        ' Under Mono a click on the empty row leaves the grid editing a new row, and the next listing
+        ' would take its own last row for it.
+        GetType(DataGridView).GetField("new_row_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.SetValue(livrocaixaDataGridView, False)
         livrocaixaDataGridView.Columns.Clear()
         Select Case ToolStripComboBoxRelatorioTipo.SelectedIndex
             Case 0

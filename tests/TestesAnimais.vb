@@ -49,6 +49,13 @@ Public Class TestesAnimais
         Return ChrW(CType(m(0), Message).WParam.ToInt32)
     End Function
 
+    ''' <summary>Types text as the system delivers it: each character to the control's window procedure.</summary>
+    Private Shared Sub Digitar(c As Control, texto As String)
+        For Each k In texto
+            GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {Message.Create(c.Handle, &H102, New IntPtr(AscW(k)), IntPtr.Zero)})
+        Next
+    End Sub
+
     <Fact>
     Public Sub A1_AbreAlteraSalvaCancelaESalvaESai()
         Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
@@ -85,6 +92,9 @@ Public Class TestesAnimais
             Assert.Matches("Cadastro n° \d+ de 100 registros permitidos", msgs(0))
             Assert.Equal("", f.NomeAnimalTextBox.Text)
             Assert.Equal("Ana Lima", f.TextBoxNomeCompleto.Text)
+            f.txtIdade.Text = "3"
+            Tecla(f.txtIdade, ChrW(Keys.Enter))
+            Assert.Equal(Today.AddDays(-1095).ToString("d/M/yyyy"), String.Join("/", f.NascDiaTextBox.Text, f.NascMesTextBox.Text, f.NascAnoTextBox.Text))
         End Using
         Assert.Equal("FELINA", Banco.Valor("SELECT Especie FROM animais WHERE NomeAnimal = 'MIMI' AND Codigo_Proprietario = @p0", cliente))
     End Sub
@@ -108,6 +118,20 @@ Public Class TestesAnimais
             Assert.Equal(ChrW(0), Tecla(f.txtIdade, "x"c))
             Assert.Equal(ChrW(0), Tecla(f.RelatorioClinicoTextBox, "'"c))
             Assert.Equal({ChrW(0), "b"c}, {Tecla(f.NomeAnimalTextBox, """"c), Tecla(f.NomeAnimalTextBox, "b"c)})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A2_EspecieERacaDigitadasFicamAoSairDaCaixa()
+        Dim cliente = NovoCliente()
+        Using f = Abrir("0", cliente)
+            f.EspecieComboBox.Focus()
+            Digitar(f.EspecieComboBox, "FEL")
+            f.RacaComboBox.Focus()
+            f.RacaComboBox.Text = "" 'apaga a primeira raça, que a troca de espécie mostra
+            Digitar(f.RacaComboBox, "Siam")
+            f.PelagemComboBox.Focus()
+            Assert.Equal({"FELINA", "Siamês"}, {f.EspecieComboBox.Text, f.RacaComboBox.Text})
         End Using
     End Sub
 

@@ -127,6 +127,23 @@ Public Class TestesLivroCaixa
     End Sub
 
     <Fact>
+    Public Sub L3_OMesmoFuncionarioEscolhidoDepoisDeSalvarEAdicionar()
+        Banco.Executar("DELETE FROM livrocaixa WHERE id_assinante = 1") ' abaixo do limite da demonstração
+        Using f As New FormListagemLivroCaixa
+            f.Show()
+            Botao(f, "btnAdicionar").PerformClick()
+            Dim c = Application.OpenForms.OfType(Of FormCadastroLivroCaixa).Last
+            For Each referente In {"FUNCIONÁRIO 1", "FUNCIONÁRIO 2"}
+                c.VeterinarioComboBox.SelectedIndex = 0
+                c.ReferenteTextBox.Text = referente
+                Modais.Executar(Sub() Botao(c, "btnAdicionar").PerformClick())
+            Next
+            Botao(c, "btnCancelar").PerformClick()
+        End Using
+        Assert.Equal("Administrador|Administrador", Banco.Valor("SELECT GROUP_CONCAT(Veterinario ORDER BY Referente SEPARATOR '|') FROM livrocaixa WHERE Referente LIKE 'FUNCIONÁRIO _'"))
+    End Sub
+
+    <Fact>
     Public Sub L3_RecusaDataQueNaoEData()
         Dim c As New FormCadastroLivroCaixa("0", "0")
         c.Show()
@@ -146,6 +163,21 @@ Public Class TestesLivroCaixa
             Assert.Equal({"Exclusão de Registros: Excluir o registro = 07/07/2005 - 33,00?", "Velneza: Excluido registro com sucesso."}, msgs)
             Assert.Equal(0L, Banco.Valor("SELECT COUNT(*) FROM livrocaixa WHERE Referente = 'EXCLUIR'"))
             Assert.Empty(Linhas(f.livrocaixaDataGridView))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub L1_L2_UmCliqueNaLinhaVaziaNaoTiraALinhaDasListagensSeguintes()
+        Lancar("20090101", "10,00", "0,00", "PRIMEIRO")
+        Lancar("20090102", "5,00", "0,00", "ÚLTIMO")
+        Using f = Listagem("01/01/2009", "31/01/2009")
+            Dim g = f.livrocaixaDataGridView
+            g.CurrentCell = g.Rows(g.NewRowIndex).Cells(0)
+            f.FillToolStripButton.PerformClick()
+            Assert.Equal({"PRIMEIRO", "ÚLTIMO"}, g.Rows.Cast(Of DataGridViewRow).Where(Function(l) Not l.IsNewRow).Select(Function(l) CStr(l.Cells(3).Value)))
+            f.ToolStripComboBoxRelatorioTipo.SelectedIndex = 3
+            f.FillToolStripButton.PerformClick()
+            Assert.Equal({"2009|R$ 15,00|R$ 0,00"}, Linhas(g))
         End Using
     End Sub
 
