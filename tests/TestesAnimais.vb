@@ -128,7 +128,7 @@ Public Class TestesAnimais
             f.EspecieComboBox.Focus()
             Digitar(f.EspecieComboBox, "FEL")
             f.RacaComboBox.Focus()
-            f.RacaComboBox.Text = "" 'apaga a primeira raça, que a troca de espécie mostra
+            f.RacaComboBox.Text = "" ' the first breed, which the change of species shows, is erased
             Digitar(f.RacaComboBox, "Siam")
             f.PelagemComboBox.Focus()
             Assert.Equal({"FELINA", "Siamês"}, {f.EspecieComboBox.Text, f.RacaComboBox.Text})

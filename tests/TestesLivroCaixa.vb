@@ -84,7 +84,7 @@ Public Class TestesLivroCaixa
 
     <Fact>
     Public Sub L3_AdicionaComClienteEscolhidoEEditaPelaListagem()
-        Banco.Executar("DELETE FROM livrocaixa WHERE id_assinante = 1") ' abaixo do limite da demonstração
+        Banco.Executar("DELETE FROM livrocaixa WHERE id_assinante = 1") ' under the demo cap
         Dim cliente = Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto, Cidade) VALUES (1, 'CARLOS SOUZA', 'JUNDIAÍ'), (1, 'DORA MELO', 'ITU')")
         Using f As New FormListagemLivroCaixa
             f.Show()
@@ -128,7 +128,7 @@ Public Class TestesLivroCaixa
 
     <Fact>
     Public Sub L3_OMesmoFuncionarioEscolhidoDepoisDeSalvarEAdicionar()
-        Banco.Executar("DELETE FROM livrocaixa WHERE id_assinante = 1") ' abaixo do limite da demonstração
+        Banco.Executar("DELETE FROM livrocaixa WHERE id_assinante = 1") ' under the demo cap
         Using f As New FormListagemLivroCaixa
             f.Show()
             Botao(f, "btnAdicionar").PerformClick()
