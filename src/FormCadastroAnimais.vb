@@ -270,6 +270,15 @@ Partial Public Class FormCadastroAnimais
         Else
             MsgBox("Falha ao executar comando.")
         End If
+        'o relatório financeiro (vendas do pet shop e notas) fica na ficha do proprietário
+        If salvou Then
+            BD.ComandoSQL = "UPDATE clientes SET RelatFinanceiro = @RelatFinanceiro WHERE id_assinante = @id_assinante AND Codigo_Proprietario = @Codigo_Proprietario"
+            BD.CriaComandoSQL()
+            BD.AdicionaParametros("@RelatFinanceiro", RelatFinanceiroTextBox.Text)
+            BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
+            BD.AdicionaParametros("@Codigo_Proprietario", id_Cliente)
+            BD.ExecutaSQL()
+        End If
         BD.Fechar()
 
         'vacina aplicada hoje vai para vacinas aplicadas
@@ -311,6 +320,7 @@ Partial Public Class FormCadastroAnimais
         If SalvarAlteracoes(False) Then
             id_Animal = "0"
             r.LimparCampos(TabControlanimais)
+            RelatFinanceiroTextBox.Text = New ClasseClientes(id_Cliente).relatfinanceiro
             ObitoCheckBox.Checked = False
             VacinaAplicadaDomicilioCheckBox.Checked = False
             CarregaTabelaVacAplic()

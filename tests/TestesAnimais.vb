@@ -91,11 +91,14 @@ Public Class TestesAnimais
             Assert.Equal("", f.UltimaVacina1ComboBox.Text)
             f.NomeAnimalTextBox.Text = "MIMI"
             f.EspecieComboBox.Text = "FELINA"
+            f.RelatFinanceiroTextBox.Text = "NOTA DO PROPRIETARIO"
             Dim msgs = Modais.Executar(Sub() f.btnAdicionar.PerformClick())
             Assert.Single(msgs)
             Assert.Matches("Cadastro n° \d+ de 100 registros permitidos", msgs(0))
             Assert.Equal("", f.NomeAnimalTextBox.Text)
             Assert.Equal("Ana Lima", f.TextBoxNomeCompleto.Text)
+            ' The next animal is the same owner's: the owner's report stays, as saved.
+            Assert.Equal("NOTA DO PROPRIETARIO", f.RelatFinanceiroTextBox.Text)
         End Using
         Assert.Equal("FELINA", Banco.Valor("SELECT Especie FROM animais WHERE NomeAnimal = 'MIMI' AND Codigo_Proprietario = @p0", cliente))
     End Sub
@@ -321,7 +324,8 @@ Public Class TestesAnimais
     Public Sub A11_VendaDoPetShopAoProprietario()
         Dim cliente = NovoCliente()
         Dim item = Banco.Executar("INSERT INTO petshop (id_assinante, Produto, Preco_Venda, Estoque) VALUES (1, 'Shampoo', '20,00', '5')")
-        Using f = Abrir(NovoAnimal(cliente), cliente)
+        Dim animal = NovoAnimal(cliente), venda = Today.ToShortDateString & " - 2 x Shampoo - R$ 40,00"
+        Using f = Abrir(animal, cliente)
             Modais.Executar(Sub() f.btnpetshop.PerformClick(),
                 Sub(v)
                     Dim p = CType(v, FormPetShopVendas)
@@ -331,8 +335,13 @@ Public Class TestesAnimais
                     p.btnSair.PerformClick()
                 End Sub)
             Assert.Same(f.TabPageContab, f.TabControlanimais.SelectedTab)
-            Assert.EndsWith(Today.ToShortDateString & " - 2 x Shampoo - R$ 40,00", f.RelatFinanceiroTextBox.Text)
+            Assert.EndsWith(venda, f.RelatFinanceiroTextBox.Text)
             Assert.Equal("40,00", f.DataGridViewRelatFinanc.Rows(0).Cells("Entrada").Value)
+            f.btnFechar.PerformClick()
+        End Using
+        ' The owner's report is kept with the owner: the sale is there when the animal is opened again.
+        Using f = Abrir(animal, cliente)
+            Assert.EndsWith(venda, f.RelatFinanceiroTextBox.Text)
         End Using
     End Sub
 
