@@ -336,7 +336,7 @@ Partial Public Class FormCadastroAnimais
         FormCalcDose.Show()
     End Sub
 
-    Private Sub btnEstudos_Click(sender As Object, e As EventArgs)
+    Private Sub btnEstudos_Click(sender As Object, e As EventArgs) Handles btnEstudos.Click
         FormListagemEstudos.Show()
 
     End Sub

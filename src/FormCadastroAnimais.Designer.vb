@@ -148,6 +148,7 @@ Partial Class FormCadastroAnimais
         Me.btnRecRapida = New System.Windows.Forms.Button()
         Me.btnDoses = New System.Windows.Forms.Button()
         Me.btnmedicamentos = New System.Windows.Forms.Button()
+        Me.btnEstudos = New System.Windows.Forms.Button()
         Me.TextBoxNomeCompleto = New System.Windows.Forms.TextBox()
         Me.LabelAnimal = New System.Windows.Forms.Label()
         RelatorioClinicoLabel = New System.Windows.Forms.Label()
@@ -1570,6 +1571,7 @@ Partial Class FormCadastroAnimais
         Me.Panel2.Controls.Add(Me.btnRecRapida)
         Me.Panel2.Controls.Add(Me.btnDoses)
         Me.Panel2.Controls.Add(Me.btnmedicamentos)
+        Me.Panel2.Controls.Add(Me.btnEstudos)
         Me.Panel2.Location = New System.Drawing.Point(9, 11)
         Me.Panel2.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
         Me.Panel2.Name = "Panel2"
@@ -1611,6 +1613,18 @@ Partial Class FormCadastroAnimais
         Me.btnTabHonor.Text = " Hon."
         Me.btnTabHonor.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.btnTabHonor.UseVisualStyleBackColor = True
+        '
+        'btnEstudos
+        '
+        Me.btnEstudos.Image = Global.Velneza.My.Resources.Resources.tabela
+        Me.btnEstudos.Location = New System.Drawing.Point(788, 1)
+        Me.btnEstudos.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.btnEstudos.Name = "btnEstudos"
+        Me.btnEstudos.Size = New System.Drawing.Size(65, 80)
+        Me.btnEstudos.TabIndex = 184
+        Me.btnEstudos.Text = "Estudos"
+        Me.btnEstudos.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnEstudos.UseVisualStyleBackColor = True
         '
         'btnEmailVac
         '

@@ -120,6 +120,7 @@ Partial Public Class FormCadastroAnimais
     Friend WithEvents DataGridViewHoraMarcada As DataGridView
     Friend WithEvents Label7 As Label
     Friend WithEvents btnDieta As Button
+    Friend WithEvents btnEstudos As Button
     Friend WithEvents Label8 As Label
     Friend WithEvents BtnReceitas As Button
     Friend WithEvents TabPageContab As TabPage

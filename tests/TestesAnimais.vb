@@ -366,14 +366,16 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A13_MedicamentosDosesHonorariosDietaEReceitaRapida()
+    Public Sub A13_MedicamentosDosesHonorariosEstudosDietaEReceitaRapida()
         Banco.Executar("INSERT INTO medicamentos (id_assinante, NOME) VALUES (1, 'Amoxicilina Teste')")
+        Banco.Executar("INSERT INTO estudos (id_assinante, Especialidade, Titulo, Estudo) VALUES (1, 'Dermatologia', 'Sarna Teste', 'x')")
         Banco.Executar("INSERT INTO alimentos (Cod_Alimento, Alimento) VALUES (9902, 'Frango Teste')")
         Dim cliente = NovoCliente()
         Using f = Abrir(NovoAnimal(cliente), cliente)
             f.btnmedicamentos.PerformClick()
             f.btnDoses.PerformClick()
             f.btnTabHonor.PerformClick()
+            f.btnEstudos.PerformClick()
             f.btnRecRapida.PerformClick()
             AbaAnexos(f)
             f.btnDieta.PerformClick()
@@ -382,10 +384,13 @@ Public Class TestesAnimais
                 Assert.Contains("Amoxicilina Teste", abertas.OfType(Of FormListagemMedicamentos).Single.medicamentosDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells(0).Value)))
                 Assert.Contains("Amoxicilina Teste", abertas.OfType(Of FormCalcDose).Single.MedicamentoComboBox.Items.Cast(Of DataRowView).Select(Function(l) l("NOME").ToString))
                 Assert.Single(abertas.OfType(Of FormListagemHonorarios))
+                Assert.Contains("Sarna Teste", abertas.OfType(Of FormListagemEstudos).Single.estudosDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells(1).Value)))
                 Assert.Contains("Frango Teste", abertas.OfType(Of FormDietaEmag).Single.alimentosDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells(0).Value)))
                 Assert.Equal("10", abertas.OfType(Of FormRecRapida).Single.PesoTextBox.Text)
             Finally
                 abertas.ForEach(Sub(a) a.Close())
+                ' TestesFormsAnimal lists the subscriber's studies whole.
+                Banco.Executar("DELETE FROM estudos WHERE Titulo = 'Sarna Teste'")
             End Try
         End Using
     End Sub
