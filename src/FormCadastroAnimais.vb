@@ -376,7 +376,13 @@ Partial Public Class FormCadastroAnimais
     End Sub
 
     Private Sub btnPreencCartVac_Click(sender As Object, e As EventArgs) Handles btnPreencCartVac.Click
+        'a visualização do Mono desenha a página com a largura e a altura do papel, sem deitá-la:
+        'enquanto ela estiver aberta, o papel de PrintDocument1_QueryPageSettings é dado já deitado
+        Dim Deitar As Printing.QueryPageSettingsEventHandler = Sub(s, p) If p.PageSettings.Landscape Then _
+            p.PageSettings.PaperSize = New Printing.PaperSize(p.PageSettings.PaperSize.PaperName, p.PageSettings.PaperSize.Height, p.PageSettings.PaperSize.Width)
+        AddHandler PrintDocument1.QueryPageSettings, Deitar
         PrintPreviewDialog1.ShowDialog()
+        RemoveHandler PrintDocument1.QueryPageSettings, Deitar
     End Sub
 
     Private Sub btnVisualizarImpresso_Click(sender As Object, e As EventArgs) Handles btnVisualizarImpresso.Click

@@ -267,22 +267,32 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A9_CarteiraDeVacinaPreenchidaNaVisualizacao()
-        Dim cliente = NovoCliente()
-        Using f = Abrir(NovoAnimal(cliente), cliente)
-            Dim paginas As Integer
+    Public Sub A9_CarteiraDeVacinaPreenchidaNaVisualizacaoEmPaisagem()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Banco.Executar("UPDATE clientes SET Endereco = 'Rua A', Fone = '1133334444' WHERE Codigo_Proprietario = @p0", cliente)
+        Banco.Executar("UPDATE animais SET Pelagem = 'Branca' WHERE Codigo_Animal = @p0", animal)
+        ' Where PosicaoCampos puts the eleven fields (the last, the animal's name again, at x = 894).
+        Dim campos = {New Drawing.Point(40, 73), New Drawing.Point(40, 108), New Drawing.Point(180, 108), New Drawing.Point(40, 144), New Drawing.Point(180, 144),
+            New Drawing.Point(40, 179), New Drawing.Point(40, 214), New Drawing.Point(40, 250), New Drawing.Point(40, 285), New Drawing.Point(40, 321), New Drawing.Point(894, 630)}
+        Using f = Abrir(animal, cliente)
+            Dim paginas As Integer, tamanho As Drawing.Size, vazios As New List(Of Drawing.Point)
             AbaAnexos(f)
             AddHandler f.PrintDocument1.EndPrint, Sub(s, e) paginas += 1
             Modais.Executar(Sub() f.btnPreencCartVac.PerformClick(),
                 Sub(p)
-                    Assert.Same(f.PrintDocument1, CType(p, PrintPreviewDialog).Document)
                     Dim fim = Now.AddSeconds(10)
                     While paginas = 0 AndAlso Now < fim
                         Application.DoEvents()
                     End While
+                    ' The page as the preview drew it (Mono keeps it in its control's page_infos).
+                    Dim pagina = CType(CType(GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(CType(p, PrintPreviewDialog).PrintPreviewControl), Drawing.Printing.PreviewPageInfo())(0).Image, Drawing.Bitmap)
+                    tamanho = pagina.Size
+                    vazios.AddRange(campos.Where(Function(c) Not Enumerable.Range(0, 300).Any(Function(i) c.X + i Mod 20 < pagina.Width AndAlso c.Y + i \ 20 < pagina.Height AndAlso pagina.GetPixel(c.X + i Mod 20, c.Y + i \ 20).R < 128)))
                     p.Close()
                 End Sub)
             Assert.Equal(1, paginas)
+            Assert.True(tamanho.Width > tamanho.Height, "página " & tamanho.ToString)
+            Assert.Empty(vazios)
         End Using
     End Sub
 
