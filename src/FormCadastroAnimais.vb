@@ -120,6 +120,7 @@ Partial Public Class FormCadastroAnimais
     Friend WithEvents DataGridViewHoraMarcada As DataGridView
     Friend WithEvents Label7 As Label
     Friend WithEvents btnDieta As Button
+    Friend WithEvents btnEstudos As Button
     Friend WithEvents Label8 As Label
     Friend WithEvents BtnReceitas As Button
     Friend WithEvents TabPageContab As TabPage
@@ -270,6 +271,15 @@ Partial Public Class FormCadastroAnimais
         Else
             MsgBox("Falha ao executar comando.")
         End If
+        ' The financial report (pet shop sales and notes) is kept in the owner's record.
+        If salvou Then
+            BD.ComandoSQL = "UPDATE clientes SET RelatFinanceiro = @RelatFinanceiro WHERE id_assinante = @id_assinante AND Codigo_Proprietario = @Codigo_Proprietario"
+            BD.CriaComandoSQL()
+            BD.AdicionaParametros("@RelatFinanceiro", RelatFinanceiroTextBox.Text)
+            BD.AdicionaParametros("@id_assinante", VG.Id_do_Assinante)
+            BD.AdicionaParametros("@Codigo_Proprietario", id_Cliente)
+            BD.ExecutaSQL()
+        End If
         BD.Fechar()
 
         'vacina aplicada hoje vai para vacinas aplicadas
@@ -311,6 +321,7 @@ Partial Public Class FormCadastroAnimais
         If SalvarAlteracoes(False) Then
             id_Animal = "0"
             r.LimparCampos(TabControlanimais)
+            RelatFinanceiroTextBox.Text = New ClasseClientes(id_Cliente).relatfinanceiro
             ObitoCheckBox.Checked = False
             VacinaAplicadaDomicilioCheckBox.Checked = False
             CarregaTabelaVacAplic()
@@ -365,7 +376,13 @@ Partial Public Class FormCadastroAnimais
     End Sub
 
     Private Sub btnPreencCartVac_Click(sender As Object, e As EventArgs) Handles btnPreencCartVac.Click
+        ' Mono's preview draws the page with the paper's width and height and does not turn it: while it is
+        ' open, the paper of PrintDocument1_QueryPageSettings is given already turned.
+        Dim Deitar As Printing.QueryPageSettingsEventHandler = Sub(s, p) If p.PageSettings.Landscape Then _
+            p.PageSettings.PaperSize = New Printing.PaperSize(p.PageSettings.PaperSize.PaperName, p.PageSettings.PaperSize.Height, p.PageSettings.PaperSize.Width)
+        AddHandler PrintDocument1.QueryPageSettings, Deitar
         PrintPreviewDialog1.ShowDialog()
+        RemoveHandler PrintDocument1.QueryPageSettings, Deitar
     End Sub
 
     Private Sub btnVisualizarImpresso_Click(sender As Object, e As EventArgs) Handles btnVisualizarImpresso.Click

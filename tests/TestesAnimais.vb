@@ -87,6 +87,7 @@ Public Class TestesAnimais
             Assert.Equal("", f.UltimaVacina1ComboBox.Text)
             f.NomeAnimalTextBox.Text = "MIMI"
             f.EspecieComboBox.Text = "FELINA"
+            f.RelatFinanceiroTextBox.Text = "NOTA DO PROPRIETARIO"
             Dim msgs = Modais.Executar(Sub() f.btnAdicionar.PerformClick())
             Assert.Single(msgs)
             Assert.Matches("Cadastro n° \d+ de 100 registros permitidos", msgs(0))
@@ -95,6 +96,8 @@ Public Class TestesAnimais
             f.txtIdade.Text = "3"
             Tecla(f.txtIdade, ChrW(Keys.Enter))
             Assert.Equal(Today.AddDays(-1095).ToString("d/M/yyyy"), String.Join("/", f.NascDiaTextBox.Text, f.NascMesTextBox.Text, f.NascAnoTextBox.Text))
+            ' The next animal is the same owner's: the owner's report stays, as saved.
+            Assert.Equal("NOTA DO PROPRIETARIO", f.RelatFinanceiroTextBox.Text)
         End Using
         Assert.Equal("FELINA", Banco.Valor("SELECT Especie FROM animais WHERE NomeAnimal = 'MIMI' AND Codigo_Proprietario = @p0", cliente))
     End Sub
@@ -272,22 +275,32 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A9_CarteiraDeVacinaPreenchidaNaVisualizacao()
-        Dim cliente = NovoCliente()
-        Using f = Abrir(NovoAnimal(cliente), cliente)
-            Dim paginas As Integer
+    Public Sub A9_CarteiraDeVacinaPreenchidaNaVisualizacaoEmPaisagem()
+        Dim cliente = NovoCliente(), animal = NovoAnimal(cliente)
+        Banco.Executar("UPDATE clientes SET Endereco = 'Rua A', Fone = '1133334444' WHERE Codigo_Proprietario = @p0", cliente)
+        Banco.Executar("UPDATE animais SET Pelagem = 'Branca' WHERE Codigo_Animal = @p0", animal)
+        ' Where PosicaoCampos puts the eleven fields (the last, the animal's name again, at x = 894).
+        Dim campos = {New Drawing.Point(40, 73), New Drawing.Point(40, 108), New Drawing.Point(180, 108), New Drawing.Point(40, 144), New Drawing.Point(180, 144),
+            New Drawing.Point(40, 179), New Drawing.Point(40, 214), New Drawing.Point(40, 250), New Drawing.Point(40, 285), New Drawing.Point(40, 321), New Drawing.Point(894, 630)}
+        Using f = Abrir(animal, cliente)
+            Dim paginas As Integer, tamanho As Drawing.Size, vazios As New List(Of Drawing.Point)
             AbaAnexos(f)
             AddHandler f.PrintDocument1.EndPrint, Sub(s, e) paginas += 1
             Modais.Executar(Sub() f.btnPreencCartVac.PerformClick(),
                 Sub(p)
-                    Assert.Same(f.PrintDocument1, CType(p, PrintPreviewDialog).Document)
                     Dim fim = Now.AddSeconds(10)
                     While paginas = 0 AndAlso Now < fim
                         Application.DoEvents()
                     End While
+                    ' The page as the preview drew it (Mono keeps it in its control's page_infos).
+                    Dim pagina = CType(CType(GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(CType(p, PrintPreviewDialog).PrintPreviewControl), Drawing.Printing.PreviewPageInfo())(0).Image, Drawing.Bitmap)
+                    tamanho = pagina.Size
+                    vazios.AddRange(campos.Where(Function(c) Not Enumerable.Range(0, 300).Any(Function(i) c.X + i Mod 20 < pagina.Width AndAlso c.Y + i \ 20 < pagina.Height AndAlso pagina.GetPixel(c.X + i Mod 20, c.Y + i \ 20).R < 128)))
                     p.Close()
                 End Sub)
             Assert.Equal(1, paginas)
+            Assert.True(tamanho.Width > tamanho.Height, "página " & tamanho.ToString)
+            Assert.Empty(vazios)
         End Using
     End Sub
 
@@ -352,7 +365,8 @@ Public Class TestesAnimais
     Public Sub A11_VendaDoPetShopAoProprietario()
         Dim cliente = NovoCliente()
         Dim item = Banco.Executar("INSERT INTO petshop (id_assinante, Produto, Preco_Venda, Estoque) VALUES (1, 'Shampoo', '20,00', '5')")
-        Using f = Abrir(NovoAnimal(cliente), cliente)
+        Dim animal = NovoAnimal(cliente), venda = Today.ToShortDateString & " - 2 x Shampoo - R$ 40,00"
+        Using f = Abrir(animal, cliente)
             Modais.Executar(Sub() f.btnpetshop.PerformClick(),
                 Sub(v)
                     Dim p = CType(v, FormPetShopVendas)
@@ -362,8 +376,13 @@ Public Class TestesAnimais
                     p.btnSair.PerformClick()
                 End Sub)
             Assert.Same(f.TabPageContab, f.TabControlanimais.SelectedTab)
-            Assert.EndsWith(Today.ToShortDateString & " - 2 x Shampoo - R$ 40,00", f.RelatFinanceiroTextBox.Text)
+            Assert.EndsWith(venda, f.RelatFinanceiroTextBox.Text)
             Assert.Equal("40,00", f.DataGridViewRelatFinanc.Rows(0).Cells("Entrada").Value)
+            f.btnFechar.PerformClick()
+        End Using
+        ' The owner's report is kept with the owner: the sale is there when the animal is opened again.
+        Using f = Abrir(animal, cliente)
+            Assert.EndsWith(venda, f.RelatFinanceiroTextBox.Text)
         End Using
     End Sub
 
@@ -388,14 +407,16 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A13_MedicamentosDosesHonorariosDietaEReceitaRapida()
+    Public Sub A13_MedicamentosDosesHonorariosEstudosDietaEReceitaRapida()
         Banco.Executar("INSERT INTO medicamentos (id_assinante, NOME) VALUES (1, 'Amoxicilina Teste')")
+        Banco.Executar("INSERT INTO estudos (id_assinante, Especialidade, Titulo, Estudo) VALUES (1, 'Dermatologia', 'Sarna Teste', 'x')")
         Banco.Executar("INSERT INTO alimentos (Cod_Alimento, Alimento) VALUES (9902, 'Frango Teste')")
         Dim cliente = NovoCliente()
         Using f = Abrir(NovoAnimal(cliente), cliente)
             f.btnmedicamentos.PerformClick()
             f.btnDoses.PerformClick()
             f.btnTabHonor.PerformClick()
+            f.btnEstudos.PerformClick()
             f.btnRecRapida.PerformClick()
             AbaAnexos(f)
             f.btnDieta.PerformClick()
@@ -404,10 +425,13 @@ Public Class TestesAnimais
                 Assert.Contains("Amoxicilina Teste", abertas.OfType(Of FormListagemMedicamentos).Single.medicamentosDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells(0).Value)))
                 Assert.Contains("Amoxicilina Teste", abertas.OfType(Of FormCalcDose).Single.MedicamentoComboBox.Items.Cast(Of DataRowView).Select(Function(l) l("NOME").ToString))
                 Assert.Single(abertas.OfType(Of FormListagemHonorarios))
+                Assert.Contains("Sarna Teste", abertas.OfType(Of FormListagemEstudos).Single.estudosDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells(1).Value)))
                 Assert.Contains("Frango Teste", abertas.OfType(Of FormDietaEmag).Single.alimentosDataGridView.Rows.Cast(Of DataGridViewRow).Select(Function(l) CStr(l.Cells(0).Value)))
                 Assert.Equal("10", abertas.OfType(Of FormRecRapida).Single.PesoTextBox.Text)
             Finally
                 abertas.ForEach(Sub(a) a.Close())
+                ' TestesFormsAnimal lists the subscriber's studies whole.
+                Banco.Executar("DELETE FROM estudos WHERE Titulo = 'Sarna Teste'")
             End Try
         End Using
     End Sub
