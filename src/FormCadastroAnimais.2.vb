@@ -223,13 +223,14 @@ Partial Public Class FormCadastroAnimais
                           "Data de Nascimento") = MsgBoxResult.No Then Exit Sub
             End If
 
+            Dim idade As Double = Val(Replace(txtIdade.Text, ",", "."))
             Select Case cmbAnos.Text
                 Case "anos"
-                    dias = Int(Val(Replace(txtIdade.Text, ",", ".")) * 365)
+                    dias = Int(idade * 365)
                 Case "meses"
-                    dias = Int(Val(Replace(txtIdade.Text, ",", ".")) * 30)
+                    dias = Int(idade * 30)
                 Case "dias"
-                    dias = Int(Val(Replace(txtIdade.Text, ",", ".")))
+                    dias = Int(idade)
             End Select
 
             Try

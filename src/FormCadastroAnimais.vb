@@ -320,8 +320,10 @@ Partial Public Class FormCadastroAnimais
     Private Sub btnAdicionar_Click(sender As Object, e As EventArgs) Handles btnAdicionar.Click
         If SalvarAlteracoes(False) Then
             id_Animal = "0"
+            ' The owner's report, just saved with the owner, stays for the owner's next animal.
+            Dim RelatFinanceiro As String = RelatFinanceiroTextBox.Text
             r.LimparCampos(TabControlanimais)
-            RelatFinanceiroTextBox.Text = New ClasseClientes(id_Cliente).relatfinanceiro
+            RelatFinanceiroTextBox.Text = RelatFinanceiro
             ObitoCheckBox.Checked = False
             VacinaAplicadaDomicilioCheckBox.Checked = False
             CarregaTabelaVacAplic()

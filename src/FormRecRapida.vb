@@ -246,6 +246,7 @@ Public Class FormRecRapida
 
         End While
         PesoTextBox.Text = xPeso
+        Dim Peso As Double = Val(Replace(xPeso, ",", "."))
         If Len(Criterio) = 0 Then
             VarExata = InputBox("medicamentos:", "Auxiliar de receitas", "medic1, medic2, medic3")
 
@@ -264,8 +265,8 @@ Public Class FormRecRapida
         While dbRotina2.rdrRegistro.Read
 
             CodigoVariavel = dbRotina2.rdrRegistro("Codigo_Medicamento")
-            Receita = IIf(Receita.Length > 0, Receita & vbCrLf & EscreveReceita(CodigoVariavel, Val(Replace(xPeso, ",", ".")), N_Itens),
-                            EscreveReceita(dbRotina2.rdrRegistro("Codigo_Medicamento"), Val(Replace(xPeso, ",", ".")), N_Itens))
+            Receita = IIf(Receita.Length > 0, Receita & vbCrLf & EscreveReceita(CodigoVariavel, Peso, N_Itens),
+                            EscreveReceita(dbRotina2.rdrRegistro("Codigo_Medicamento"), Peso, N_Itens))
             X2 = "INSERT INTO relat_receitas (Codigo_Medicamento,id_assinante,Codigo_Animal,Data) "
             X2 = X2 & " VALUES ("
             X2 = X2 & CodigoVariavel & ", "
