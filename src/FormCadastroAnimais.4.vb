@@ -243,6 +243,7 @@ Partial Public Class FormCadastroAnimais
         End If
         Dim FormVacAplic As New FormCadastroVacAplic("0", id_Animal, "ADICIONAR", UltimaVacina)
         FormVacAplic.ShowDialog()
+        FormVacAplic.Dispose()
         CarregaTabelaVacAplic()
     End Sub
 
@@ -579,6 +580,7 @@ Partial Public Class FormCadastroAnimais
             TabControlanimais.SelectedIndex = 7
             RelatFinanceiroTextBox.Text = RelatFinanceiroTextBox.Text + vbCrLf + FVendas.Vendas
         End If
+        FVendas.Dispose()
     End Sub
 
     Private Sub ButtonVacAplicEditar_Click(sender As System.Object, e As System.EventArgs) Handles ButtonVacAplicEditar.Click
@@ -590,6 +592,7 @@ Partial Public Class FormCadastroAnimais
             If Val(ID) > 0.0 Then
                 Dim FormVacAplic As New FormCadastroVacAplic(ID, "", "EDITAR", "")
                 FormVacAplic.ShowDialog()
+                FormVacAplic.Dispose()
                 CarregaTabelaVacAplic()
             End If
         Catch ex As Exception

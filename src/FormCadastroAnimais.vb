@@ -407,6 +407,7 @@ Partial Public Class FormCadastroAnimais
     Private Sub ButtonCadastraLivroCaixa_Click(sender As Object, e As EventArgs) Handles ButtonCadastraLivroCaixa.Click
         Dim FLivroCaixa As New FormCadastroLivroCaixa("0", id_Cliente)
         FLivroCaixa.ShowDialog()
+        FLivroCaixa.Dispose()
         CarregaTabelaRelatFinanc()
     End Sub
 End Class

@@ -296,6 +296,7 @@ Public Class FormCadastroLivroCaixa
 
         formseleciona.ShowDialog()
         Codigo_Proprietario = formseleciona.Codigo_Proprietario
+        formseleciona.Dispose()
 
         If Val(Codigo_Proprietario) > 0 Then
             id_Cliente = Codigo_Proprietario 'para uso no cadastro

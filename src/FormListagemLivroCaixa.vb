@@ -19,6 +19,7 @@ Public Class FormListagemLivroCaixa
         F_Data.ShowDialog()
         ToolStripTextBoxData1.Text = F_Data.Data1
         ToolStripTextBoxData2.Text = F_Data.Data2
+        F_Data.Dispose()
     End Sub
 
     Private Sub Selecionar()
@@ -385,6 +386,7 @@ Public Class FormListagemLivroCaixa
                 Dim oque As String = "EDITAR"
                 Dim F_Cadastro As New FormCadastroLivroCaixa(Codigo_Referente, "0")
                 F_Cadastro.ShowDialog()
+                F_Cadastro.Dispose()
 
             Catch ex As Exception
                 MsgBox(ex.ToString)

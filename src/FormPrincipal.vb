@@ -29,6 +29,7 @@ Public Class FormPrincipal
         Dim Proprietario As New FormRetornaCodigo_Proprietario("0")
         Proprietario.ShowDialog()
         If Proprietario.Codigo_Proprietario <> "0" Then AbrirAnimal("0", Proprietario.Codigo_Proprietario)
+        Proprietario.Dispose()
     End Sub
 
     Private Sub AbrirAnimal(id_Animal As String, id_Cliente As String)
