@@ -50,52 +50,55 @@ Public Class ClasseAnimais
     Private Sub CarregarVariaveis()
         Dim obj As New ClasseBancoDados("")
         obj.Abrir()
-
-        Dim codigoNumerico As Long
-        ' A non-numeric id leaves the value at 0, and only this number, never the raw string, goes
-        ' into the query.
-        Long.TryParse(codigo_animal, codigoNumerico)
-        ' The subscriber filter keeps another subscriber's animal with the same code from loading.
-        ' The column order here fixes the reader indexes used below.
-        Dim codigoSelect = "SELECT codigo_proprietario, nomecompleto, nomeanimal, sexo, nascdia, nascmes, nascano, especie, raca, codigo_raca, peso, pelagem, identificacao, dataalteracao, relatorioclinico, dataretorno, retornopara, ultimavacina1, proximavacina1, datadaultimavacina1, datadaproximavacina1, ultimavacina2, proximavacina2, datadaultimavacina2, datadaproximavacina2, relatoriodevacinas, relatoriobanhotosa, relatoriohospedagem, hospedagementrada, hospedagemsaida, vacinaaplicadadomicilio, obito, fotoanimal FROM animais WHERE codigo_animal = " & codigoNumerico & " AND id_assinante = " & VG.Id_do_Assinante
-        obj.AtivaRdrRegistro(codigoSelect)
-        obj.rdrRegistro.Read()
-        ' Indexes 0 to 32 follow the SELECT list, so adding or moving a column means renumbering.
-        ' ToString turns a database NULL into an empty string.
-        codigo_proprietario = obj.rdrRegistro(0).ToString
-        nomecompleto = obj.rdrRegistro(1).ToString
-        nomeanimal = obj.rdrRegistro(2).ToString
-        sexo = obj.rdrRegistro(3).ToString
-        nascdia = obj.rdrRegistro(4).ToString
-        nascmes = obj.rdrRegistro(5).ToString
-        nascano = obj.rdrRegistro(6).ToString
-        especie = obj.rdrRegistro(7).ToString
-        raca = obj.rdrRegistro(8).ToString
-        codigo_raca = obj.rdrRegistro(9).ToString
-        peso = obj.rdrRegistro(10).ToString
-        pelagem = obj.rdrRegistro(11).ToString
-        identificacao = obj.rdrRegistro(12).ToString
-        dataalteracao = obj.rdrRegistro(13).ToString
-        relatorioclinico = obj.rdrRegistro(14).ToString
-        dataretorno = obj.rdrRegistro(15).ToString
-        retornopara = obj.rdrRegistro(16).ToString
-        ultimavacina1 = obj.rdrRegistro(17).ToString
-        proximavacina1 = obj.rdrRegistro(18).ToString
-        datadaultimavacina1 = obj.rdrRegistro(19).ToString
-        datadaproximavacina1 = obj.rdrRegistro(20).ToString
-        ultimavacina2 = obj.rdrRegistro(21).ToString
-        proximavacina2 = obj.rdrRegistro(22).ToString
-        datadaultimavacina2 = obj.rdrRegistro(23).ToString
-        datadaproximavacina2 = obj.rdrRegistro(24).ToString
-        relatoriodevacinas = obj.rdrRegistro(25).ToString
-        relatoriobanhotosa = obj.rdrRegistro(26).ToString
-        relatoriohospedagem = obj.rdrRegistro(27).ToString
-        hospedagementrada = obj.rdrRegistro(28).ToString
-        hospedagemsaida = obj.rdrRegistro(29).ToString
-        vacinaaplicadadomicilio = obj.rdrRegistro(30).ToString
-        obito = obj.rdrRegistro(31).ToString
-        fotoanimal = obj.rdrRegistro(32).ToString
-
-        obj.Fechar()
+        Try
+            Dim codigoNumerico As Long
+            ' A non-numeric id leaves the value at 0, and only this number, never the raw string, goes
+            ' into the query.
+            Long.TryParse(codigo_animal, codigoNumerico)
+            ' The subscriber filter keeps another subscriber's animal with the same code from loading.
+            ' The column order here fixes the reader indexes used below.
+            Dim codigoSelect = "SELECT codigo_proprietario, nomecompleto, nomeanimal, sexo, nascdia, nascmes, nascano, especie, raca, codigo_raca, peso, pelagem, identificacao, dataalteracao, relatorioclinico, dataretorno, retornopara, ultimavacina1, proximavacina1, datadaultimavacina1, datadaproximavacina1, ultimavacina2, proximavacina2, datadaultimavacina2, datadaproximavacina2, relatoriodevacinas, relatoriobanhotosa, relatoriohospedagem, hospedagementrada, hospedagemsaida, vacinaaplicadadomicilio, obito, fotoanimal FROM animais WHERE codigo_animal = " & codigoNumerico & " AND id_assinante = " & VG.Id_do_Assinante
+            obj.AtivaRdrRegistro(codigoSelect)
+            ' No row (an id that is not numeric, was deleted or is another subscriber's) leaves the
+            ' fields other than codigo_animal as Nothing.
+            If Not obj.rdrRegistro.Read() Then Return
+            ' Indexes 0 to 32 follow the SELECT list, so adding or moving a column means renumbering.
+            ' ToString turns a database NULL into an empty string.
+            codigo_proprietario = obj.rdrRegistro(0).ToString
+            nomecompleto = obj.rdrRegistro(1).ToString
+            nomeanimal = obj.rdrRegistro(2).ToString
+            sexo = obj.rdrRegistro(3).ToString
+            nascdia = obj.rdrRegistro(4).ToString
+            nascmes = obj.rdrRegistro(5).ToString
+            nascano = obj.rdrRegistro(6).ToString
+            especie = obj.rdrRegistro(7).ToString
+            raca = obj.rdrRegistro(8).ToString
+            codigo_raca = obj.rdrRegistro(9).ToString
+            peso = obj.rdrRegistro(10).ToString
+            pelagem = obj.rdrRegistro(11).ToString
+            identificacao = obj.rdrRegistro(12).ToString
+            dataalteracao = obj.rdrRegistro(13).ToString
+            relatorioclinico = obj.rdrRegistro(14).ToString
+            dataretorno = obj.rdrRegistro(15).ToString
+            retornopara = obj.rdrRegistro(16).ToString
+            ultimavacina1 = obj.rdrRegistro(17).ToString
+            proximavacina1 = obj.rdrRegistro(18).ToString
+            datadaultimavacina1 = obj.rdrRegistro(19).ToString
+            datadaproximavacina1 = obj.rdrRegistro(20).ToString
+            ultimavacina2 = obj.rdrRegistro(21).ToString
+            proximavacina2 = obj.rdrRegistro(22).ToString
+            datadaultimavacina2 = obj.rdrRegistro(23).ToString
+            datadaproximavacina2 = obj.rdrRegistro(24).ToString
+            relatoriodevacinas = obj.rdrRegistro(25).ToString
+            relatoriobanhotosa = obj.rdrRegistro(26).ToString
+            relatoriohospedagem = obj.rdrRegistro(27).ToString
+            hospedagementrada = obj.rdrRegistro(28).ToString
+            hospedagemsaida = obj.rdrRegistro(29).ToString
+            vacinaaplicadadomicilio = obj.rdrRegistro(30).ToString
+            obito = obj.rdrRegistro(31).ToString
+            fotoanimal = obj.rdrRegistro(32).ToString
+        Finally
+            obj.Fechar()
+        End Try
     End Sub
 End Class

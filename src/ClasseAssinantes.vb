@@ -48,10 +48,10 @@ Public Class ClasseAssinantes
     ''' </summary>
     Private Sub CarregarVariaveis()
         ' define SQL
+        Dim conn As New ClasseBancoDados("")
         Try
 
 
-            Dim conn As New ClasseBancoDados("")
             conn.Abrir()
             ' Columns are read back by position, so this list and the indexes 0 to 25 below must
             ' stay in the same order. Add any new column at the end of both.
@@ -91,13 +91,13 @@ Public Class ClasseAssinantes
             direitos = conn.rdrRegistro(24).ToString
             data_venc_assinatura = conn.rdrRegistro(25).ToString
 
-            conn.Fechar()
-
         Catch ex As Exception
 
             ' Any error during the load is shown to the user and then swallowed, so New still
             ' returns. Fields not yet assigned stay Nothing.
             MsgBox(ex.ToString)
+        Finally
+            conn.Fechar()
         End Try
     End Sub
 

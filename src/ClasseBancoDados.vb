@@ -51,7 +51,7 @@ Public Class ClasseBancoDados
                                   "datadaproximavacina2", "relatoriodevacinas", "relatoriobanhotosa",
                                   "relatoriohospedagem", "hospedagementrada", "hospedagemsaida",
                                   "vacinaaplicadadomicilio", "obito", "fotoanimal"}
-    Public Campos4() As String = {"id_assinante,aviso,bairro,celular,cep,cidade,clinica,cnpj,cpf,,crmv1,crmv2,crmv3," &
+    Public Campos4() As String = {"id_assinante,aviso,bairro,celular,cep,cidade,clinica,cnpj,cpf,crmv1,crmv2,crmv3," &
                                   "data_assinatura,data_venc_assinatura,direitos,email,endereco,estado,fone," &
                                   "gmail_email,gmail_senha,id_cidade,observacoes,proprietario,senha,vet1,vet2,vet3"}
     Public Campos5() As String = {"codigo_horarios", "data", "hora", "codigo_tosador", "promocao",
@@ -184,11 +184,11 @@ Public Class ClasseBancoDados
     End Function
 
     Public Function Campos(pasta As String) As String()
-        ' Filters by table name only, across every schema on the server, and returns names
+        ' Filters by table name in the connection's own database, and returns names
         ' alphabetically rather than in table order. Single quotes are doubled to keep the name
         ' inside the literal.
         Dim sqlCamposDaTabela As String =
-            "Select column_name FROM information_schema.columns WHERE table_name = '" _
+            "Select column_name FROM information_schema.columns WHERE table_schema = DATABASE() AND table_name = '" _
             & Replace(pasta, "'", "''") & "' ORDER BY column_name;"
         AtivaRdrRegistro(sqlCamposDaTabela)
 
@@ -201,6 +201,7 @@ Public Class ClasseBancoDados
             listaCampos(n) = rdrRegistro(0).ToString
             n += 1
         Loop
+        rdrRegistro.Close()
 
         ReDim Preserve listaCampos(n - 1)
 
@@ -209,7 +210,7 @@ Public Class ClasseBancoDados
 
     Public Function CarregaPastas() As Array
         Dim sqlCamposDaTabela As String =
-            "Select distinct table_name FROM information_schema.columns WHERE TABLE_SCHEMA LIKE '%ralsanex%' ORDER BY table_name;"
+            "Select distinct table_name FROM information_schema.columns WHERE TABLE_SCHEMA = DATABASE() ORDER BY table_name;"
 
         Dim listaCampos(100) As String
         Dim n As Integer = 0
@@ -220,6 +221,7 @@ Public Class ClasseBancoDados
             listaCampos(n) = rdrRegistro(0).ToString
             n += 1
         Loop
+        rdrRegistro.Close()
 
         ReDim Preserve listaCampos(n - 1)
 
@@ -290,9 +292,9 @@ Public Class ClasseBancoDados
 
                 Else
                     ' Any other non-empty string is taken as a MySQL connection. CloudTemp marks
-                    ' that case while the app runs in local mode, so CriaComandoSQL,
-                    ' CriaDataAdapter and AdicionaParametros build MySQL objects instead of OleDb
-                    ' ones.
+                    ' that case while the app runs in local mode, so AtivaRdrRegistro,
+                    ' AdicionaParametros and ExecutaSQL take their MySQL path instead of the OleDb
+                    ' one.
                     If VG.BancoDadosLocal And OLEDB_Externo = False Then CloudTemp = True
                     ConexaoBD = New MySql.Data.MySqlClient.MySqlConnection(strConexao)
                 End If
@@ -302,9 +304,9 @@ Public Class ClasseBancoDados
 
     Public Sub AtivaRdrRegistro(str As String)
         ' The flags are tested in a fixed order: postal-code cloud, postal-code local, external
-        ' OleDb, then the app-wide mode. On failure rdrRegistro keeps whatever reader it held
-        ' before, and the local-mode OleDb path shows no message. ExecuteReader needs the
-        ' connection opened with Abrir first.
+        ' OleDb, then the app-wide mode. On failure a message is shown and rdrRegistro keeps
+        ' whatever reader it held before. ExecuteReader needs the connection opened with Abrir
+        ' first.
         If CEP_Cloud Then
 
             Try
@@ -361,6 +363,7 @@ Public Class ClasseBancoDados
                                 Dim rdr As OleDb.OleDbDataReader = Comandos.ExecuteReader
                                 rdrRegistro = rdr
                             Catch exc As Exception
+                                MsgBox(exc.ToString)
                             End Try
 
                         Else
@@ -414,12 +417,11 @@ Public Class ClasseBancoDados
     End Property
 
     ''' <summary>
-    ''' The command type follows only the app-wide mode and CloudTemp; the postal-code and external
-    ''' OleDb flags are not consulted here.
+    ''' The command type follows the type of this instance's connection.
     ''' </summary>
     Public Sub CriaComandoSQL()
 
-        If VG.BancoDadosLocal And CloudTemp = False Then
+        If TypeOf ConexaoBD Is OleDb.OleDbConnection Then
 
             Comandos = New OleDb.OleDbCommand(strComandoSQL, ConexaoBD)
 
@@ -453,9 +455,7 @@ Public Class ClasseBancoDados
 
         Else
 
-            ' In local mode with CloudTemp set and CEP_Cloud clear, neither branch adds the
-            ' parameter.
-            If CEP_Cloud Or VG.BancoDadosLocal = False Then
+            If CEP_Cloud Or VG.BancoDadosLocal = False Or CloudTemp Then
 
                 Try
                     Comandos.Parameters.AddWithValue(strNomeParametro, strValor)
@@ -509,7 +509,7 @@ Public Class ClasseBancoDados
     End Function
 
     Public Sub CriaDataAdapter()
-        If VG.BancoDadosLocal And CloudTemp = False Then
+        If TypeOf ConexaoBD Is OleDb.OleDbConnection Then
             DataAdapter = New OleDb.OleDbDataAdapter
         Else
             DataAdapter = New MySql.Data.MySqlClient.MySqlDataAdapter
@@ -537,9 +537,9 @@ Public Class ClasseBancoDados
         ' tabela and id are concatenated into the SQL unchanged and must be valid identifiers.
         AtivaRdrRegistro("SELECT MAX(" & id & ") FROM " & tabela)
         rdrRegistro.Read()
-        ' MAX over an empty table returns NULL, which does not convert to Integer, so this needs
-        ' at least one row. Example: a MAX of 41 returns "42".
-        prox_id = rdrRegistro(0).ToString
+        ' MAX over an empty table returns NULL, read as 0, so the first id is "1". Example: a MAX
+        ' of 41 returns "42".
+        prox_id = Val(rdrRegistro(0).ToString)
         rdrRegistro.Dispose()
         prox_id += 1
 
@@ -552,7 +552,7 @@ Public Class ClasseBancoDados
 
         AtivaRdrRegistro("SELECT MAX(" & id & ") FROM " & tabela)
         rdrRegistro.Read()
-        prox_id = rdrRegistro(0).ToString
+        prox_id = Val(rdrRegistro(0).ToString)
         rdrRegistro.Dispose()
 
         Return prox_id.ToString
@@ -613,10 +613,6 @@ Public Class ClasseBancoDados
         ' Counts only the current subscriber's rows, so the table must have an id_assinante
         ' column.
         AtivaRdrRegistro("SELECT COUNT(*) FROM " & Tabela & " WHERE id_assinante = " & VG.Id_do_Assinante)
-
-        ' Every call replaces the clipboard contents with the query text; Clipboard needs an STA
-        ' thread.
-        Clipboard.SetText("SELECT COUNT(*) FROM " & Tabela & " WHERE id_assinante = " & VG.Id_do_Assinante)
 
         Try
             rdrRegistro.Read()

@@ -63,10 +63,9 @@ Public Class ClasseUsuarios
             Cabecalho = "S"
             Cab_Ind = "N"
             Logotipo = "N"
+        Finally
+            bd.Fechar()
         End Try
-
-
-        bd.Fechar()
 
 
     End Sub

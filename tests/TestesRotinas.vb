@@ -65,4 +65,47 @@ Public Class TestesRotinas
         bd.Fechar()
     End Sub
 
+    <Fact>
+    Public Sub ListasDeCamposEPastasLiberamAConexao()
+        Dim bd As New ClasseBancoDados
+        bd.Abrir()
+        Assert.Equal({"Codigo_Tosador", "id_assinante", "Tosador"}, bd.Campos("tosadores"))
+        Assert.NotNull(bd.RetornaTable("SELECT 1"))
+        Assert.Contains("tosadores", CType(bd.CarregaPastas(), String()))
+        Assert.NotNull(bd.RetornaTable("SELECT 1"))
+        bd.Fechar()
+    End Sub
+
+    <Fact>
+    Public Sub ProximoIdDeTabelaVazia()
+        Dim bd As New ClasseBancoDados
+        bd.Abrir()
+        Assert.Equal("1", bd.Proximo_Maior_Id("vendedores", "Codigo_Vendedor"))
+        Assert.Equal("0", bd.Maior_Id("vendedores", "Codigo_Vendedor"))
+        bd.Fechar()
+    End Sub
+
+    <Fact>
+    Public Sub ComandosSeguemOTipoDaConexao()
+        Dim modo As Boolean = VG.BancoDadosLocal
+        VG.BancoDadosLocal = True
+        Try
+            ' Local mode, postal-code database in the cloud: MySQL.
+            Dim cep As New ClasseBancoDados("CEP")
+            Assert.Equal(1, cep.RetornaTable("SELECT 1").Rows.Count)
+            ' Local mode, a MySQL connection of its own: the parameters reach the command.
+            Dim bd As New ClasseBancoDados(VG.strConexaoCloud)
+            bd.Abrir()
+            bd.ComandoSQL = "INSERT INTO tosadores (id_assinante, Tosador) VALUES (@id, @nome)"
+            bd.CriaComandoSQL()
+            bd.AdicionaParametros("@id", VG.Id_do_Assinante)
+            bd.AdicionaParametros("@nome", "Modo local")
+            Assert.True(bd.ExecutaSQL())
+            bd.Fechar()
+            Assert.Equal(1L, Convert.ToInt64(Banco.Valor("SELECT COUNT(*) FROM tosadores WHERE Tosador = 'Modo local'")))
+        Finally
+            VG.BancoDadosLocal = modo
+        End Try
+    End Sub
+
 End Class
