@@ -128,7 +128,8 @@ Partial Public Class ClasseRotinas
                     ' The file is opened in append mode. If the user continues into an existing
                     ' folder for today, the new INSERTs go after what the file already holds.
                     ' Names follow Year_Month_Day_table.sql with no zero padding.
-                    Dim comando As System.IO.StreamWriter = New System.IO.StreamWriter(DestinoBkp &
+                    ' Using closes the file however the table ends, keeping the rows written so far.
+                    Using comando As System.IO.StreamWriter = New System.IO.StreamWriter(DestinoBkp &
                                                                     Today.Year.ToString &
                                                                     "_" & Today.Month.ToString &
                                                                     "_" & Today.Day.ToString &
@@ -174,10 +175,10 @@ Partial Public Class ClasseRotinas
                             comando.WriteLine(Sql)
                         End While
                         CB.Fechar()
-                        comando.Close()
                     Else
                         MsgBox("Erro ao abrir a pasta " & TabelaSplit(Ti))
                     End If
+                    End Using
                 End If
             End If
         Next Ti
@@ -242,10 +243,9 @@ Partial Public Class ClasseRotinas
     ''' </summary>
     Public Function ExisteTabela(ByVal tabela As String)
         Dim Retorno As Boolean = True
+        Dim c As New ClasseBancoDados
 
         Try
-            Dim c As New ClasseBancoDados
-
             c.Abrir()
             Dim Sql = "Select * FROM " & tabela
             c.AtivaRdrRegistro(Sql)
@@ -254,6 +254,8 @@ Partial Public Class ClasseRotinas
 
         Catch ex As Exception
             Retorno = False
+        Finally
+            c.Fechar()
         End Try
         Return Retorno
     End Function
@@ -284,7 +286,7 @@ Partial Public Class ClasseRotinas
             Dim ipEndPoint = New System.Net.IPEndPoint(addresses(0), 123)
 
             'NTP uses UDP
-            Dim socket = New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork,
+            Using socket = New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork,
                                                        System.Net.Sockets.SocketType.Dgram,
                                                        System.Net.Sockets.ProtocolType.Udp)
 
@@ -300,7 +302,7 @@ Partial Public Class ClasseRotinas
             ' The reply overwrites the same 48-byte buffer, since the request bytes are no longer
             ' needed.
             socket.Receive(ntpData)
-            socket.Close()
+            End Using
 
             'Offset to get to the "Transmit Timestamp" field (time at which the reply 
             'departed the server for the client, in 64-bit timestamp format."
@@ -436,7 +438,7 @@ Partial Public Class ClasseRotinas
         '
         Dim Tabela(36) As String
 
-        Tabela(0) = "CREATE TABLE acessos (Codigo_Acesso  int IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(0) = "CREATE TABLE acessos (Codigo_Acesso  int AUTO_INCREMENT Not NULL PRIMARY KEY," &
         "id_assinante int," &
         "Codigo_Formulario int," &
         "data_hora varchar(30)," &
@@ -444,12 +446,12 @@ Partial Public Class ClasseRotinas
         "acao varchar(1)," &
         "CodigoDoRegistro int)"
 
-        Tabela(1) = "CREATE TABLE agendadecompromissos (Codigo_Compromisso int IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(1) = "CREATE TABLE agendadecompromissos (Codigo_Compromisso int AUTO_INCREMENT Not NULL PRIMARY KEY," &
               "id_assinante int," &
               "Data varchar(10)," &
               "Compromissos text);"
 
-        Tabela(2) = "CREATE TABLE agendatelefonica (Codigo_Nome  int IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(2) = "CREATE TABLE agendatelefonica (Codigo_Nome  int AUTO_INCREMENT Not NULL PRIMARY KEY," &
               "id_assinante int," &
               "Nome varchar(50)," &
               "Fone varchar(50)," &
@@ -460,7 +462,7 @@ Partial Public Class ClasseRotinas
               "CEP varchar(10)," &
               "Email varchar(60));"
 
-        Tabela(3) = "CREATE TABLE alimentos (Cod_Alimento int IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(3) = "CREATE TABLE alimentos (Cod_Alimento int AUTO_INCREMENT Not NULL PRIMARY KEY," &
               "Alimento varchar(20)," &
               "MatSeca varchar(16)," &
               "ProtBruta varchar(16)," &
@@ -471,7 +473,7 @@ Partial Public Class ClasseRotinas
               "LMax varchar(4)," &
               "PMax varchar(4));"
 
-        Tabela(4) = "CREATE TABLE animais (Codigo_Animal int IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(4) = "CREATE TABLE animais (Codigo_Animal int AUTO_INCREMENT Not NULL PRIMARY KEY," &
         "id_assinante int," &
         "Codigo_Proprietario int," &
         "Codigo_Raca int," &
@@ -508,7 +510,7 @@ Partial Public Class ClasseRotinas
               "FotoAnimal varchar(50)," &
               "Inativo varchar(1));"
 
-        Tabela(5) = "CREATE TABLE assinantes (id_assinante int IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(5) = "CREATE TABLE assinantes (id_assinante int AUTO_INCREMENT Not NULL PRIMARY KEY," &
               "vet1 varchar(50)," &
               "vet2 varchar(50)," &
               "vet3 varchar(50)," &
@@ -536,7 +538,7 @@ Partial Public Class ClasseRotinas
               "direitos varchar(1)," &
               "data_venc_assinatura varchar(12));"
 
-        Tabela(6) = "CREATE TABLE bthorarios (Codigo_Horarios IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(6) = "CREATE TABLE bthorarios (Codigo_Horarios int AUTO_INCREMENT Not NULL PRIMARY KEY," &
               "id_assinante int," &
               "Data varchar(10)," &
               "Hora varchar(5)," &
@@ -551,24 +553,24 @@ Partial Public Class ClasseRotinas
               "Status varchar(1)," &
               "Codigo_Procedimento VARCHAR(10));"
 
-        Tabela(7) = "CREATE TABLE btlembretes (Codigo_Lembrete IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(7) = "CREATE TABLE btlembretes (Codigo_Lembrete int AUTO_INCREMENT Not NULL PRIMARY KEY," &
               "id_assinante int," &
               "LEMBRETE text," &
               "Data varchar(10)," &
               "Despesa varchar(15));"
 
-        Tabela(8) = "CREATE TABLE btprecos (Codigo_Precos IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(8) = "CREATE TABLE btprecos (Codigo_Precos int AUTO_INCREMENT Not NULL PRIMARY KEY," &
               "id_assinante int," &
               "Codigo_Raca int," &
               "Codigo_Procedimento int," &
               "Valor varchar(15));"
 
-        Tabela(9) = "CREATE TABLE btprocedimentos (Codigo_Procedimento IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(9) = "CREATE TABLE btprocedimentos (Codigo_Procedimento int AUTO_INCREMENT Not NULL PRIMARY KEY," &
         "Antigo_Codigo_Procedimento int," &
         "id_assinante int," &
         "Procedimento varchar(25));"
 
-        Tabela(10) = "CREATE TABLE clientes (Codigo_Proprietario IDENTITY Not NULL PRIMARY KEY," &
+        Tabela(10) = "CREATE TABLE clientes (Codigo_Proprietario int AUTO_INCREMENT Not NULL PRIMARY KEY," &
         "Antigo_Codigo_Proprietario int," &
         "id_assinante int," &
         "NomeCompleto varchar(50)," &
@@ -594,7 +596,7 @@ Partial Public Class ClasseRotinas
         "Convenio varchar(50)," &
         "FormaPag varchar(30));"
 
-        Tabela(11) = "CREATE TABLE clin_horarios (Codigo_Horarios IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(11) = "CREATE TABLE clin_horarios (Codigo_Horarios int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
         "id_assinante int," &
         "Data varchar(10)," &
         "Horario varchar(5)," &
@@ -606,7 +608,7 @@ Partial Public Class ClasseRotinas
         "Pago varchar(1)," &
         "Domic varchar(1));"
 
-        Tabela(12) = "CREATE TABLE contaspagar (Codigo_ContasPagar IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(12) = "CREATE TABLE contaspagar (Codigo_ContasPagar int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "DtParaPgto varchar(8)," &
           "ValorCompra varchar(11)," &
@@ -618,22 +620,22 @@ Partial Public Class ClasseRotinas
           "Referente text);"
 
 
-        Tabela(13) = "CREATE TABLE convenios (Codigo_Convenio IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(13) = "CREATE TABLE convenios (Codigo_Convenio int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Convenio varchar(30)," &
           "Beneficio varchar(50));"
 
-        Tabela(14) = "CREATE TABLE espfarm (Codigo_EspFarm IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(14) = "CREATE TABLE espfarm (Codigo_EspFarm int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "Descritivo varchar(50)," &
           "id_assinante int);"
 
-        Tabela(15) = "CREATE TABLE estudos (Codigo_Estudo IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(15) = "CREATE TABLE estudos (Codigo_Estudo int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Especialidade varchar(15)," &
           "Titulo varchar(20)," &
           "Estudo text);"
 
-        Tabela(16) = "CREATE TABLE ex_laboratorio (Codigo_exame IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(16) = "CREATE TABLE ex_laboratorio (Codigo_exame int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Especie varchar(10)," &
           "Tipo varchar(50)," &
@@ -641,10 +643,10 @@ Partial Public Class ClasseRotinas
           "Minimo double," &
           "Maximo double);"
 
-        Tabela(17) = "CREATE TABLE formularios (Codigo_Formulario IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(17) = "CREATE TABLE formularios (Codigo_Formulario int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "Formulario varchar(25));"
 
-        Tabela(18) = "CREATE TABLE fornecedores (Codigo_Fornecedor IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(18) = "CREATE TABLE fornecedores (Codigo_Fornecedor int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "Antigo_Codigo_Fornecedor int," &
           "id_assinante int," &
           "Fornecedor varchar(50)," &
@@ -656,24 +658,24 @@ Partial Public Class ClasseRotinas
           "Email varchar(50)," &
           "Observacoes text);"
 
-        Tabela(19) = "CREATE TABLE honorarios (Código IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(19) = "CREATE TABLE honorarios (Código int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Categoria int," &
           "Procedimento varchar(50)," &
           "Valor varchar(10));"
 
-        Tabela(20) = "CREATE TABLE impressos (id_impresso IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(20) = "CREATE TABLE impressos (id_impresso int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "nome varchar(50)," &
           "rtf text);"
 
 
-        Tabela(21) = "CREATE TABLE linksinternet (Codigo_Link IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(21) = "CREATE TABLE linksinternet (Codigo_Link int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Titulo varchar(50)," &
           "Link varchar(150));"
 
-        Tabela(22) = "CREATE TABLE livrocaixa (Codigo_Referente IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(22) = "CREATE TABLE livrocaixa (Codigo_Referente int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Codigo_Proprietario int," &
           "Data varchar(10)," &
@@ -686,7 +688,7 @@ Partial Public Class ClasseRotinas
           "Haver varchar(12)," &
           "FormaDePgto varchar(30));"
 
-        Tabela(23) = "CREATE TABLE medicamentos (Codigo_Medicamento IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(23) = "CREATE TABLE medicamentos (Codigo_Medicamento int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "ESPFARM varchar(50)," &
           "NOME varchar(100)," &
@@ -708,7 +710,7 @@ Partial Public Class ClasseRotinas
           "LINHA varchar(15)," &
           "Codigo_EspFarm int);"
 
-        Tabela(24) = "CREATE TABLE petshop (Codigo_Item IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(24) = "CREATE TABLE petshop (Codigo_Item int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Produto varchar(30)," &
           "CodigoDeBarra varchar(20)," &
@@ -721,55 +723,55 @@ Partial Public Class ClasseRotinas
           "Calculo varchar(6)," &
           "Fornecedor varchar(50));"
 
-        Tabela(25) = "CREATE TABLE racas (Codigo_Raca IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(25) = "CREATE TABLE racas (Codigo_Raca int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Especie varchar(15)," &
           "Raca varchar(50));"
 
-        Tabela(26) = "CREATE TABLE receitas (Codigo_Receita IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(26) = "CREATE TABLE receitas (Codigo_Receita int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Nome varchar(50)," &
           "Receita text);"
 
-        Tabela(27) = "CREATE TABLE relat_receitas (Codigo_Relat_Rec IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(27) = "CREATE TABLE relat_receitas (Codigo_Relat_Rec int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "Codigo_Medicamento int," &
           "Codigo_Animal int," &
           "id_assinante int," &
           "Data varchar(10));"
 
-        Tabela(28) = "CREATE TABLE relat_vendas (Codigo_Relat_Venda IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(28) = "CREATE TABLE relat_vendas (Codigo_Relat_Venda int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Codigo_Proprietario int," &
           "Codigo_Item int," &
           "Unidades int," &
           "Data varchar(10));"
 
-        Tabela(29) = "CREATE TABLE tosadores (Codigo_Tosador IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(29) = "CREATE TABLE tosadores (Codigo_Tosador int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Tosador varchar(30));"
 
-        Tabela(30) = "CREATE TABLE usuarios (Cod_Usuario IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(30) = "CREATE TABLE usuarios (Cod_Usuario int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Usuario varchar(50)," &
           "NivelAcesso varchar(1)," &
           "Profissao varchar(25)," &
           "Senha varchar(6));"
 
-        Tabela(31) = "CREATE TABLE vacinas (Codigo_Vacina IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(31) = "CREATE TABLE vacinas (Codigo_Vacina int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Vacina varchar(50));"
 
-        Tabela(32) = "CREATE TABLE vacinasaplicadas (Codigo_VacinaAplicada IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(32) = "CREATE TABLE vacinasaplicadas (Codigo_VacinaAplicada int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Codigo_Animal int," &
           "VacinaAplicada varchar(50)," &
           "Data varchar(10));"
 
-        Tabela(33) = "CREATE TABLE vendedores (Codigo_Vendedor IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(33) = "CREATE TABLE vendedores (Codigo_Vendedor int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
           "id_assinante int," &
           "Vendedor varchar(25));"
 
-        Tabela(34) = "CREATE TABLE castracoes (Codigo_Castracao IDENTITY NOT NULL PRIMARY KEY," &
+        Tabela(34) = "CREATE TABLE castracoes (Codigo_Castracao int AUTO_INCREMENT NOT NULL PRIMARY KEY," &
         "id_assinante int," &
         "DataCastracao varchar(10)," &
         "DataPrevista varchar(10)," &
@@ -780,16 +782,16 @@ Partial Public Class ClasseRotinas
         ' statement means raising this bound as well.
         For T As Integer = 0 To 34
             Try
-                Dim Sql As String = "IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME = " & CrBD.Pastas(T) & ") BEGIN " & Tabela(T) & " END"
-                CrBD.ComandoSQL = Tabela(T)
+                ' A table that already exists is left as it is.
+                Dim Sql As String = Replace(Tabela(T), "CREATE TABLE ", "CREATE TABLE IF NOT EXISTS ")
+                CrBD.ComandoSQL = Sql
                 CrBD.CriaComandoSQL()
 
                 If Not CrBD.ExecutaSQL() Then
-                    ' Messages name the table through CrBD.Pastas(T), so that list has to follow
-                    ' the same order as Tabela.
-                    MsgBox("Falha ao criar tabela " & CrBD.Pastas(T))
+                    ' Messages name the table from its own statement, the third word of Tabela(T).
+                    MsgBox("Falha ao criar tabela " & Split(Tabela(T))(2))
                 Else
-                    MsgBox("Criada a tabela " & CrBD.Pastas(T))
+                    MsgBox("Criada a tabela " & Split(Tabela(T))(2))
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message)

@@ -415,11 +415,13 @@ Partial Public Class ClasseRotinas
         Dim ds As New DataSet()
 
         ' XML that cannot be read leaves an empty DataSet, and callers must cope with missing
-        ' tables.
+        ' tables. Such a file is deleted, so the next call for that year asks the service again.
         Try
             ds.ReadXml(reader)
+            reader.Close()
         Catch ex As Exception
-
+            reader.Close()
+            File.Delete(DirFeriados & ano & "_feriados.xml")
         End Try
 
         Return ds

@@ -164,9 +164,6 @@ Public Class TestesAnimais
     <Fact>
     Public Sub A3_CalendarioTiraDoDomingoEDoFeriadoBaixadoDoServico()
         Dim cache = Path.Combine(Pasta, "Arquivos", "xml", "2027_feriados.xml")
-        ' FeriadosTabela leaves its XmlReader open: the file is free again once the collector has run.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         File.Delete(cache)
         Dim cliente = NovoCliente()
         Using f = Abrir(NovoAnimal(cliente), cliente)

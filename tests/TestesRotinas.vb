@@ -65,4 +65,34 @@ Public Class TestesRotinas
         bd.Fechar()
     End Sub
 
+    <Fact>
+    Public Sub CriarTabelasOleDBCriaCadaTabelaNaNuvem()
+        ' The routine runs on an empty database of its own; each table's message names that table.
+        Dim nuvem As String = VG.strConexaoCloud
+        Dim atual As String = CStr(Banco.Valor("SELECT DATABASE()"))
+        Dim nome As String = atual & "_oledb"
+        Banco.Executar("DROP DATABASE IF EXISTS " & nome & "; CREATE DATABASE " & nome & " CHARACTER SET utf8")
+        Try
+            VG.strConexaoCloud = nuvem.Replace("database=" & atual, "database=" & nome)
+            Dim msgs = Modais.Executar(Sub() r.CriarTabelasOleDB())
+            Assert.Equal(35, msgs.Count)
+            Assert.All(msgs, Sub(m) Assert.Contains(": Criada a tabela ", m))
+            Assert.EndsWith(": Criada a tabela castracoes", msgs(34))
+        Finally
+            VG.strConexaoCloud = nuvem
+        End Try
+        Assert.Equal(35L, Banco.Valor("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0", nome))
+        Banco.Executar("DROP DATABASE " & nome)
+    End Sub
+
+    <Fact>
+    Public Sub FeriadosRespostaIlegivelNaoFicaNoCache()
+        ' A year whose cached answer is not XML finds no holiday once, then asks the service again.
+        Dim cache = Path.Combine(Path.GetDirectoryName(GetType(ClasseRotinas).Assembly.Location), "Arquivos", "xml", "2029_feriados.xml")
+        File.WriteAllText(cache, "Token inválido")
+        Assert.False(r.EFeriado(#12/25/2029#))
+        Assert.True(r.EFeriado(#12/25/2029#))
+        Assert.StartsWith("<?xml", File.ReadAllText(cache))
+    End Sub
+
 End Class
