@@ -80,12 +80,13 @@ Partial Public Class ClasseRotinas
         Dim oUsers As ClasseUsuarios
         Try
             retorno = banco.rdrRegistro("rtf").ToString
-            banco.Fechar()
             retorno = Replace(retorno, "¨", "'")
             retorno = Replace(retorno, "^", "'")
             retorno = Replace(retorno, "~", "\")
         Catch ex As Exception
             MsgBox(ex.ToString, , "Texto rtf Cabeçalho")
+        Finally
+            banco.Fechar()
         End Try
         oUsers = New ClasseUsuarios(VG.Cod_Usuario)
         Return retorno
@@ -95,8 +96,8 @@ Partial Public Class ClasseRotinas
 
         Cursor.Current = Cursors.WaitCursor
 
-        Dim oExcel As New Microsoft.Office.Interop.Excel.Application
         If xDataGrid.Rows.Count > 0 Then
+            Dim oExcel As New Microsoft.Office.Interop.Excel.Application
             Try
                 oExcel.Application.Workbooks.Add()
 
@@ -109,7 +110,7 @@ Partial Public Class ClasseRotinas
 
                 For i = 0 To xDataGrid.Rows.Count - 2
                     For j As Integer = 0 To xDataGrid.Columns.Count - 1
-                        oExcel.Cells(i + 2, j + 1) = xDataGrid.Rows(i).Cells(j).Value.ToString
+                        oExcel.Cells(i + 2, j + 1) = Convert.ToString(xDataGrid.Rows(i).Cells(j).Value)
                     Next
                 Next
 
@@ -120,8 +121,8 @@ Partial Public Class ClasseRotinas
                 MessageBox.Show("Erro : " & ex.Message)
                 oExcel.Quit()
             End Try
-            Cursor.Current = Cursors.Default
         End If
+        Cursor.Current = Cursors.Default
 
     End Sub
 
@@ -146,7 +147,7 @@ Partial Public Class ClasseRotinas
             For i = 0 To arrColunas.Length - 1
                 texto = texto & "<" & arrColunas(i) & ">"
                 Try
-                    texto = texto & banco1.rdrRegistro(arrColunas(i)).ToString
+                    texto = texto & System.Security.SecurityElement.Escape(banco1.rdrRegistro(arrColunas(i)).ToString)
                 Catch ex As Exception
 
                 End Try
@@ -176,7 +177,7 @@ Partial Public Class ClasseRotinas
             texto = texto & "<" & pasta & ">"
             For coluna = 0 To xDataGrid.ColumnCount - 1
                 texto = texto & "<" & xDataGrid.Columns(coluna).Name & ">"
-                texto = texto & xDataGrid.Rows(linha).Cells(coluna).Value.ToString
+                texto = texto & System.Security.SecurityElement.Escape(Convert.ToString(xDataGrid.Rows(linha).Cells(coluna).Value))
                 texto = texto & "</" & xDataGrid.Columns(coluna).Name & ">"
             Next
             texto = texto & vbTab & "</" & pasta & ">" & vbCrLf
@@ -204,8 +205,9 @@ Partial Public Class ClasseRotinas
             html = html & "<td>" & TransformaHtml(conteudo) & "</td>" _
            & vbCrLf
         Next
-        html = html & "</tr>" & vbCrLf & "<tr>" & vbCrLf
+        html = html & "</tr>" & vbCrLf
         For linha = 0 To xDataGrid.RowCount - 1
+            html = html & "<tr>" & vbCrLf
             For coluna = 0 To xDataGrid.ColumnCount - 1
                 Try
                     conteudo = xDataGrid.Rows(linha).Cells(coluna).Value
@@ -265,9 +267,10 @@ Partial Public Class ClasseRotinas
             Else
                 MsgBox("Erro ao gravar acesso")
             End If
-            banco.Fechar()
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            banco.Fechar()
         End Try
 
     End Sub

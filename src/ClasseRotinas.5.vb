@@ -58,13 +58,14 @@ Partial Public Class ClasseRotinas
                     Case "Data_Prox_Vac_1", "Data_Prox_Vac_2"
                         If (Reg.rdrRegistro(i)).ToString().Length > 2 Then
                             stValor = DesinverteData(stValor)
-                            If stValor < Today.ToShortDateString Then
+                            ' Compared in the stored yyyyMMdd form, which sorts as the dates do.
+                            If (Reg.rdrRegistro(i)).ToString() < DataInvertida(Today, False) Then
                                 stHTmlValor = "<td bgcolor = 'red'><font color = 'white'><input type='text' name='xxx' size = 7 maxlength=8  value = '{" + stValor + "}'></font></td>"
                             End If
-                            If stValor = Today.ToShortDateString Then
+                            If (Reg.rdrRegistro(i)).ToString() = DataInvertida(Today, False) Then
                                 stHTmlValor = "<td bgcolor = 'yellow'><font color = 'white'><input type='text' name='xxx' size = 7 maxlength=8  value = '{" + stValor + "}'></font></td>"
                             End If
-                            If stValor = Today.ToShortDateString Then
+                            If (Reg.rdrRegistro(i)).ToString() > DataInvertida(Today, False) Then
                                 stHTmlValor = "<td bgcolor = 'green'><font color = 'white'><input type='text' name='xxx' size = 7 maxlength=8  value = '{" + stValor + "}'></font></td>"
                             End If
                         End If
@@ -130,9 +131,10 @@ Partial Public Class ClasseRotinas
         Dim Contador As Integer = 0
         Try
             While Numero > 0
-                ' Each search starts one past the previous match, so overlapping occurrences are
-                ' counted; an exception returns the count reached so far.
-                Numero = InStr(Numero + 1, Texto, Caractere)
+                ' The first search starts at position 1 and each later one one past the previous
+                ' match, so overlapping occurrences are counted; an exception returns the count
+                ' reached so far.
+                Numero = InStr(If(Contador = 0, 1, Numero + 1), Texto, Caractere)
                 If Numero > 0 Then Contador = Contador + 1
             End While
         Catch ex As Exception
@@ -232,8 +234,7 @@ Partial Public Class ClasseRotinas
 #Region "SUBSTITUI STRING POR OUTRA STRING"
     Public Function LocalizarSubstituir(ByVal Texto As String, ByVal Localizar As String, ByVal Substituta As String) As String
         Dim aux As Integer
-        ' Returns early when both strings are equal, since each pass searches again from the start
-        ' of the text.
+        ' Returns early when both strings are equal, as there is nothing to change.
         If Localizar = Substituta Then Return Texto
 
         Try
@@ -254,7 +255,9 @@ Partial Public Class ClasseRotinas
                         ' gives "a", Right 3-(2+1-1)=1 gives "b", result "a/b".
                         Texto = Strings.Left(Texto, aux - 1) + Substituta + Strings.Right(Texto, Len(Texto) - (aux + Len(Localizar) - 1))
                 End Select
-                aux = InStr(1, Texto, Localizar)
+                ' The next search starts after the replacement, so a Substituta that holds
+                ' Localizar is not searched again.
+                aux = InStr(aux + Len(Substituta), Texto, Localizar)
             End While
         Catch ex As Exception
         End Try
@@ -503,6 +506,7 @@ Partial Public Class ClasseRotinas
             End While
             Reg.rdrRegistro.Close()
         Catch ex As Exception
+            MsgBox(ex.ToString, MsgBoxStyle.Critical, "Rotina CriaMatrizCampos")
         End Try
 
         Reg.Fechar()
@@ -545,7 +549,7 @@ Partial Public Class ClasseRotinas
                 Local = InputBox("Informe a localização do arquivo", Titulo, xPadrao)
                 ' Dir returns an empty string when nothing matches the path, which triggers the
                 ' retry prompt.
-                If Len(Dir(Local)) = 0 Then
+                If Len(Dir(Local, FileAttribute.Directory)) = 0 Then
                     If MsgBox("O diretório " & Local & " não é válido. Tentar novamente?", MsgBoxStyle.Critical + MsgBoxStyle.RetryCancel, "Mudança de Diretório") = MsgBoxResult.Cancel Then
                         ' On Cancel the last text typed is returned without having been validated.
                         Exit While

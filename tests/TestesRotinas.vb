@@ -28,6 +28,49 @@ Public Class TestesRotinas
         Assert.Equal("/a/b/", r.LocalizarSubstituir("-a-b-", "-", "/"))
         Assert.Equal("xxcxx", r.LocalizarSubstituir("xxabxx", "ab", "c"))
         Assert.Equal("abab", r.LocalizarSubstituir("abab", "ab", "ab"))
+        ' A replacement holding the searched text (run apart, so a hang fails instead of stopping the run).
+        Dim dobra = Threading.Tasks.Task.Run(Function() r.LocalizarSubstituir("a-b-c", "-", "--"))
+        Assert.True(dobra.Wait(5000))
+        Assert.Equal("a--b--c", dobra.Result)
+    End Sub
+
+    <Fact>
+    Public Sub TotalNaStringContaTambemOPrimeiroCaractere()
+        Assert.Equal(3, r.TotalNaString("a", "abca a"))
+        Assert.Equal(1, r.TotalNaString("b", "abc"))
+        Assert.Equal(0, r.TotalNaString("z", "abc"))
+    End Sub
+
+    <Fact>
+    Public Sub SqlParaExcellPintaAProximaVacinaVencidaDeHojeEFutura()
+        Dim datas = {New Date(Today.Year - 1, 12, 31), Today, New Date(Today.Year + 1, 1, 1)}
+        Dim ids = datas.Select(Function(d) Banco.Executar("INSERT INTO animais (id_assinante, NomeAnimal, DataDaProximaVacina1) VALUES (1, 'REX', @p0)", d.ToString("yyyyMMdd"))).ToArray
+        r.SqlParaExcell("SELECT DataDaProximaVacina1 FROM animais WHERE Codigo_Animal IN (" & String.Join(",", ids) & ") ORDER BY Codigo_Animal", {"Data_Prox_Vac_1"})
+        Dim html = File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(ClasseRotinas).Assembly.Location), "Arquivos", "Impressos", "planilha.xls"))
+        Dim cores = Regex.Matches(html, "<tr><td bgcolor = '(\w+)'").Cast(Of Match).Select(Function(m) m.Groups(1).Value)
+        Assert.Equal({"gray", "red", "yellow", "green"}, cores)
+    End Sub
+
+    <Fact>
+    Public Sub RdrParaXMLEscapaOsValores()
+        Banco.Executar("INSERT INTO tosadores (id_assinante, Tosador) VALUES (1, 'Ana & <Bia>')")
+        Dim xml = XDocument.Parse(r.RdrParaXML("tosadores"))
+        Assert.Contains("Ana & <Bia>", xml.Descendants("Tosador").Select(Function(e) e.Value))
+    End Sub
+
+    <Fact>
+    Public Sub GradeComCelulaVaziaExportadaParaXMLEExcel()
+        Using g As New DataGridView
+            g.Columns.Add("Nome", "Nome")
+            g.Columns.Add("Obs", "Obs")
+            g.Rows.Add("Ana & <Bia>", Nothing)
+            g.Rows.Add("Caio", "ok")
+            Dim xml = XDocument.Parse(r.DataGridParaXML(g, "linha"))
+            Assert.Equal({"Ana & <Bia>", "", "Caio", "ok"}, xml.Root.Elements("linha").Elements.Select(Function(e) e.Value))
+            File.Delete(Microsoft.Office.Interop.Excel.Application.Arquivo)
+            Assert.Empty(Modais.Executar(Sub() r.DataGridParaExcel(g)))
+            Assert.Equal({"""Nome"";""Obs""", """Ana & <Bia>"";""""", """Caio"";""ok"""}, File.ReadAllLines(Microsoft.Office.Interop.Excel.Application.Arquivo))
+        End Using
     End Sub
 
     <Fact>
