@@ -61,16 +61,22 @@ Partial Public Class ClasseRotinas
                         End Try
 
                         BaixarArquivoExe()
-                        MsgBox("Será aberto um arquivo de comandos.", MsgBoxStyle.OkCancel, "Atualização do Executável")
+                        If MsgBox("Será aberto um arquivo de comandos.", MsgBoxStyle.OkCancel, "Atualização do Executável") = MsgBoxResult.Cancel Then
+                            bd.Fechar()
+                            VG.BancoDadosLocal = UsaBcdLocal_INICIAL
+                            Exit Sub
+                        End If
                         CriarArquivoDeLote()
                         cr.ExecutarArquivo(My.Application.Info.DirectoryPath & "\AtualizaExecutavel.bat")
                         End
                     Else
+                        bd.Fechar()
                         VG.BancoDadosLocal = UsaBcdLocal_INICIAL
                         Exit Sub
                     End If
                 End If
             End If
+            bd.Fechar()
 
             If Informa = True Then
                 MsgBox("A versão em uso já está atualizada.")

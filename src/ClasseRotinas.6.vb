@@ -251,11 +251,12 @@ Partial Public Class ClasseRotinas
         If Logotipo Then
             rtb.SelectionAlignment = HorizontalAlignment.Center
             Try
-                Dim arquivo = Image.FromFile(My.Application.Info.DirectoryPath & "\ARQUIVOS\BMP\LOGOTIPO.BMP")
-                ' Pasting the logo goes through the clipboard, so it replaces whatever the user
-                ' had copied there. A missing logo file only leaves the logo out.
-                Clipboard.SetImage(arquivo)
-                rtb.Paste()
+                Using arquivo = Image.FromFile(My.Application.Info.DirectoryPath & "\ARQUIVOS\BMP\LOGOTIPO.BMP")
+                    ' Pasting the logo goes through the clipboard, so it replaces whatever the user
+                    ' had copied there. A missing logo file only leaves the logo out.
+                    Clipboard.SetImage(arquivo)
+                    rtb.Paste()
+                End Using
                 rtb.SelectedText = Texto & vbCr
             Catch ex As Exception
             End Try
@@ -332,6 +333,7 @@ Partial Public Class ClasseRotinas
 
         rtb.SelectAll()
         CabecalhoRtfIndividualizado = rtb.SelectedRtf
+        rtb.Dispose()
         ' Removes the last three characters so more RTF can be appended. The caller must supply
         ' the closing brace.
         If Juntar Then CabecalhoRtfIndividualizado = Mid(CabecalhoRtfIndividualizado, 1, CabecalhoRtfIndividualizado.Length - 3)
@@ -362,7 +364,7 @@ Partial Public Class ClasseRotinas
         For c = 1 To texto.Length
             Dim a = Mid(texto, c, 1)
             If a = vbLf Then
-                If Mid(texto, c - 1, 1) = vbCr Then
+                If c > 1 AndAlso Mid(texto, c - 1, 1) = vbCr Then
                     MsgBox(Mid(texto, i, c - i - 1))
                     i = c
                 End If
@@ -413,7 +415,7 @@ Partial Public Class ClasseRotinas
         Do While leitura <= Texto.Length
             Dim c As String = Mid(Texto, leitura, 1)
             If c = vbLf Then
-                If Mid(Texto, leitura - 1, 1) = vbCr Then
+                If leitura > 1 AndAlso Mid(Texto, leitura - 1, 1) = vbCr Then
                     ' Replaces the CR and LF pair with "\par ". This runs after the escape step so
                     ' that its backslash is not affected by it.
                     Texto = Mid(Texto, 1, leitura - 2) & "\par " & Mid(Texto, leitura + 1, Texto.Length - leitura)

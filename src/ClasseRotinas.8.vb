@@ -285,38 +285,38 @@ fim:
             End If
             ' The name is the inverted date plus the table, so a second export of the same table
             ' on the same day overwrites the first.
-            Dim objWriter As New System.IO.StreamWriter(cam_scrip & DataInvertida(Today.ToShortDateString, False) & "_" & pasta & ".sql")
-            strsql = "SELECT * FROM " & pasta & " WHERE id_assinante = " & VG.Id_do_Assinante.ToString
-            Dim bd As New ClasseBancoDados("")
-            bd.Abrir()
+            Using objWriter As New System.IO.StreamWriter(cam_scrip & DataInvertida(Today.ToShortDateString, False) & "_" & pasta & ".sql")
+                strsql = "SELECT * FROM " & pasta & " WHERE id_assinante = " & VG.Id_do_Assinante.ToString
+                Dim bd As New ClasseBancoDados("")
+                bd.Abrir()
 
-            TabelaDoBanco = bd.RetornaTable(strsql)
-            bd.Fechar()
-            For Linha As Integer = 0 To TabelaDoBanco.Rows.Count - 1
-                inssql = "INSERT INTO " & pasta & "("
-                For Coluna As Integer = 0 To TabelaDoBanco.Columns.Count - 1
-                    inssql = inssql & TabelaDoBanco.Columns.Item(Coluna).ColumnName
-                    If Coluna < TabelaDoBanco.Columns.Count - 1 Then
-                        inssql = inssql & ","
-                    End If
+                TabelaDoBanco = bd.RetornaTable(strsql)
+                bd.Fechar()
+                For Linha As Integer = 0 To TabelaDoBanco.Rows.Count - 1
+                    inssql = "INSERT INTO " & pasta & "("
+                    For Coluna As Integer = 0 To TabelaDoBanco.Columns.Count - 1
+                        inssql = inssql & TabelaDoBanco.Columns.Item(Coluna).ColumnName
+                        If Coluna < TabelaDoBanco.Columns.Count - 1 Then
+                            inssql = inssql & ","
+                        End If
+                    Next
+                    inssql = inssql & ") VALUES ("
+                    For Coluna As Integer = 0 To TabelaDoBanco.Columns.Count - 1
+                        ' The opening quote is written only before the first value. The other quotes
+                        ' come from the "','" separator and the closing "'", so the values 1 and Rex
+                        ' give ('1','Rex').
+                        If Coluna = 0 Then : inssql = inssql & "'" : End If
+                        inssql = inssql & MySqlHelper.EscapeString(TabelaDoBanco.Rows(Linha).ItemArray(Coluna).ToString)
+                        If Coluna < TabelaDoBanco.Columns.Count - 1 Then
+                            inssql = inssql & "','"
+                        Else : inssql = inssql & "'"
+                        End If
+                    Next
+                    inssql = inssql & ");"
+                    objWriter.WriteLine(inssql)
                 Next
-                inssql = inssql & ") VALUES ("
-                For Coluna As Integer = 0 To TabelaDoBanco.Columns.Count - 1
-                    ' The opening quote is written only before the first value. The other quotes
-                    ' come from the "','" separator and the closing "'", so the values 1 and Rex
-                    ' give ('1','Rex').
-                    If Coluna = 0 Then : inssql = inssql & "'" : End If
-                    inssql = inssql & MySqlHelper.EscapeString(TabelaDoBanco.Rows(Linha).ItemArray(Coluna).ToString)
-                    If Coluna < TabelaDoBanco.Columns.Count - 1 Then
-                        inssql = inssql & "','"
-                    Else : inssql = inssql & "'"
-                    End If
-                Next
-                inssql = inssql & ");"
-                objWriter.WriteLine(inssql)
-            Next
-            Cursor.Current = Cursors.Default
-            objWriter.Close()
+                Cursor.Current = Cursors.Default
+            End Using
             TableParaScrip = cam_scrip & DataInvertida(Today.ToShortDateString, False) & "_" & pasta & ".sql"
         Catch ex As Exception
             ' On failure the exception text is returned instead of a path, so callers must tell
@@ -334,36 +334,36 @@ fim:
                 'não existe o diretório de destino, caso necessário, cria-se:
                 MkDir(cam_scrip)
             End If
-            Dim objWriter As New System.IO.StreamWriter(cam_scrip & DataInvertida(Today.ToShortDateString, False) & "_" & pasta & ".xml")
-            strsql = "SELECT * FROM " & pasta & " WHERE id_assinante = " & VG.Id_do_Assinante.ToString
+            Using objWriter As New System.IO.StreamWriter(cam_scrip & DataInvertida(Today.ToShortDateString, False) & "_" & pasta & ".xml")
+                strsql = "SELECT * FROM " & pasta & " WHERE id_assinante = " & VG.Id_do_Assinante.ToString
 
-            Dim bd As New ClasseBancoDados("")
-            bd.Abrir()
-            TabelaDoBanco = bd.RetornaTable(strsql)
-            bd.Fechar()
-            cont_linhas = 0
-            cont_colunas = 0
-            ' The default StreamWriter encoding is UTF-8, which matches this declaration.
-            inssql = "<?xml version='1.0' encoding='UTF-8'?>" & vbCrLf & "<table>"
-            objWriter.WriteLine(inssql)
-            For Linha As Integer = 0 To TabelaDoBanco.Rows.Count - 1
-                ' Each row becomes one element named after the table, with one child element per
-                ' column.
-                inssql = "<" & pasta & ">"
-                For Coluna As Integer = 0 To TabelaDoBanco.Columns.Count - 1
-                    inssql = inssql & "<" & TabelaDoBanco.Columns.Item(Coluna).ColumnName & ">"
-
-                    inssql = inssql & System.Security.SecurityElement.Escape(TabelaDoBanco.Rows(Linha).ItemArray(Coluna).ToString)
-                    inssql = inssql & "</" & TabelaDoBanco.Columns.Item(Coluna).ColumnName & ">"
-
-                Next
-                inssql = inssql & "</" & pasta & ">"
+                Dim bd As New ClasseBancoDados("")
+                bd.Abrir()
+                TabelaDoBanco = bd.RetornaTable(strsql)
+                bd.Fechar()
+                cont_linhas = 0
+                cont_colunas = 0
+                ' The default StreamWriter encoding is UTF-8, which matches this declaration.
+                inssql = "<?xml version='1.0' encoding='UTF-8'?>" & vbCrLf & "<table>"
                 objWriter.WriteLine(inssql)
-            Next
-            inssql = "</table>"
-            objWriter.WriteLine(inssql)
-            Cursor.Current = Cursors.Default
-            objWriter.Close()
+                For Linha As Integer = 0 To TabelaDoBanco.Rows.Count - 1
+                    ' Each row becomes one element named after the table, with one child element per
+                    ' column.
+                    inssql = "<" & pasta & ">"
+                    For Coluna As Integer = 0 To TabelaDoBanco.Columns.Count - 1
+                        inssql = inssql & "<" & TabelaDoBanco.Columns.Item(Coluna).ColumnName & ">"
+
+                        inssql = inssql & System.Security.SecurityElement.Escape(TabelaDoBanco.Rows(Linha).ItemArray(Coluna).ToString)
+                        inssql = inssql & "</" & TabelaDoBanco.Columns.Item(Coluna).ColumnName & ">"
+
+                    Next
+                    inssql = inssql & "</" & pasta & ">"
+                    objWriter.WriteLine(inssql)
+                Next
+                inssql = "</table>"
+                objWriter.WriteLine(inssql)
+                Cursor.Current = Cursors.Default
+            End Using
             TableParaXML = cam_scrip & DataInvertida(Today.ToShortDateString, False) & "_" & pasta & ".xml"
         Catch ex As Exception
             ' As in TableParaScrip, the result is either the file path or the exception text.

@@ -71,8 +71,8 @@ Partial Public Class ClasseRotinas
                 xCompromissos = vrotinas.SanitizaCampo(.Item("Compromissos").ToString)
                 ' Key columns are spliced without quotes and text columns inside single quotes. A
                 ' NULL column becomes an empty string through DBNull.ToString. That gives '' in a
-                ' quoted slot, or an empty slot between commas in an unquoted one. If a column is
-                ' a date or number, ToString formats it with the current culture.
+                ' quoted slot; an unquoted reference that may be NULL is written as NULL when empty.
+                ' If a column is a date or number, ToString formats it with the current culture.
                 strSQLComando = "INSERT INTO agendadecompromissos (Codigo_Compromisso,id_assinante,Data,Compromissos) VALUES (" & xCodigo_Compromisso & "," & id_assinante & ",'" & xData & "','" & xCompromissos & "')"
                 ' Each statement ends with a semicolon and its own line break, so the file can be
                 ' run as one multi-statement script.
@@ -154,7 +154,7 @@ Partial Public Class ClasseRotinas
                 ' column clientes fills with its own key. The column list puts DataAlteracao after
                 ' Identificacao, unlike the read order above, so names and values must be moved in
                 ' pairs when editing.
-                strSQLComando = "INSERT INTO animais (Antigo_Codigo_Animal,id_assinante,Antigo_Codigo_Proprietario,NomeCompleto,NomeAnimal,Sexo,NascDia,NascMes,NascAno,Especie,Raca,Peso,Pelagem,Identificacao,DataAlteracao,RelatorioClinico,DataRetorno,RetornoPara,UltimaVacina1,ProximaVacina1,DataDaUltimaVacina1,DataDaProximaVacina1,UltimaVacina2,ProximaVacina2,DataDaUltimaVacina2,DataDaProximaVacina2,RelatorioDeVacinas,RelatorioBanhoTosa,RelatorioHospedagem,HospedagemEntrada,HospedagemSaida,VacinaAplicadaDomicilio,Obito,FotoAnimal) VALUES (" & xCodigo_Animal & "," & id_assinante & "," & xCodigo_Proprietario & ",'" & xNomeCompleto & "','" & xNomeAnimal & "','" & xSexo & "','" & xNascDia & "','" & xNascMes & "','" & xNascAno & "','" & xEspecie & "','" & xRaca & "','" & xPeso & "','" & xPelagem & "','" & xIdentificacao & "','" & xDataAlteracao & "','" & xRelatorioClinico & "','" & xDataRetorno & "','" & xRetornoPara & "','" & xUltimaVacina1 & "','" & xProximaVacina1 & "','" & xDataDaUltimaVacina1 & "','" & xDataDaProximaVacina1 & "','" & xUltimaVacina2 & "','" & xProximaVacina2 & "','" & xDataDaUltimaVacina2 & "','" & xDataDaProximaVacina2 & "','" & xRelatorioDeVacinas & "','" & xRelatorioBanhoTosa & "','" & xRelatorioHospedagem & "','" & xHospedagemEntrada & "','" & xHospedagemSaida & "','" & xVacinaAplicadaDomicilio & "','" & xObito & "','" & xFotoAnimal & "')"
+                strSQLComando = "INSERT INTO animais (Antigo_Codigo_Animal,id_assinante,Antigo_Codigo_Proprietario,NomeCompleto,NomeAnimal,Sexo,NascDia,NascMes,NascAno,Especie,Raca,Peso,Pelagem,Identificacao,DataAlteracao,RelatorioClinico,DataRetorno,RetornoPara,UltimaVacina1,ProximaVacina1,DataDaUltimaVacina1,DataDaProximaVacina1,UltimaVacina2,ProximaVacina2,DataDaUltimaVacina2,DataDaProximaVacina2,RelatorioDeVacinas,RelatorioBanhoTosa,RelatorioHospedagem,HospedagemEntrada,HospedagemSaida,VacinaAplicadaDomicilio,Obito,FotoAnimal) VALUES (" & xCodigo_Animal & "," & id_assinante & "," & If(xCodigo_Proprietario = "", "NULL", xCodigo_Proprietario) & ",'" & xNomeCompleto & "','" & xNomeAnimal & "','" & xSexo & "','" & xNascDia & "','" & xNascMes & "','" & xNascAno & "','" & xEspecie & "','" & xRaca & "','" & xPeso & "','" & xPelagem & "','" & xIdentificacao & "','" & xDataAlteracao & "','" & xRelatorioClinico & "','" & xDataRetorno & "','" & xRetornoPara & "','" & xUltimaVacina1 & "','" & xProximaVacina1 & "','" & xDataDaUltimaVacina1 & "','" & xDataDaProximaVacina1 & "','" & xUltimaVacina2 & "','" & xProximaVacina2 & "','" & xDataDaUltimaVacina2 & "','" & xDataDaProximaVacina2 & "','" & xRelatorioDeVacinas & "','" & xRelatorioBanhoTosa & "','" & xRelatorioHospedagem & "','" & xHospedagemEntrada & "','" & xHospedagemSaida & "','" & xVacinaAplicadaDomicilio & "','" & xObito & "','" & xFotoAnimal & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
             ' This counter counts rows only and is not a record id. Every 50 rows the accumulated
@@ -198,7 +198,7 @@ Partial Public Class ClasseRotinas
                 ' Codigo_Horarios keeps its value. The tosador, animal and procedure keys go into
                 ' Antigo_ columns, matching where tosadores, animais and btprocedimentos put their
                 ' own keys.
-                strSQLComando = "INSERT INTO bthorarios (id_assinante,Codigo_Horarios,Data,Hora,Antigo_Codigo_Tosador,Promocao,Antigo_Codigo_Animal,Procedimento,Credito,Pago,Transporte,Status,Antigo_Codigo_Procedimento) VALUES (" & id_assinante & "," & xCodigo_Horarios1 & ",'" & xData1 & "','" & xHora1 & "'," & xCodigo_Tosador1 & ",'" & xPromocao1 & "'," & xCodigo_Animal1 & ",'" & xProcedimento1 & "','" & xCredito1 & "','" & xPago1 & "','" & xTransporte1 & "','" & xStatus1 & "'," & xCodigo_Procedimento1 & ")"
+                strSQLComando = "INSERT INTO bthorarios (id_assinante,Codigo_Horarios,Data,Hora,Antigo_Codigo_Tosador,Promocao,Antigo_Codigo_Animal,Procedimento,Credito,Pago,Transporte,Status,Antigo_Codigo_Procedimento) VALUES (" & id_assinante & "," & xCodigo_Horarios1 & ",'" & xData1 & "','" & xHora1 & "'," & If(xCodigo_Tosador1 = "", "NULL", xCodigo_Tosador1) & ",'" & xPromocao1 & "'," & If(xCodigo_Animal1 = "", "NULL", xCodigo_Animal1) & ",'" & xProcedimento1 & "','" & xCredito1 & "','" & xPago1 & "','" & xTransporte1 & "','" & xStatus1 & "'," & If(xCodigo_Procedimento1 = "", "NULL", xCodigo_Procedimento1) & ")"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
             If id_do_cadastro = 50 Then
@@ -241,7 +241,7 @@ Partial Public Class ClasseRotinas
                 ' The procedure key goes into Antigo_Codigo_Procedimento, the column
                 ' btprocedimentos fills with its own key. Codigo_Raca stays as the real key,
                 ' matching racas.
-                strSQLComando = "INSERT INTO btprecos (Codigo_Precos,id_assinante,Antigo_Codigo_Procedimento,Codigo_Raca,Valor) VALUES (" & xCodigo_Precos1 & "," & id_assinante & "," & xCodigo_Procedimento1 & "," & xCodigo_Raca1 & ",'" & xValor & "')"
+                strSQLComando = "INSERT INTO btprecos (Codigo_Precos,id_assinante,Antigo_Codigo_Procedimento,Codigo_Raca,Valor) VALUES (" & xCodigo_Precos1 & "," & id_assinante & "," & If(xCodigo_Procedimento1 = "", "NULL", xCodigo_Procedimento1) & "," & If(xCodigo_Raca1 = "", "NULL", xCodigo_Raca1) & ",'" & xValor & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
         Loop
@@ -336,7 +336,7 @@ Partial Public Class ClasseRotinas
                 ' The one Codigo_Horarios value is written to both Codigo_Horarios and
                 ' Antigo_Codigo_Horarios. The animal key goes into Antigo_Codigo_Animal, as in
                 ' bthorarios.
-                strSQLComando = "INSERT INTO clin_horarios (id_assinante,Codigo_Horarios,Data,Horario,Veterinario,Antigo_Codigo_Animal,Antigo_Codigo_Horarios,Procedimento,Valor,Pago,Domic) VALUES (" & id_assinante & "," & xCodigo_Horarios & ",'" & xData & "','" & xHorario & "','" & xVeterinario1 & "'," & xCodigo_Animal & "," & xCodigo_Horarios1 & ",'" & xProcedimento & "','" & xValor & "','" & xPago & "','" & xDomic & "')"
+                strSQLComando = "INSERT INTO clin_horarios (id_assinante,Codigo_Horarios,Data,Horario,Veterinario,Antigo_Codigo_Animal,Antigo_Codigo_Horarios,Procedimento,Valor,Pago,Domic) VALUES (" & id_assinante & "," & xCodigo_Horarios & ",'" & xData & "','" & xHorario & "','" & xVeterinario1 & "'," & If(xCodigo_Animal = "", "NULL", xCodigo_Animal) & "," & xCodigo_Horarios1 & ",'" & xProcedimento & "','" & xValor & "','" & xPago & "','" & xDomic & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
             id_do_cadastro = id_do_cadastro + 1
@@ -467,7 +467,7 @@ Partial Public Class ClasseRotinas
                 xValor = vrotinas.SanitizaCampo(.Item("Valor").ToString)
 
                 ' Categoria is spliced without quotes, in the same way as the key columns.
-                strSQLComando = "INSERT INTO honorarios (Código,id_assinante,Categoria,Procedimento,Valor) VALUES (" & xCodigo & "," & id_assinante & "," & xCategoria & ",'" & xProcedimento & "','" & xValor & "')"
+                strSQLComando = "INSERT INTO honorarios (Código,id_assinante,Categoria,Procedimento,Valor) VALUES (" & xCodigo & "," & id_assinante & "," & If(xCategoria = "", "NULL", xCategoria) & ",'" & xProcedimento & "','" & xValor & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
         Loop
@@ -530,7 +530,7 @@ Partial Public Class ClasseRotinas
                 ' section. The Cliente and Cidade text columns are copied alongside it.
                 strSQLComando = "INSERT INTO livrocaixa " &
                 "(Codigo_Referente,id_assinante,Antigo_Codigo_Proprietario, Data,Cliente,Cidade,Referente,Veterinario,Entrada,Saida,Haver,FormaDePgto) " &
-                "VALUES (" & xCodigo_Referente & "," & id_assinante & "," & xCodigo_Proprietario & ",'" & xData & "','" & xCliente & "','" &
+                "VALUES (" & xCodigo_Referente & "," & id_assinante & "," & If(xCodigo_Proprietario = "", "NULL", xCodigo_Proprietario) & ",'" & xData & "','" & xCliente & "','" &
                     xCidade & "','" & xReferente & "','" & xVeterinario & "','" & xEntrada & "','" & xSaida & "','" & xHaver & "','" & xFormaDePgto & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
@@ -600,7 +600,7 @@ Partial Public Class ClasseRotinas
                 ' section fills with its own key. The Fornecedor text is kept as well.
                 strSQLComando = "INSERT INTO petshop " &
                     "(Codigo_Item,id_assinante,Antigo_Codigo_Fornecedor,Produto,CodigoDeBarra,Data,Preco_Compra,Preco_Venda,Estoque,Lucro,Calculo,Fornecedor) " &
-                    "VALUES (" & xCodigo_Item & "," & id_assinante & "," & xCodigo_Fornecedor1 & ",'" & xProduto_petshop & "','" & xCodigoDeBarra & "','" & xData & "','" & xPreco_Compra & "','" &
+                    "VALUES (" & xCodigo_Item & "," & id_assinante & "," & If(xCodigo_Fornecedor1 = "", "NULL", xCodigo_Fornecedor1) & ",'" & xProduto_petshop & "','" & xCodigoDeBarra & "','" & xData & "','" & xPreco_Compra & "','" &
                     xPreco_Venda & "','" & xEstoque & "','" & xLucro & "','" & xCalculo2 & "','" & xFornecedor2 & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With

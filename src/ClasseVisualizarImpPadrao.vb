@@ -66,6 +66,10 @@ Public Class ClasseVisualizarImpPadrao
                     xVar1 = xVar1 & r.DesinverteData(CStr(Banco.rdrRegistro(0))) & "         " & Banco.rdrRegistro(1) & "\par "
                 Loop
             Catch ex As Exception
+                ' A failed read stops here, instead of printing a card with part of the list.
+                Banco.Fechar()
+                MsgBox("Não foi possível ler as vacinas aplicadas: " & ex.Message, MsgBoxStyle.Exclamation, NomeImpresso)
+                Exit Sub
             End Try
 
             Banco.Fechar()
@@ -90,7 +94,7 @@ Public Class ClasseVisualizarImpPadrao
 
         If Me.NomeImpresso = "Nota Promissória" Then
             xVar1 = InputBox("Confirme o valor: R$ ", "Nota Promissória", "")
-            If xVar1 = "" OrElse xVar1 = 0 Then Exit Sub
+            If Not IsNumeric(xVar1) OrElse xVar1 = 0 Then Exit Sub
             ' The confirmed amount is shown with two decimals, e.g. 250 becomes "250,00" under
             ' pt-BR.
             xVar1 = Format(CDbl(xVar1), "##,###.00")
@@ -121,7 +125,7 @@ Public Class ClasseVisualizarImpPadrao
 
         If Me.NomeImpresso = "Cobrança com Nota" Then
             xVar1 = InputBox("Vencimento", "Nota Promissória", CStr(Today))
-            If xVar1 = "" Then Exit Sub
+            If Not IsDate(xVar1) Then Exit Sub
             xVar2 = r.TransformaRtf(CDate(xVar1).ToLongDateString)
             Cabecalho = False
         End If
@@ -209,6 +213,7 @@ Public Class ClasseVisualizarImpPadrao
                 Catch ex As Exception
                 End Try
             Loop
+            reader_banco.Fechar()
 
         End If
 

@@ -334,13 +334,18 @@ Public Class TestesAnimais
     End Sub
 
     <Fact>
-    Public Sub A10_CancelarOValorDaPromissoriaOuOVencimentoDaCobrancaNaoFechaATela()
+    Public Sub A10_CancelarOuDigitarErradoOValorDaPromissoriaOuOVencimentoDaCobrancaNaoFechaATela()
         Dim cliente = NovoCliente()
+        Dim digitarErrado = Sub(d As Form)
+                                d.Controls.OfType(Of TextBox).Single.Text = "abc"
+                                d.DialogResult = DialogResult.OK
+                            End Sub
         Using f = Abrir(NovoAnimal(cliente), cliente)
             AbaAnexos(f)
             For Each nome In {"Nota Promissória", "Cobrança com Nota"}
                 f.ComboBoxImpressos.Text = nome
                 Assert.Empty(Modais.Executar(Sub() f.btnVisualizarImpresso.PerformClick(), Modais.Responder(DialogResult.Cancel)))
+                Assert.Empty(Modais.Executar(Sub() f.btnVisualizarImpresso.PerformClick(), digitarErrado))
             Next
             Assert.True(f.Visible)
         End Using

@@ -37,6 +37,7 @@ Public Class TestesRotinas
         Assert.Equal("( UM MIL E DUZENTOS E TRINTA E QUATRO REAIS  E CINQUENTA CENTAVOS )", r.Extenso(1234.5))
         Assert.Equal("( VINTE E UM MIL REAIS  E ZERO CENTAVOS )", r.Extenso(21000))
         Assert.Equal("( UM MILHAO E QUINHENTOS MIL REAIS  E NOVENTA E NOVE CENTAVOS )", r.Extenso(1500000.99))
+        Assert.Equal("( DOIS MILHOES REAIS  E ZERO CENTAVOS )", r.Extenso(2000000))
     End Sub
 
     <Fact>

@@ -73,6 +73,24 @@ Public Class TestesSistema
     End Sub
 
     <Fact>
+    Public Sub Y2_ScriptDosDadosGravaNULLNasReferenciasVazias()
+        Dim dia = Path.Combine(Pasta, "ARQUIVOS", "BACKUP", Today.ToString("yyyyMMdd"))
+        If Directory.Exists(dia) Then Directory.Delete(dia, True)
+        Banco.Executar("INSERT INTO bthorarios (id_assinante, Data, Hora, Procedimento) VALUES (1, '20240108', '10:00', 'Banho sem tosador')")
+        Banco.Executar("INSERT INTO livrocaixa (id_assinante, Data, Referente, Entrada) VALUES (1, '20240108', 'Venda sem cliente', '10')")
+        Banco.Executar("INSERT INTO petshop (id_assinante, Produto) VALUES (1, 'Coleira sem fornecedor')")
+        Try
+            Modais.Executar(Sub() Call New ClasseRotinas().backup_script(False))
+            Dim linhas = File.ReadAllLines(Path.Combine(dia, "backup.sql"))
+            Assert.Contains("'10:00',NULL,'',NULL,'Banho sem tosador','','','','',NULL)", linhas.Single(Function(l) l.Contains("Banho sem tosador")))
+            Assert.Contains("," & VG.Id_do_Assinante & ",NULL,'20240108'", linhas.Single(Function(l) l.Contains("Venda sem cliente")))
+            Assert.Contains("," & VG.Id_do_Assinante & ",NULL,'Coleira sem fornecedor'", linhas.Single(Function(l) l.Contains("Coleira sem fornecedor")))
+        Finally
+            Directory.Delete(dia, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Y2_CopiaOArquivoDoBancoParaAPastaEscolhida()
         Dim destino = Path.Combine(Path.GetTempPath(), "velneza_h7_copia")
         If Directory.Exists(destino) Then Directory.Delete(destino, True)
