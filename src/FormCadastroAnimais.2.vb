@@ -139,6 +139,7 @@ Partial Public Class FormCadastroAnimais
                             resultadoM = r.TransformaRtf(r.Tabela_str(sqlvac)) & "\par "
                         Catch ex As Exception
                             'não mostra nada
+                            resultadoM = ""
                         End Try
                     Case "DATARETORNO", "DATADAULTIMAVACINA1",
                         "DATADAPROXIMAVACINA1", "DATADAULTIMAVACINA2",
@@ -513,9 +514,8 @@ Partial Public Class FormCadastroAnimais
                     outlook.DeliveryNotificationOptions =
                          System.Net.Mail.DeliveryNotificationOptions.OnFailure
 
-                    ' The reply-to gets the client's whole comma-separated address string, so
-                    ' replies go back to the client's own addresses.
-                    outlook.ReplyToList.Add(c.email)
+                    ' The reply-to is the clinic's address, so the client's replies reach the clinic.
+                    outlook.ReplyToList.Add(a.gmail_email)
 
                     smtp.Send(outlook)
 

@@ -296,6 +296,7 @@ Partial Public Class FormCadastroAnimais
         g.DrawString(texto, fonte, Brushes.Black, posLeft, posTop)
 
         g.Dispose()
+        fonte.Dispose()
         cliente = Nothing
     End Sub
 
@@ -368,7 +369,7 @@ Partial Public Class FormCadastroAnimais
         If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\ARQUIVOS\SVT\" & "CartVacPosCampos.svt") Then
             'le arquivo com posicoes dos campos
             Try
-                Dim arquivoDeManutencoes As New IO.StreamReader(My.Application.Info.DirectoryPath & "\ARQUIVOS\SVT\" & "CartVacPosCampos.svt", System.Text.Encoding.Default)
+                Using arquivoDeManutencoes As New IO.StreamReader(My.Application.Info.DirectoryPath & "\ARQUIVOS\SVT\" & "CartVacPosCampos.svt", System.Text.Encoding.Default)
 
                 arrPosTexto(0, 0) = arquivoDeManutencoes.ReadLine.Trim
                 arrPosTexto(1, 0) = arquivoDeManutencoes.ReadLine.Trim
@@ -393,7 +394,7 @@ Partial Public Class FormCadastroAnimais
                 arrPosTexto(8, 1) = arquivoDeManutencoes.ReadLine.Trim
                 arrPosTexto(9, 1) = arquivoDeManutencoes.ReadLine.Trim
                 arrPosTexto(10, 1) = arquivoDeManutencoes.ReadLine.Trim
-                arquivoDeManutencoes.Close()
+                End Using
 
             Catch ex As Exception
 

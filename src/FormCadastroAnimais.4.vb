@@ -81,15 +81,15 @@ Partial Public Class FormCadastroAnimais
     End Sub
 
     Private Sub btnUpload_Click(sender As System.Object, e As System.EventArgs)
-        My.Computer.Network.UploadFile("D:\\Ralsanex_2015\\Arquivos\\BMP\\fotos\\12490_1.jpg", "http://www.clinic-files.example/assinantes/anexos/1/teste_X.jpg", "FTP_USER", "FTP_PASSWORD", True, 500)
+        My.Computer.Network.UploadFile("D:\\Ralsanex_2015\\Arquivos\\BMP\\fotos\\12490_1.jpg", "http://www.clinic-files.example/assinantes/anexos/1/teste_X.jpg", My.Settings.UsuarioFTP, My.Settings.SenhaFTP, True, 500)
     End Sub
 
     Private Sub upload_metodo_x()
         Dim params(3) As String
         params(0) = "ftp://ftp.clinic-files.example/assinantes/anexos/1/12490_X.jpg"
         params(1) = "D:\Ralsanex_2015\Arquivos\BMP\fotos\12490_1.jpg"
-        params(2) = "FTP_USER"
-        params(3) = "FTP_PASSWORD"
+        params(2) = My.Settings.UsuarioFTP
+        params(3) = My.Settings.SenhaFTP
 
         Dim uriString As Uri = New Uri(params(0))
         Dim filename As String = params(1)
@@ -154,8 +154,9 @@ Partial Public Class FormCadastroAnimais
         'statusCode 331: Username OK, need password to login
         'statusCode 425: Data connection information is incorrect
         Try
-            Dim response As FtpWebResponse = CType(request.GetResponse(), FtpWebResponse)
-            Return response.StatusDescription
+            Using response As FtpWebResponse = CType(request.GetResponse(), FtpWebResponse)
+                Return response.StatusDescription
+            End Using
         Catch ex As Exception
             MsgBox(ex.toString)
         End Try
@@ -166,7 +167,7 @@ Partial Public Class FormCadastroAnimais
     End Function
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
-        UploadFile("ftp://" & My.Settings.ServidorFTP & "/html/assinantes/anexos/1/", "D:\Ralsanex_2015\Arquivos\BMP\fotos\12490_1.jpg", "FTP_USER", "FTP_PASSWORD", "D:\Ralsanex_2015\Arquivos\BMP\fotos\")
+        UploadFile("ftp://" & My.Settings.ServidorFTP & "/html/assinantes/anexos/1/", "D:\Ralsanex_2015\Arquivos\BMP\fotos\12490_1.jpg", My.Settings.UsuarioFTP, My.Settings.SenhaFTP, "D:\Ralsanex_2015\Arquivos\BMP\fotos\")
 
     End Sub
 
@@ -233,7 +234,7 @@ Partial Public Class FormCadastroAnimais
     Private Sub GravarVacAplic()
         'Adicionar vacina aplicada
         If Val(id_Animal) < 1 Then
-            SalvarAlteracoes(False)
+            If Not SalvarAlteracoes(False) Then Exit Sub
         End If
         Dim UltimaVacina As String = UltimaVacina1ComboBox.Text
         ' A double-click fills each date box with Today.ToShortDateString. This string comparison
@@ -311,6 +312,7 @@ Partial Public Class FormCadastroAnimais
                 Bd1.Fechar()
                 Exit Sub
             End Try
+            Bd1.Fechar()
             Dim atend As String = RelatorioClinicoTextBox.Text
             Dim posicao As Integer = 0
             Dim Bd As New ClasseBancoDados("")
@@ -379,7 +381,7 @@ Partial Public Class FormCadastroAnimais
             Try
                 Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://" & My.Settings.ServidorFTP & "/html/assinantes/anexos/" + Id_do_Assinante + "/"), FtpWebRequest)
                 request.Method = WebRequestMethods.Ftp.ListDirectory
-                request.Credentials = New NetworkCredential("FTP_USER", "FTP_PASSWORD")
+                request.Credentials = New NetworkCredential(My.Settings.UsuarioFTP, My.Settings.SenhaFTP)
                 Dim response As FtpWebResponse = DirectCast(request.GetResponse(), FtpWebResponse)
 
                 Dim responseStream As Stream = response.GetResponseStream()
@@ -467,7 +469,8 @@ Partial Public Class FormCadastroAnimais
     End Sub
 
     Private Sub InserirAnexo()
-        SalvarAlteracoes(False)
+        ' An animal that could not be saved has no id to name its attachments with.
+        If Not SalvarAlteracoes(False) AndAlso Val(id_Animal) < 1 Then Exit Sub
         Dim Arquivo As String
         Dim Tamanho As Double
         Dim SubArquivo As String
@@ -497,7 +500,7 @@ Partial Public Class FormCadastroAnimais
                             ArquivoFtp = id_Animal + "_" + .SafeFileName
                             If MsgBoxResult.Yes = MsgBox("Salvar o arquivo " + .FileName + " em http:\\www.clinic-files.example\assinantes\anexos\" + Id_do_Assinante + "\" + ArquivoFtp + "?", MsgBoxStyle.YesNo, "Copiar arquivo") Then
                                 Dim request As FtpWebRequest = DirectCast(WebRequest.Create("ftp://" & My.Settings.ServidorFTP & "/html/assinantes/anexos/" + Id_do_Assinante + "/" + ArquivoFtp), FtpWebRequest)
-                                request.Credentials = New NetworkCredential("FTP_USER", "FTP_PASSWORD")
+                                request.Credentials = New NetworkCredential(My.Settings.UsuarioFTP, My.Settings.SenhaFTP)
                                 request.Method = WebRequestMethods.Ftp.UploadFile
                                 Dim fileContents As Byte() = System.IO.File.ReadAllBytes(.FileName)
                                 Dim requestStream As Stream = request.GetRequestStream()

@@ -101,6 +101,24 @@ Public Class TestesServidores
     End Sub
 
     <Fact>
+    Public Sub A7_AnexosListadosComAContaFtpDasConfiguracoes()
+        ' The FTP account is read from the settings, so a changed password is the one sent.
+        Dim animal = Banco.Executar("INSERT INTO animais (id_assinante, Codigo_Proprietario, NomeAnimal) VALUES (1, 0, 'TOBY')").ToString
+        Dim configuracoes = Global.Velneza.My.MySettings.Default
+        Dim senha = configuracoes("SenhaFTP")
+        configuracoes("SenhaFTP") = "errada"
+        Try
+            Using f As New FormCadastroAnimais(animal, "0")
+                f.Show()
+                Dim msgs = Modais.Executar(Sub() f.TabControlanimais.SelectedIndex = 6)
+                Assert.Contains(msgs, Function(m) m.StartsWith("Combo Anexos: "))
+            End Using
+        Finally
+            configuracoes("SenhaFTP") = senha
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub A7_PdfAcimaDe300KbRecusadoEExcluirNaoFeitoNaNuvem()
         Dim grande = Path.Combine(Path.GetTempPath(), "grande.pdf")
         File.WriteAllBytes(grande, New Byte(300000) {})

@@ -116,6 +116,24 @@ Namespace My
 
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("FTP_USER")>
+        Public ReadOnly Property UsuarioFTP() As String
+            Get
+                Return CType(Me("UsuarioFTP"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("FTP_PASSWORD")>
+        Public ReadOnly Property SenhaFTP() As String
+            Get
+                Return CType(Me("SenhaFTP"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8077")>
         Public ReadOnly Property ServidorFeriados() As String
             Get
