@@ -42,6 +42,7 @@ Public Class FormCadastroLivroCaixa
     End Sub
 
     Private Sub PreencherCampos()
+        Dim BD As New ClasseBancoDados("")
         Try
             Dim SQL As String
             'Criar um comando join para puxar os dados do cliente no cadastro do cliente 
@@ -54,7 +55,6 @@ Public Class FormCadastroLivroCaixa
                   " AND Codigo_Referente = " & id
 
 
-            Dim BD As New ClasseBancoDados("")
             BD.Abrir()
             BD.AtivaRdrRegistro(SQL)
             BD.rdrRegistro.Read() 'Ler primeira linha
@@ -87,10 +87,10 @@ Public Class FormCadastroLivroCaixa
             End Try
             FORMADEPAGTOComboBox.Text = BD.rdrRegistro(8).ToString
 
-            BD.Fechar()
-
         Catch ex As Exception
             MsgBox(ex.ToString, , "Erro ao carregar campos")
+        Finally
+            BD.Fechar()
         End Try
     End Sub
 
@@ -117,6 +117,7 @@ Public Class FormCadastroLivroCaixa
 
             If Acao = "EDITAR" Then
                 SQL = "UPDATE livrocaixa SET "
+                If Val(id_Cliente) > 0 Then SQL += "Codigo_Proprietario = @Codigo_Proprietario, " 'a client picked with btnCliente
                 SQL += "Data = '" & r.SanitizaCampo(r.DataInvertida(CDate(DataTextBox.Text), False)) & "', "
                 SQL += "Cliente = '" & r.SanitizaCampo(ClienteTextBox.Text) & "', "
                 SQL += "Cidade = '" & r.SanitizaCampo(CidadeTextBox.Text) & "', "
@@ -145,6 +146,7 @@ Public Class FormCadastroLivroCaixa
             End If
             BD.ComandoSQL = SQL
             BD.CriaComandoSQL()
+            BD.AdicionaParametros("@Codigo_Proprietario", id_Cliente)
             If BD.ExecutaSQL() Then
                 If Acao = "ADICIONAR" Then
                     If aviso Then MsgBox("Registro adicionado com sucesso", , "Livro Caixa - Cadastro")
@@ -161,19 +163,13 @@ Public Class FormCadastroLivroCaixa
             MsgBox(ex.ToString)
         End Try
 
-        BD.Fechar()
-
         'Pegar codigo gerado para usar o lançamento financeiro adicionado
+        ' (on the connection that did the insert, so another user's newer entry is not taken)
         If salvou And Acao = "ADICIONAR" Then
-            BD.Abrir()
-            SQL = "SELECT MAX(Codigo_Referente) FROM livrocaixa "
-            BD.AtivaRdrRegistro(SQL)
-            BD.rdrRegistro.Read() 'Ler primeira linha
-
-            id = BD.rdrRegistro(0).ToString
-
-            BD.Fechar()
+            id = BD.UltimoId()
         End If
+
+        BD.Fechar()
 
         Return salvou
 

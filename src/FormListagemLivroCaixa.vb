@@ -57,12 +57,14 @@ Public Class FormListagemLivroCaixa
         Try
             TxtDataI = rotinas.DataInvertida(ToolStripTextBoxData1.Text, False)
         Catch ex As Exception
+            MsgBox("A data não é válida")
             Exit Sub
         End Try
 
         Try
             TxtDataF = rotinas.DataInvertida(ToolStripTextBoxData2.Text, False)
         Catch ex As Exception
+            MsgBox("A data não é válida")
             Exit Sub
         End Try
 
@@ -124,7 +126,7 @@ Public Class FormListagemLivroCaixa
                 .Columns(8).Visible = False
             End With
         Catch ex As Exception
-
+            MsgBox(ex.ToString, , "Erro ao listar")
         End Try
 
         banco.Fechar()
@@ -139,12 +141,14 @@ Public Class FormListagemLivroCaixa
         Try
             datainvertida1 = rotinas.DataInvertida(ToolStripTextBoxData1.Text, False)
         Catch ex As Exception
+            MsgBox("A data não é válida")
             Exit Sub
         End Try
 
         Try
             datainvertida2 = rotinas.DataInvertida(ToolStripTextBoxData2.Text, False)
         Catch ex As Exception
+            MsgBox("A data não é válida")
             Exit Sub
         End Try
 
@@ -194,7 +198,7 @@ Public Class FormListagemLivroCaixa
 
             End With
         Catch ex As Exception
-
+            MsgBox(ex.ToString, , "Erro ao listar")
         End Try
 
         banco.Fechar()
@@ -210,12 +214,14 @@ Public Class FormListagemLivroCaixa
         Try
             datainvertida1 = rotinas.DataInvertida(ToolStripTextBoxData1.Text, False)
         Catch ex As Exception
+            MsgBox("A data não é válida")
             Exit Sub
         End Try
 
         Try
             datainvertida2 = rotinas.DataInvertida(ToolStripTextBoxData2.Text, False)
         Catch ex As Exception
+            MsgBox("A data não é válida")
             Exit Sub
         End Try
 
@@ -270,7 +276,7 @@ Public Class FormListagemLivroCaixa
 
             End With
         Catch ex As Exception
-
+            MsgBox(ex.ToString, , "Erro ao listar")
         End Try
 
         banco.Fechar()
@@ -285,12 +291,14 @@ Public Class FormListagemLivroCaixa
         Try
             datainvertida1 = rotinas.DataInvertida(ToolStripTextBoxData1.Text, False)
         Catch ex As Exception
+            MsgBox("A data não é válida")
             Exit Sub
         End Try
 
         Try
             datainvertida2 = rotinas.DataInvertida(ToolStripTextBoxData2.Text, False)
         Catch ex As Exception
+            MsgBox("A data não é válida")
             Exit Sub
         End Try
 
@@ -346,7 +354,7 @@ Public Class FormListagemLivroCaixa
 
             End With
         Catch ex As Exception
-
+            MsgBox(ex.ToString, , "Erro ao listar")
         End Try
 
         banco.Fechar()

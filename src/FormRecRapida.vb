@@ -280,6 +280,7 @@ Public Class FormRecRapida
             End If
         End While
         dbRotina2.Fechar()
+        dbRotina.Fechar()
         Dim dbRotina5 As New ClasseBancoDados("")
         dbRotina5.Abrir()
         ' Each run overwrites the text of the subscriber's single receita named 'Geral'. It is

@@ -259,4 +259,45 @@ Public Class TestesLivroCaixa
         Assert.Equal("1.234,50", Banco.Valor("SELECT Entrada FROM livrocaixa WHERE Codigo_Referente = @p0", id))
     End Sub
 
+    <Fact>
+    Public Sub SalvarDeNovoEditaOProprioLancamentoComOutroSalvoNoMeioTempo()
+        Dim c As New FormCadastroLivroCaixa("0", "0")
+        c.Show()
+        c.DataTextBox.Text = "09/09/2009"
+        c.ReferenteTextBox.Text = "PRIMEIRO SALVAR"
+        ' While the success message is open, another subscriber's entry is saved.
+        Modais.Executar(Sub() c.btnSalvar.PerformClick(),
+                        Sub(d)
+                            Banco.Executar("INSERT INTO livrocaixa (id_assinante, Data, Referente) VALUES (2, '20090909', 'DE OUTRO')")
+                            d.DialogResult = DialogResult.OK
+                        End Sub)
+        c.ReferenteTextBox.Text = "SEGUNDO SALVAR"
+        Modais.Executar(Sub() c.btnSalvar.PerformClick())
+        Botao(c, "btnCancelar").PerformClick()
+        Assert.Equal("SEGUNDO SALVAR", Banco.Valor("SELECT GROUP_CONCAT(Referente) FROM livrocaixa WHERE id_assinante = 1 AND Data = '20090909'"))
+        Assert.Equal("DE OUTRO", Banco.Valor("SELECT GROUP_CONCAT(Referente) FROM livrocaixa WHERE id_assinante = 2 AND Data = '20090909'"))
+    End Sub
+
+    <Fact>
+    Public Sub ClienteEscolhidoNaEdicaoFicaNoLancamento()
+        Dim antigo = Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto, Cidade) VALUES (1, 'ELISA ANTIGA', 'ITU')")
+        Dim novo = Banco.Executar("INSERT INTO clientes (id_assinante, NomeCompleto, Cidade) VALUES (1, 'FABIO NOVO', 'SALTO')")
+        Dim id = Banco.Executar("INSERT INTO livrocaixa (id_assinante, Codigo_Proprietario, Data, Cliente, Referente, Entrada, Saida) VALUES (1, @p0, '20100101', 'ELISA ANTIGA', 'TROCA', '1,00', '0,00')", antigo).ToString
+        Dim e As New FormCadastroLivroCaixa(id, "0")
+        e.Show()
+        Modais.Executar(Sub() e.btnCliente.PerformClick(),
+                        Sub(d)
+                            Dim p = CType(d, FormRetornaCodigo_Proprietario)
+                            p.TextBoxPesquisa.Text = "fabio novo"
+                            p.btnOK.PerformClick()
+                        End Sub)
+        Modais.Executar(Sub() e.btnFechar.PerformClick())
+        Dim r As New FormCadastroLivroCaixa(id, "0")
+        r.Show()
+        Dim nome = r.ClienteTextBox.Text
+        Botao(r, "btnCancelar").PerformClick()
+        Assert.Equal("FABIO NOVO", nome)
+        Assert.Equal(novo.ToString, Banco.Valor("SELECT Codigo_Proprietario FROM livrocaixa WHERE Codigo_Referente = @p0", id).ToString)
+    End Sub
+
 End Class
