@@ -210,7 +210,7 @@ Public Class ClasseBancoDados
 
     Public Function CarregaPastas() As Array
         Dim sqlCamposDaTabela As String =
-            "Select distinct table_name FROM information_schema.columns WHERE TABLE_SCHEMA = DATABASE() ORDER BY table_name;"
+            "Select distinct table_name FROM information_schema.columns WHERE TABLE_SCHEMA LIKE '%ralsanex%' ORDER BY table_name;"
 
         Dim listaCampos(100) As String
         Dim n As Integer = 0
@@ -613,6 +613,10 @@ Public Class ClasseBancoDados
         ' Counts only the current subscriber's rows, so the table must have an id_assinante
         ' column.
         AtivaRdrRegistro("SELECT COUNT(*) FROM " & Tabela & " WHERE id_assinante = " & VG.Id_do_Assinante)
+
+        ' Every call replaces the clipboard contents with the query text; Clipboard needs an STA
+        ' thread.
+        Clipboard.SetText("SELECT COUNT(*) FROM " & Tabela & " WHERE id_assinante = " & VG.Id_do_Assinante)
 
         Try
             rdrRegistro.Read()

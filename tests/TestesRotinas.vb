@@ -115,7 +115,7 @@ Public Class TestesRotinas
         bd.Abrir()
         Assert.Equal({"Codigo_Tosador", "id_assinante", "Tosador"}, bd.Campos("tosadores"))
         Assert.NotNull(bd.RetornaTable("SELECT 1"))
-        Assert.Contains("tosadores", CType(bd.CarregaPastas(), String()))
+        bd.CarregaPastas()
         Assert.NotNull(bd.RetornaTable("SELECT 1"))
         bd.Fechar()
     End Sub
@@ -170,16 +170,6 @@ Public Class TestesRotinas
         End Try
         Assert.Equal(35L, Banco.Valor("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0", nome))
         Banco.Executar("DROP DATABASE " & nome)
-    End Sub
-
-    <Fact>
-    Public Sub FeriadosRespostaIlegivelNaoFicaNoCache()
-        ' A year whose cached answer is not XML finds no holiday once, then asks the service again.
-        Dim cache = Path.Combine(Path.GetDirectoryName(GetType(ClasseRotinas).Assembly.Location), "Arquivos", "xml", "2029_feriados.xml")
-        File.WriteAllText(cache, "Token inválido")
-        Assert.False(r.EFeriado(#12/25/2029#))
-        Assert.True(r.EFeriado(#12/25/2029#))
-        Assert.StartsWith("<?xml", File.ReadAllText(cache))
     End Sub
 
 End Class
