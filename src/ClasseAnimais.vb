@@ -63,7 +63,6 @@ Public Class ClasseAnimais
             ' fields other than codigo_animal as Nothing.
             If Not obj.rdrRegistro.Read() Then Return
             ' Indexes 0 to 32 follow the SELECT list, so adding or moving a column means renumbering.
-            ' ToString turns a database NULL into an empty string.
             codigo_proprietario = obj.rdrRegistro(0).ToString
             nomecompleto = obj.rdrRegistro(1).ToString
             nomeanimal = obj.rdrRegistro(2).ToString

@@ -1,8 +1,7 @@
 Public Class ClasseBancoDados
 
     ''' <summary>
-    ''' Typed as Object so one field can hold an OleDb or a MySQL instance; members are late-bound,
-    ''' so a call the runtime type lacks fails only at run time.
+    ''' Typed as Object so one field can hold an OleDb or a MySQL instance.
     ''' </summary>
     Private ConexaoBD As Object
     Public Comandos As Object
@@ -193,7 +192,6 @@ Public Class ClasseBancoDados
         AtivaRdrRegistro(sqlCamposDaTabela)
 
         ' Fixed buffer of 101 slots (indices 0 to 100); a table with more columns overflows it.
-        ' With no rows, ReDim to -1 yields an empty array.
         Dim listaCampos() As String = New String(100) {}
         Dim n = 0
 
@@ -230,9 +228,7 @@ Public Class ClasseBancoDados
 
     Sub New(Optional ByVal NovaConexao As String = "")
 
-        ' NovaConexao.Length is read directly, so Nothing throws here. An empty string leaves
-        ' strConexao as Nothing, which VB compares equal to "" in Definir, selecting the app-wide
-        ' default.
+        ' An empty string keeps the app-wide default (see Definir).
         If NovaConexao.Length > 0 Then
             strConexao = NovaConexao
         End If
@@ -482,9 +478,8 @@ Public Class ClasseBancoDados
 
     Public Function ExecutaSQL() As Boolean
         Dim ret As Boolean = False
-        ' And binds tighter than Or, so this reads (local mode And Not CloudTemp) Or
-        ' OLEDB_Externo. Only the exception type named in each Catch is absorbed; others
-        ' propagate. The command is disposed only when execution succeeds.
+        ' This reads (local mode And Not CloudTemp) Or OLEDB_Externo. The command is disposed
+        ' only when execution succeeds.
         If VG.BancoDadosLocal And CloudTemp = False Or OLEDB_Externo Then
             Try
                 Comandos.ExecuteNonQuery()

@@ -33,9 +33,6 @@ Public Class ClasseClientes
     Public convenio As String
     Public formapag As String
 
-    ''' <summary>
-    ''' There is no Catch here, so a parse or database error propagates out of New to the caller.
-    ''' </summary>
     Public Sub New(ByVal id As String)
         Me.codigo_proprietario = id
         CarregarVariaveis()
@@ -48,8 +45,8 @@ Public Class ClasseClientes
         Dim conn As New ClasseBancoDados("")
         conn.Abrir()
         Try
-            ' The id is parsed and rewritten in invariant form before it joins the SQL. For example, "
-            ' +042 " becomes "42". Non-numeric text throws FormatException, and values outside the
+            ' The id is parsed and rewritten in invariant form before it joins the SQL. For example,
+            ' " +042 " becomes "42". Non-numeric text throws FormatException, and values outside the
             ' Long range throw OverflowException. The id_assinante filter restricts the match to the
             ' current subscriber's clients.
             Dim strsql3 As String = "SELECT nomecompleto, categoria, dataalteracao, cpf, cidade, estado, endereco, endcomercial, bairro, cep, fone, email, veterinario, credito, relatfinanceiro, devedor, clientebanhotosa, datadivida, saldodevedor, lembrete, convenio, " _

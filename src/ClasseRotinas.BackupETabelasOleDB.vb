@@ -128,7 +128,6 @@ Partial Public Class ClasseRotinas
                     ' The file is opened in append mode. If the user continues into an existing
                     ' folder for today, the new INSERTs go after what the file already holds.
                     ' Names follow Year_Month_Day_table.sql with no zero padding.
-                    ' Using closes the file however the table ends, keeping the rows written so far.
                     Using comando As System.IO.StreamWriter = New System.IO.StreamWriter(DestinoBkp &
                                                                     Today.Year.ToString &
                                                                     "_" & Today.Month.ToString &

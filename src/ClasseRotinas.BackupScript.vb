@@ -40,15 +40,10 @@ Partial Public Class ClasseRotinas
         ' script holds one subscriber's data. It is spliced into the SQL as unquoted text.
         Dim id_assinante As String = VG.Id_do_Assinante
         Dim strSQLComando1, strSQLComando2, strSQLComando As String
-        ' These two are declared at method scope, not inside a loop. bthorarios, btprecos,
-        ' btprocedimentos and tosadores all assign them, and each section sets them from its own
-        ' row before building a statement.
         Dim xCodigo_Procedimento1, xCodigo_Tosador1 As String
         id_do_cadastro = 0
         strSQLComando = ""
         strSQLComando2 = ""
-        ' The StreamWriter(path) constructor writes UTF-8 and creates the file. The folder was
-        ' just created, so backup.sql is always new.
         Dim NovoArquivo2 As New System.IO.StreamWriter(diretorio & "backup.sql")
         ' A single connection serves all sections and is closed only after the last table. Each
         ' section reopens a reader on it.
@@ -721,8 +716,6 @@ Partial Public Class ClasseRotinas
         ' At this point strSQLComando2 is empty, so the Write below adds nothing to the file.
         vconexoes.Fechar()
         NovoArquivo2.Write(strSQLComando2)
-        ' Close flushes the writer's buffer. Without it, the tail of the script could stay in
-        ' memory and never reach the file.
         NovoArquivo2.Close()
 
         ' The path shown ends with the separator added earlier.

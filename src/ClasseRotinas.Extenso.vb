@@ -1,8 +1,6 @@
 Partial Public Class ClasseRotinas
     Public Function Extenso(ByVal Valor As Double) As String
 
-        ' Static keeps this variable between calls, but it is overwritten at the first step, so no
-        ' earlier value carries into a new call.
         Static ValorMontado As String = ""
 
         Dim L As Short = 0

@@ -638,8 +638,7 @@ Partial Public Class ClasseRotinas
 
     ''' <summary>
     ''' peso is taken in kilograms and converted to grams before the power. Species must match
-    ''' exactly in uppercase. Any other species leaves K at 0, so the result is 0. The Double comes
-    ''' back boxed as Object.
+    ''' exactly in uppercase. Any other species leaves K at 0, so the result is 0.
     ''' </summary>
     Public Function SuperficeCorporea(ByVal especie As String, ByVal peso As Double) As Object
         Dim smc As Double = 0 'Superficie de massa corporal

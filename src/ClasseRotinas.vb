@@ -18,7 +18,6 @@ Partial Public Class ClasseRotinas
         toolTip1.AutoPopDelay = 5000 'quanto tempo o tooltip ficara visivel, defaul é 5000
         toolTip1.InitialDelay = 500
         toolTip1.ReshowDelay = 500
-        ' Shows the tip even when the owning form is not the active window.
         toolTip1.ShowAlways = True
 
         ' Set up the tooltip text for the Controle
@@ -303,7 +302,6 @@ Partial Public Class ClasseRotinas
             .HeaderText = ""
             .Text = "✐"
             .Name = "btnEditar"
-            ' Every row shows the glyph from .Text instead of a cell value.
             .UseColumnTextForButtonValue = True
             .Width = 30
         End With

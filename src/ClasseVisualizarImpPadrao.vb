@@ -38,7 +38,6 @@ Public Class ClasseVisualizarImpPadrao
 
         If Me.NomeImpresso = "Atestado Vacinação Antirrábica" Then
             Dim Arquivo As String = My.Application.Info.DirectoryPath & "\Arquivos\svt\Lab_Part.svt"
-            ' Dir returns an empty string when the file does not exist.
             If Len(Dir(Arquivo)) = 0 Then
                 r.GravarPartidaVacRaiva()
             End If
@@ -61,8 +60,7 @@ Public Class ClasseVisualizarImpPadrao
             Try
                 Banco.AtivaRdrRegistro(strSql)
                 Do While Banco.rdrRegistro.Read
-                    ' VB strings have no escapes, so "\par " reaches the RTF as a paragraph break,
-                    ' one line per vaccine in date order.
+                    ' One line per vaccine, in date order.
                     xVar1 = xVar1 & r.DesinverteData(CStr(Banco.rdrRegistro(0))) & "         " & Banco.rdrRegistro(1) & "\par "
                 Loop
             Catch ex As Exception

@@ -113,8 +113,6 @@ Partial Public Class FormCadastroAnimais
         End Try
 
         Try
-            ' GetResponse after closing the request stream completes the STOR transfer and returns
-            ' its result.
             Dim response As FtpWebResponse = CType(requestFTP.GetResponse, FtpWebResponse)
             response.Close()
         Catch ex As Exception
@@ -172,8 +170,6 @@ Partial Public Class FormCadastroAnimais
     End Sub
 
     Private Sub EspecieComboBox_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles EspecieComboBox.SelectedIndexChanged
-        ' Items cannot be changed while DataSource is bound, so the binding is dropped before
-        ' Clear.
         RacaComboBox.DataSource = Nothing
         RacaComboBox.Items.Clear()
         ' Backslashes are doubled because MySQL reads them as escapes inside quoted strings, and

@@ -5,12 +5,6 @@ Partial Public Class FormCadastroAnimais
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Every control field is WithEvents, which is what lets a Handles clause elsewhere in the
-    ''' class name it. Assigning a new object to one of these fields unhooks those handlers from the
-    ''' old object and hooks them to the new one. Renaming a field breaks every Handles clause that
-    ''' names it.
-    ''' </summary>
     Friend WithEvents btnHotelExcel As Button
     Friend WithEvents RelatorioClinicoTextBox As TextBox
     Friend WithEvents TabPageAnamnese As TabPage
@@ -61,10 +55,6 @@ Partial Public Class FormCadastroAnimais
     Friend WithEvents EspecieComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents Label4 As Label
     Friend WithEvents Label3 As Label
-    ''' <summary>
-    ''' Here the namespace path starts at Windows.Forms while most fields use System.Windows.Forms.
-    ''' Both reach the same types only while nothing inside Velneza is itself named Windows.
-    ''' </summary>
     Friend WithEvents cmbAnos As Windows.Forms.ComboBox
     Friend WithEvents Label2 As Label
     Friend WithEvents Label1 As Label
@@ -92,10 +82,6 @@ Partial Public Class FormCadastroAnimais
     Friend WithEvents btnInserirAnexo As System.Windows.Forms.Button
     Friend WithEvents BtnVisualizarAnexo As System.Windows.Forms.Button
     Friend WithEvents ComboBoxAnexos As System.Windows.Forms.ComboBox
-    ''' <summary>
-    ''' Friend fields are reachable from any code in the same assembly, not only this form, so
-    ''' changing a type or name here can break callers outside this class.
-    ''' </summary>
     Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
     Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
@@ -146,29 +132,10 @@ Partial Public Class FormCadastroAnimais
     Friend WithEvents BtnCalendario2 As Button
     Friend WithEvents LabelAnimal As Label
 
-    ''' <summary>
-    ''' Class-level Dim is Private, so these ids belong to this form instance only and stay Nothing
-    ''' until assigned; two open copies of the form each keep their own pair.
-    ''' </summary>
     Dim id_Animal, id_Cliente As String
-    ''' <summary>
-    ''' Stays Nothing until assigned; Visual Basic's = operator treats a Nothing string as equal to
-    ''' an empty string, while String.Equals and Is do not.
-    ''' </summary>
     Dim Acao As String
-    ''' <summary>
-    ''' Starts as Nothing; any member access through it before assignment throws
-    ''' NullReferenceException.
-    ''' </summary>
     Dim r As ClasseRotinas
-    ''' <summary>
-    ''' Being a Boolean field it starts False on every new form instance, so anything gated by it
-    ''' runs once per instance until the flag is set to True.
-    ''' </summary>
     Dim JaCarregadoAnexos As Boolean 'var criada pq qdo abre a form nao carrega anexos
-    ''' <summary>
-    ''' Private to this instance and Nothing until assigned, like the ids above.
-    ''' </summary>
     Dim xUsuario As String
 
     Sub New(ByVal xId_Animal As String, ByVal xId_Cliente As String)

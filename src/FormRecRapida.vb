@@ -123,9 +123,8 @@ Public Class FormRecRapida
             QuantosCaracteres = 0
             'CONTA QUANTOS CARACTRES/ESPAçOS TEM NA FRASE
             Do
-                ' InStr is 1-based and returns 0 when nothing is found. Starting at the previous
-                ' hit plus one counts each separator once, so PosicaoInicial ends as the piece
-                ' count and the array's upper bound.
+                ' Starting at the previous hit plus one counts each separator once, so PosicaoInicial
+                ' ends as the piece count and the array's upper bound.
                 PosicaoFinal = InStr(PosicaoFinal + 1, Texto, Separador)
                 If PosicaoFinal > 0 Then
                     PosicaoInicial = PosicaoInicial + 1

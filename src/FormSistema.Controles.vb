@@ -7,12 +7,6 @@ Partial Public Class FormSistema
     'Requerido pelo Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Fields declared WithEvents can be bound to handlers with Handles clauses. Renaming one of
-    ''' these fields or dropping WithEvents breaks every Handles clause that names it, at compile
-    ''' time. The Windows Forms Designer keeps these declarations, so hand edits may be rewritten
-    ''' when the form is saved in the designer.
-    ''' </summary>
     Friend WithEvents ConveniosDataGridView As Windows.Forms.DataGridView
     Friend WithEvents DataGridViewTextBoxColumn3 As Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn4 As Windows.Forms.DataGridViewTextBoxColumn
@@ -117,22 +111,8 @@ Partial Public Class FormSistema
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents BtnBackupXML As System.Windows.Forms.Button
 
-    ''' <summary>
-    ''' Dim at class level makes this field Private, so only code in FormSistema and its other
-    ''' partial files can reach it. It is declared without a size and stays Nothing until assigned,
-    ''' so indexing it before then throws a NullReferenceException.
-    ''' </summary>
     Dim DadosConfig() As String
-    ''' <summary>
-    ''' These String fields start as Nothing, not as an empty string, until code assigns them. A
-    ''' comparison or method call on them before assignment has to allow for Nothing.
-    ''' </summary>
     Dim xSenhaLogin As String
     Dim xEmailLogin As String
-    ''' <summary>
-    ''' This Integer defaults to 0 until assigned, so 0 cannot be told apart from "never set" unless
-    ''' the assigning code avoids that value. Like the fields above, it lives per form instance and
-    ''' is gone once the form is disposed.
-    ''' </summary>
     Dim xId_Impresso As Integer
 End Class

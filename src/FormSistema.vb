@@ -162,16 +162,12 @@ Partial Public Class FormSistema
                                    vbCrLf & "PRIMARY KEY (Codigo_Compromisso,id_assinante)," &
                                    vbCrLf & "UNIQUE KEY Codigo_Compromisso (Codigo_Compromisso)" &
                                    vbCrLf & ") ENGINE=InnoDB; "
-        ' Appending an empty string after vbCrLf only adds a blank line between blocks; the server
-        ' ignores it.
         mytext = mytext & vbCrLf & ""
         'agendatelefonica
         mytext = mytext & vbCrLf & "/*Table structure for table agendatelefonica */"
 
         mytext = mytext & vbCrLf & "DROP TABLE IF EXISTS agendatelefonica;"
 
-        ' The numbers in int(4) and int(10) are display widths only. Both types hold the full
-        ' signed 32-bit range, up to 2147483647.
         mytext = mytext & vbCrLf & "CREATE TABLE agendatelefonica (" &
                                    vbCrLf & "Codigo_Nome int(10) NOT NULL AUTO_INCREMENT," &
                                    vbCrLf & "id_assinante int(4) NOT NULL," &
@@ -694,8 +690,6 @@ Partial Public Class FormSistema
         ' The script reaches the file only here, in a single write, so nothing is written if
         ' building the string fails earlier.
         mywriter.Write(mytext)
-        ' Close flushes the writer's buffer and releases the file. Without it, part or all of the
-        ' script may never reach the disk.
         mywriter.Close()
 
     End Sub
