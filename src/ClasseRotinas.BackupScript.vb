@@ -262,9 +262,7 @@ Partial Public Class ClasseRotinas
         id_do_cadastro = 0
         strSQLComando2 = ""
 
-        ' id_assinante is already a String, so this ToString produces the same text used in the
-        ' other sections.
-        strSQLComando1 = "SELECT * FROM clientes WHERE id_assinante = " & id_assinante.ToString & " ORDER BY NomeCompleto"
+        strSQLComando1 = "SELECT * FROM clientes WHERE id_assinante = " & id_assinante & " ORDER BY NomeCompleto"
 
         vconexoes.AtivaRdrRegistro(strSQLComando1)
         Do While vconexoes.rdrRegistro.Read()

@@ -132,7 +132,7 @@ Partial Public Class ClasseRotinas
         banco.Abrir()
         Dim arrColunas() As String = banco.Campos(pasta)
         banco.Fechar()
-        sqlTables = "SELECT * FROM `" & pasta.Replace("`", "``") & "` WHERE id_assinante = " & VG.Id_do_Assinante.ToString
+        sqlTables = "SELECT * FROM `" & pasta.Replace("`", "``") & "` WHERE id_assinante = " & VG.Id_do_Assinante
 
         Dim i As Integer = 0
         Dim k As Integer = 0

@@ -286,7 +286,7 @@ fim:
             ' The name is the inverted date plus the table, so a second export of the same table
             ' on the same day overwrites the first.
             Using objWriter As New System.IO.StreamWriter(cam_scrip & DataInvertida(Today.ToShortDateString, False) & "_" & pasta & ".sql")
-                strsql = "SELECT * FROM " & pasta & " WHERE id_assinante = " & VG.Id_do_Assinante.ToString
+                strsql = "SELECT * FROM " & pasta & " WHERE id_assinante = " & VG.Id_do_Assinante
                 Dim bd As New ClasseBancoDados("")
                 bd.Abrir()
 
@@ -335,7 +335,7 @@ fim:
                 MkDir(cam_scrip)
             End If
             Using objWriter As New System.IO.StreamWriter(cam_scrip & DataInvertida(Today.ToShortDateString, False) & "_" & pasta & ".xml")
-                strsql = "SELECT * FROM " & pasta & " WHERE id_assinante = " & VG.Id_do_Assinante.ToString
+                strsql = "SELECT * FROM " & pasta & " WHERE id_assinante = " & VG.Id_do_Assinante
 
                 Dim bd As New ClasseBancoDados("")
                 bd.Abrir()

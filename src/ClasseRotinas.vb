@@ -298,7 +298,7 @@ Partial Public Class ClasseRotinas
 
         xDataGrid.Columns.Add(dtBtnAlterar)
 
-        With CType(dtBtnAlterar, DataGridViewButtonColumn)
+        With dtBtnAlterar
             .HeaderText = ""
             .Text = "✐"
             .Name = "btnEditar"

@@ -570,7 +570,7 @@ Partial Public Class FormCadastroAnimais
     End Sub
 
     Private Sub Vender()
-        Dim FVendas As New FormPetShopVendas(CStr(id_Cliente))
+        Dim FVendas As New FormPetShopVendas(id_Cliente)
         FVendas.ShowDialog()
         ' An empty Vendas means nothing was sold, so the financial data is not reloaded.
         If FVendas.Vendas.Length > 0 Then

@@ -132,7 +132,7 @@ Public Class FormCadastroLivroCaixa
                 SQL = "INSERT INTO livrocaixa ("
                 SQL &= "id_assinante, CODIGO_PROPRIETARIO, DATA, CLIENTE, CIDADE, REFERENTE, VETERINARIO, ENTRADA, SAIDA, FORMADEPGTO "
                 SQL &= ") VALUES ("
-                SQL += VG.Id_do_Assinante.ToString & ", "
+                SQL += VG.Id_do_Assinante & ", "
                 SQL += id_Cliente & ", "
                 SQL += "'" & r.SanitizaCampo(r.DataInvertida(CDate(DataTextBox.Text), False)) & "', "
                 SQL += "'" & r.SanitizaCampo(ClienteTextBox.Text) & "', "
@@ -183,7 +183,7 @@ Public Class FormCadastroLivroCaixa
         If Not r.PodeCadastrar("livrocaixa") Then Exit Sub
         If SalvarAlteracoes(False) Then
             id = "0"
-            id_Cliente = CStr(0)
+            id_Cliente = "0"
             LimparCampos()
             DataTextBox.Focus()
             DataTextBox.Select()

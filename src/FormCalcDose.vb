@@ -50,7 +50,7 @@ Public Class FormCalcDose
         End If
 
         If DoseCalc > 0 Then
-            If Mid(DoseCalcMedida.ToString, DoseCalcMedida.Length - 1, 2) = ",0" Then
+            If Mid(DoseCalcMedida, DoseCalcMedida.Length - 1, 2) = ",0" Then
                 DoseCalcMedida = Mid(DoseCalcMedida, 1, Len(DoseCalcMedida) - 2)
             End If
             ' An "s" is appended when Doseapres ends in o or a.

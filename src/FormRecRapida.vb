@@ -269,7 +269,7 @@ Public Class FormRecRapida
             X2 = "INSERT INTO relat_receitas (Codigo_Medicamento,id_assinante,Codigo_Animal,Data) "
             X2 = X2 & " VALUES ("
             X2 = X2 & CodigoVariavel & ", "
-            X2 = X2 & VG.Id_do_Assinante.ToString & ", "
+            X2 = X2 & VG.Id_do_Assinante & ", "
             X2 = X2 & Codigo_Animal & ","
             X2 = X2 & "'" & Rotina.DataInvertida(Today.ToShortDateString, False) & "')"
             dbRotina.ComandoSQL = X2
@@ -284,7 +284,7 @@ Public Class FormRecRapida
         dbRotina5.Abrir()
         ' Each run overwrites the text of the subscriber's single receita named 'Geral'. It is
         ' inserted instead when Codigo_Receita comes back empty.
-        RXT = "SELECT Codigo_Receita FROM receitas WHERE Nome = 'Geral' AND id_assinante = " & VG.Id_do_Assinante.ToString
+        RXT = "SELECT Codigo_Receita FROM receitas WHERE Nome = 'Geral' AND id_assinante = " & VG.Id_do_Assinante
         dbRotina5.AtivaRdrRegistro(RXT)
         Dim Codigo_Receita As String = ""
         If dbRotina5.rdrRegistro.Read() Then Codigo_Receita = (dbRotina5.rdrRegistro(0)).ToString
@@ -293,7 +293,7 @@ Public Class FormRecRapida
         ' runs on this object.
         dbRotina5.Abrir()
         If Codigo_Receita.Length = 0 Then
-            dbRotina5.ComandoSQL = ("INSERT INTO receitas (id_assinante, Nome,Receita) VALUES (" & VG.Id_do_Assinante.ToString & ", 'Geral', '" & EscapaSql(Receita) & "')")
+            dbRotina5.ComandoSQL = ("INSERT INTO receitas (id_assinante, Nome,Receita) VALUES (" & VG.Id_do_Assinante & ", 'Geral', '" & EscapaSql(Receita) & "')")
         Else
             dbRotina5.ComandoSQL = ("UPDATE receitas SET Receita = '" & EscapaSql(Receita) & "' WHERE Codigo_Receita = " & Codigo_Receita)
         End If
@@ -364,7 +364,7 @@ Public Class FormRecRapida
         End If
 
         If DoseCalc > 0 Then
-            If Mid(DoseCalcMedida.ToString, DoseCalcMedida.Length - 1, 2) = ",0" Then
+            If Mid(DoseCalcMedida, DoseCalcMedida.Length - 1, 2) = ",0" Then
                 DoseCalcMedida = Mid(DoseCalcMedida, 1, Len(DoseCalcMedida) - 2)
             End If
             Doseapres = IIf(Mid(CStr(Doseapres.Length), 1) = "a" Or Mid(CStr(Doseapres.Length), 1) = "o", Doseapres & "s", Doseapres)

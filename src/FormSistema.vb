@@ -129,17 +129,17 @@ Partial Public Class FormSistema
         ' a second run on the same day replaces that day's script. Month and day are not
         ' zero-padded: month 3 and day 9 give "_3_9_", so the file names do not sort by date as
         ' plain text.
-        Dim mywriter As New StreamWriter(My.Application.Info.DirectoryPath & ("\Backup\backup_assinante_" & Id_do_Assinante.ToString & "_em" & "_" & DateAndTime.Today.Year.ToString & "_" & DateAndTime.Today.Month.ToString & "_" & DateAndTime.Today.Day.ToString & "_.sql"))
+        Dim mywriter As New StreamWriter(My.Application.Info.DirectoryPath & ("\Backup\backup_assinante_" & Id_do_Assinante & "_em" & "_" & DateAndTime.Today.Year.ToString & "_" & DateAndTime.Today.Month.ToString & "_" & DateAndTime.Today.Day.ToString & "_.sql"))
         ' The whole script is built in this one string and written only at the end. Each statement
         ' ends in ';' so a MySQL client can split the file into statements.
         Dim mytext As String
         '======cria o banco de dados================
         mytext = ""
-        mytext = "CREATE DATABASE /*!32312 IF NOT EXISTS*/ralsanex_assinante_" & Id_do_Assinante.ToString & " /*!40100 DEFAULT CHARACTER SET latin1 */;"
+        mytext = "CREATE DATABASE /*!32312 IF NOT EXISTS*/ralsanex_assinante_" & Id_do_Assinante & " /*!40100 DEFAULT CHARACTER SET latin1 */;"
         ' USE must come after CREATE DATABASE and before any table statement, because every DROP
         ' and CREATE below names its table without a database. Without it, the script would drop
         ' and create tables in whatever database the session had selected.
-        mytext = mytext & vbCrLf & "USE ralsanex_assinante_" & Id_do_Assinante.ToString & ";"
+        mytext = mytext & vbCrLf & "USE ralsanex_assinante_" & Id_do_Assinante & ";"
 
         'agendadecompromissos
         mytext = mytext & vbCrLf & "/*Table structure for table agendadecompromissos */"
