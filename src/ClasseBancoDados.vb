@@ -253,7 +253,6 @@ Public Class ClasseBancoDados
                 ' when it is absent.
                 If FileIO.FileSystem.FileExists("C:\Ralsanex Local Plus\Arquivos\BancoDados\EndCep.mdb") Then
 
-                    Dim strConexaoCep As String = "C:\Ralsanex Local Plus\Arquivos\BancoDados\EndCep.mdb"
                     strConexao = "Provider=Microsoft.Jet.OLEDB.4.0; " &
                    "Data Source=C:\Ralsanex Local Plus\Arquivos\BancoDados\EndCep.mdb; " &
                     "Jet OLEDB:Database Password = <senha_do_banco>;"

@@ -1,7 +1,5 @@
 Partial Public Class ClasseRotinas
 
-    Private d As String
-
     ''' <summary>
     ''' Writes one .sql file of INSERT statements for each table that has an id_assinante column,
     ''' holding only the current subscriber's rows. It asks before starting and shows the

@@ -10,7 +10,6 @@ Partial Public Class ClasseRotinas
 
         Dim strHtml As String = "<table>" & vbNewLine & "<tr>"
         Dim i As Integer
-        Dim stCampo As String = ""
         Dim stValor As String = ""
         Dim stHTmlValor As String = ""
 
@@ -460,13 +459,12 @@ Partial Public Class ClasseRotinas
         'Este Comando extrai os campos por string
         Dim cmdVerifica As Integer
 
-        Dim Campo1 As String = strCmdSql
-        cmdVerifica = InStr(1, Campo1.ToUpper, " FROM ")
+        cmdVerifica = InStr(1, strCmdSql.ToUpper, " FROM ")
         ' The field list is whatever lies between position 7 and " FROM ", so strCmdSql must start
         ' with "SELECT " and list plain comma-separated column names. Example: "SELECT a, b FROM
         ' t" has " FROM " at 12, so Mid takes 5 chars, " a, b", which splits and trims to "a" and
         ' "b".
-        Dim Campo2 As String = Strings.Mid(Campo1, 7, cmdVerifica - 7)
+        Dim Campo2 As String = Strings.Mid(strCmdSql, 7, cmdVerifica - 7)
         If InStr(1, Campo2, ",") > 0 Then
             Campos = Split(Campo2, ",")
         Else
@@ -603,18 +601,16 @@ Partial Public Class ClasseRotinas
         Dim Dia As String
         Dim Mes As String
         Dim Ano As String
-        Dim Dat As Date
         Dim strData As String
 
         ' Kept as the result if the conversion below fails.
         strData = Data.ToShortDateString
         Try
-            Dat = Data
-            Dia = Dat.Day.ToString
+            Dia = Data.Day.ToString
             If Len(Dia) = 1 Then Dia = "0" & Dia
-            Mes = Dat.Month.ToString
+            Mes = Data.Month.ToString
             If Len(Mes) = 1 Then Mes = "0" & Mes
-            Ano = Dat.Year.ToString
+            Ano = Data.Year.ToString
             If Len(Ano) = 2 Then Ano = "20" & Ano
             ' Example: day 7 and month 9 are padded to "07" and "09", giving "2021-09-07" with
             ' traco or "20210907" without.

@@ -135,7 +135,6 @@ Partial Public Class ClasseRotinas
         sqlTables = "SELECT * FROM `" & pasta.Replace("`", "``") & "` WHERE id_assinante = " & VG.Id_do_Assinante
 
         Dim i As Integer = 0
-        Dim k As Integer = 0
         Dim texto As String = "<?xml version='1.0' encoding='UTF-8'?>" & vbCrLf
         texto = texto & "<table>" & vbCrLf
         Dim banco1 As New ClasseBancoDados("")

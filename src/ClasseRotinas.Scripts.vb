@@ -194,7 +194,6 @@ fim:
         End If
 
         caminho = caminho & "\"
-        Dim SR_A As String = ""
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -277,7 +276,6 @@ fim:
 
             Dim cam_scrip, strsql, inssql As String
             Dim TabelaDoBanco As DataTable
-            Dim qtdelinhas As Integer
             cam_scrip = My.Application.Info.DirectoryPath & "\ARQUIVOS\BACKUP\SCRIPT\"
             If Directory.Exists(cam_scrip) = False Then
                 'não existe o diretório de destino, caso necessário, cria-se:
@@ -328,7 +326,6 @@ fim:
         Try
             Dim cam_scrip, strsql, inssql As String
             Dim TabelaDoBanco As DataTable
-            Dim cont_linhas, cont_colunas As Integer
             cam_scrip = My.Application.Info.DirectoryPath & "\ARQUIVOS\BACKUP\XML\"
             If Directory.Exists(cam_scrip) = False Then
                 'não existe o diretório de destino, caso necessário, cria-se:
@@ -341,8 +338,6 @@ fim:
                 bd.Abrir()
                 TabelaDoBanco = bd.RetornaTable(strsql)
                 bd.Fechar()
-                cont_linhas = 0
-                cont_colunas = 0
                 ' The default StreamWriter encoding is UTF-8, which matches this declaration.
                 inssql = "<?xml version='1.0' encoding='UTF-8'?>" & vbCrLf & "<table>"
                 objWriter.WriteLine(inssql)

@@ -383,7 +383,6 @@ Partial Public Class ClasseRotinas
         trocar = {"à", "À", "á", "Á", "ã", "Ã", "â", "Â", "é", "É", "í", "Í", "ó", "Ó", "ô", "Ô", "ú", "Ú", "ç", "Ç", "õ", "Õ", "Ê", "ê", "|"}
         por = {"\'e0", "\'c0", "\'e1", "\'c1", "\'e3", "\'c3", "\'e2", "\'c2", "\'e9", "\'c9", "\'ed", "\'cd", "\'f3", "\'d3", "\'f4", "\'d4", "\'fa", "\'da", "\'e7", "\'c7", "\'f5", "\'d5", "\'ca", "\'ea", "\"}
         Dim pos As Integer
-        Dim Conta As Integer = 1
 
         Dim pos2 As Integer
         pos = 1
@@ -394,7 +393,6 @@ Partial Public Class ClasseRotinas
         For pos2 = 0 To 24
             Do While pos > 0
                 pos = InStr(1, Texto, trocar(pos2), CompareMethod.Binary)
-                Conta = Conta + 1
                 If pos > 0 Then
                     Select Case pos
                         Case 1

@@ -389,7 +389,6 @@ Public Class ClasseVisualizarImpPadrao
         End If
 
         Dim Conta As Integer
-        Dim Dados_Cliente As String = ""
         Dim Dados_Animal As String = ""
         Dim semicon As String = ""
 

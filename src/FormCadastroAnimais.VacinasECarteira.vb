@@ -113,7 +113,6 @@ Partial Public Class FormCadastroAnimais
             End Select
         End While
 
-        xData = xData
         Return xData
     End Function
 
@@ -164,7 +163,6 @@ Partial Public Class FormCadastroAnimais
             End Select
         End While
 
-        xData = xData
         Return xData
     End Function
 

@@ -49,7 +49,6 @@ Public Class FormListagemLivroCaixa
 
 
     Private Sub Listar()
-        Dim r As New ClasseRotinas
         Dim complemento As String = ""
         Dim TxtDataI As String
         Dim TxtDataF As String
@@ -391,7 +390,6 @@ Public Class FormListagemLivroCaixa
 
             Try
                 Dim Codigo_Referente As String = livrocaixaDataGridView.CurrentRow.Cells(8).Value.ToString
-                Dim oque As String = "EDITAR"
                 Dim F_Cadastro As New FormCadastroLivroCaixa(Codigo_Referente, "0")
                 F_Cadastro.ShowDialog()
                 F_Cadastro.Dispose()

@@ -47,7 +47,6 @@ Public Class FormRecRapida
     ''' </summary>
     Private Function MultCriterio(Pesquisa As String, Campo1 As String, Campo2 As String, OrAnd As String) As String
         Dim i As Integer
-        Dim znum(2) As Integer
         Dim xsql As String, Vetor() As String, NumTermos As Integer
         Dim rotina As New ClasseRotinas
         Pesquisa = Trim(Pesquisa)
@@ -229,7 +228,6 @@ Public Class FormRecRapida
         Dim Receita As String = ""
         Dim xPeso$
 
-        Dim xCodAssinante = VG.Id_do_Assinante
         Dim RXT As String, X2 As String
         Dim CodigoVariavel As String
 

@@ -134,7 +134,6 @@ Partial Public Class FormSistema
         ' ends in ';' so a MySQL client can split the file into statements.
         Dim mytext As String
         '======cria o banco de dados================
-        mytext = ""
         mytext = "CREATE DATABASE /*!32312 IF NOT EXISTS*/ralsanex_assinante_" & Id_do_Assinante & " /*!40100 DEFAULT CHARACTER SET latin1 */;"
         ' USE must come after CREATE DATABASE and before any table statement, because every DROP
         ' and CREATE below names its table without a database. Without it, the script would drop
