@@ -6,8 +6,8 @@ RAIZ=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 
 PACOTES="mono-runtime mono-devel libmono-system-windows-forms4.0-cil mariadb-server xvfb xauth
     python3-pyftpdlib python3-aiosmtpd python3-holidays ca-certificates-mono openssl"
-FALTAM=$(dpkg-query -W -f='${Package} ${Status}\n' $PACOTES 2>/dev/null | grep -c "install ok installed")
-if [ "$FALTAM" -lt "$(echo $PACOTES | wc -w)" ]; then
+INSTALADOS=$(dpkg-query -W -f='${Package} ${Status}\n' $PACOTES 2>/dev/null | grep -c "install ok installed")
+if [ "$INSTALADOS" -lt "$(echo $PACOTES | wc -w)" ]; then
     apt-get update -qq
     DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $PACOTES >/dev/null
 fi

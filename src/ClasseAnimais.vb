@@ -48,8 +48,8 @@ Public Class ClasseAnimais
     End Sub
 
     Private Sub CarregarVariaveis()
-        Dim obj As New ClasseBancoDados("")
-        obj.Abrir()
+        Dim conn As New ClasseBancoDados("")
+        conn.Abrir()
         Try
             Dim codigoNumerico As Long
             ' A non-numeric id leaves the value at 0, and only this number, never the raw string, goes
@@ -58,46 +58,46 @@ Public Class ClasseAnimais
             ' The subscriber filter keeps another subscriber's animal with the same code from loading.
             ' The column order here fixes the reader indexes used below.
             Dim codigoSelect = "SELECT codigo_proprietario, nomecompleto, nomeanimal, sexo, nascdia, nascmes, nascano, especie, raca, codigo_raca, peso, pelagem, identificacao, dataalteracao, relatorioclinico, dataretorno, retornopara, ultimavacina1, proximavacina1, datadaultimavacina1, datadaproximavacina1, ultimavacina2, proximavacina2, datadaultimavacina2, datadaproximavacina2, relatoriodevacinas, relatoriobanhotosa, relatoriohospedagem, hospedagementrada, hospedagemsaida, vacinaaplicadadomicilio, obito, fotoanimal FROM animais WHERE codigo_animal = " & codigoNumerico & " AND id_assinante = " & VG.Id_do_Assinante
-            obj.AtivaRdrRegistro(codigoSelect)
+            conn.AtivaRdrRegistro(codigoSelect)
             ' No row (an id that is not numeric, was deleted or is another subscriber's) leaves the
             ' fields other than codigo_animal as Nothing.
-            If Not obj.rdrRegistro.Read() Then Return
+            If Not conn.rdrRegistro.Read() Then Return
             ' Indexes 0 to 32 follow the SELECT list, so adding or moving a column means renumbering.
-            codigo_proprietario = obj.rdrRegistro(0).ToString
-            nomecompleto = obj.rdrRegistro(1).ToString
-            nomeanimal = obj.rdrRegistro(2).ToString
-            sexo = obj.rdrRegistro(3).ToString
-            nascdia = obj.rdrRegistro(4).ToString
-            nascmes = obj.rdrRegistro(5).ToString
-            nascano = obj.rdrRegistro(6).ToString
-            especie = obj.rdrRegistro(7).ToString
-            raca = obj.rdrRegistro(8).ToString
-            codigo_raca = obj.rdrRegistro(9).ToString
-            peso = obj.rdrRegistro(10).ToString
-            pelagem = obj.rdrRegistro(11).ToString
-            identificacao = obj.rdrRegistro(12).ToString
-            dataalteracao = obj.rdrRegistro(13).ToString
-            relatorioclinico = obj.rdrRegistro(14).ToString
-            dataretorno = obj.rdrRegistro(15).ToString
-            retornopara = obj.rdrRegistro(16).ToString
-            ultimavacina1 = obj.rdrRegistro(17).ToString
-            proximavacina1 = obj.rdrRegistro(18).ToString
-            datadaultimavacina1 = obj.rdrRegistro(19).ToString
-            datadaproximavacina1 = obj.rdrRegistro(20).ToString
-            ultimavacina2 = obj.rdrRegistro(21).ToString
-            proximavacina2 = obj.rdrRegistro(22).ToString
-            datadaultimavacina2 = obj.rdrRegistro(23).ToString
-            datadaproximavacina2 = obj.rdrRegistro(24).ToString
-            relatoriodevacinas = obj.rdrRegistro(25).ToString
-            relatoriobanhotosa = obj.rdrRegistro(26).ToString
-            relatoriohospedagem = obj.rdrRegistro(27).ToString
-            hospedagementrada = obj.rdrRegistro(28).ToString
-            hospedagemsaida = obj.rdrRegistro(29).ToString
-            vacinaaplicadadomicilio = obj.rdrRegistro(30).ToString
-            obito = obj.rdrRegistro(31).ToString
-            fotoanimal = obj.rdrRegistro(32).ToString
+            codigo_proprietario = conn.rdrRegistro(0).ToString
+            nomecompleto = conn.rdrRegistro(1).ToString
+            nomeanimal = conn.rdrRegistro(2).ToString
+            sexo = conn.rdrRegistro(3).ToString
+            nascdia = conn.rdrRegistro(4).ToString
+            nascmes = conn.rdrRegistro(5).ToString
+            nascano = conn.rdrRegistro(6).ToString
+            especie = conn.rdrRegistro(7).ToString
+            raca = conn.rdrRegistro(8).ToString
+            codigo_raca = conn.rdrRegistro(9).ToString
+            peso = conn.rdrRegistro(10).ToString
+            pelagem = conn.rdrRegistro(11).ToString
+            identificacao = conn.rdrRegistro(12).ToString
+            dataalteracao = conn.rdrRegistro(13).ToString
+            relatorioclinico = conn.rdrRegistro(14).ToString
+            dataretorno = conn.rdrRegistro(15).ToString
+            retornopara = conn.rdrRegistro(16).ToString
+            ultimavacina1 = conn.rdrRegistro(17).ToString
+            proximavacina1 = conn.rdrRegistro(18).ToString
+            datadaultimavacina1 = conn.rdrRegistro(19).ToString
+            datadaproximavacina1 = conn.rdrRegistro(20).ToString
+            ultimavacina2 = conn.rdrRegistro(21).ToString
+            proximavacina2 = conn.rdrRegistro(22).ToString
+            datadaultimavacina2 = conn.rdrRegistro(23).ToString
+            datadaproximavacina2 = conn.rdrRegistro(24).ToString
+            relatoriodevacinas = conn.rdrRegistro(25).ToString
+            relatoriobanhotosa = conn.rdrRegistro(26).ToString
+            relatoriohospedagem = conn.rdrRegistro(27).ToString
+            hospedagementrada = conn.rdrRegistro(28).ToString
+            hospedagemsaida = conn.rdrRegistro(29).ToString
+            vacinaaplicadadomicilio = conn.rdrRegistro(30).ToString
+            obito = conn.rdrRegistro(31).ToString
+            fotoanimal = conn.rdrRegistro(32).ToString
         Finally
-            obj.Fechar()
+            conn.Fechar()
         End Try
     End Sub
 End Class

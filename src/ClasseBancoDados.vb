@@ -542,14 +542,14 @@ Public Class ClasseBancoDados
 
     Public Function Maior_Id(tabela As String, id As String) As String
 
-        Dim prox_id As Integer
+        Dim maior As Integer
 
         AtivaRdrRegistro("SELECT MAX(" & id & ") FROM " & tabela)
         rdrRegistro.Read()
-        prox_id = Val(rdrRegistro(0).ToString)
+        maior = Val(rdrRegistro(0).ToString)
         rdrRegistro.Dispose()
 
-        Return prox_id.ToString
+        Return maior.ToString
     End Function
 
     ''' <summary>

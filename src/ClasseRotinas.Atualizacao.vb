@@ -28,8 +28,8 @@ Partial Public Class ClasseRotinas
 
             Dim vrs_sv() As String = Split(My.Application.Info.Version.ToString, ".")
             RvsAtual = vrs_sv(0) & cr.TamanhoFixo(vrs_sv(1), "0", 3, "D") & cr.TamanhoFixo(vrs_sv(2), "0", 3, "D") & cr.TamanhoFixo(vrs_sv(3), "0", 3, "D")
-            Dim DataExecutavel As String = My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".exe"
-            Dim UltimaAtualizaçãoExecutável As String = FileDateTime(DataExecutavel).ToShortDateString
+            Dim CaminhoExecutavel As String = My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".exe"
+            Dim UltimaAtualizaçãoExecutável As String = FileDateTime(CaminhoExecutavel).ToShortDateString
             UltimaAtualizaçãoExecutável = cr.DataInvertida(UltimaAtualizaçãoExecutável, False)
 
             'Consulta

@@ -35,13 +35,13 @@ Partial Public Class ClasseRotinas
         ' with the separator is shown in the final message.
         diretorio = diretorio & "\"
 
-        Dim id_do_cadastro As Integer
+        Dim cont_linhas As Integer
         ' Every SELECT except racas filters on this value, and every INSERT writes it back, so the
         ' script holds one subscriber's data. It is spliced into the SQL as unquoted text.
         Dim id_assinante As String = VG.Id_do_Assinante
         Dim strSQLComando1, strSQLComando2, strSQLComando As String
         Dim xCodigo_Procedimento1, xCodigo_Tosador1 As String
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando = ""
         strSQLComando2 = ""
         Dim NovoArquivo2 As New System.IO.StreamWriter(diretorio & "backup.sql")
@@ -80,7 +80,7 @@ Partial Public Class ClasseRotinas
         ' WriteLine adds one more line break after the section's last statement, so sections are
         ' separated by a blank line.
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         ' The buffer is cleared for the next table. If it were not, the next WriteLine would
         ' repeat this section's statements.
         strSQLComando2 = ""
@@ -104,7 +104,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM animais  WHERE id_assinante = " & id_assinante & " ORDER BY Codigo_Proprietario,NomeAnimal"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -152,21 +152,20 @@ Partial Public Class ClasseRotinas
                 strSQLComando = "INSERT INTO animais (Antigo_Codigo_Animal,id_assinante,Antigo_Codigo_Proprietario,NomeCompleto,NomeAnimal,Sexo,NascDia,NascMes,NascAno,Especie,Raca,Peso,Pelagem,Identificacao,DataAlteracao,RelatorioClinico,DataRetorno,RetornoPara,UltimaVacina1,ProximaVacina1,DataDaUltimaVacina1,DataDaProximaVacina1,UltimaVacina2,ProximaVacina2,DataDaUltimaVacina2,DataDaProximaVacina2,RelatorioDeVacinas,RelatorioBanhoTosa,RelatorioHospedagem,HospedagemEntrada,HospedagemSaida,VacinaAplicadaDomicilio,Obito,FotoAnimal) VALUES (" & xCodigo_Animal & "," & id_assinante & "," & If(xCodigo_Proprietario = "", "NULL", xCodigo_Proprietario) & ",'" & xNomeCompleto & "','" & xNomeAnimal & "','" & xSexo & "','" & xNascDia & "','" & xNascMes & "','" & xNascAno & "','" & xEspecie & "','" & xRaca & "','" & xPeso & "','" & xPelagem & "','" & xIdentificacao & "','" & xDataAlteracao & "','" & xRelatorioClinico & "','" & xDataRetorno & "','" & xRetornoPara & "','" & xUltimaVacina1 & "','" & xProximaVacina1 & "','" & xDataDaUltimaVacina1 & "','" & xDataDaProximaVacina1 & "','" & xUltimaVacina2 & "','" & xProximaVacina2 & "','" & xDataDaUltimaVacina2 & "','" & xDataDaProximaVacina2 & "','" & xRelatorioDeVacinas & "','" & xRelatorioBanhoTosa & "','" & xRelatorioHospedagem & "','" & xHospedagemEntrada & "','" & xHospedagemSaida & "','" & xVacinaAplicadaDomicilio & "','" & xObito & "','" & xFotoAnimal & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
-            ' This counter counts rows only and is not a record id. Every 50 rows the accumulated
-            ' text is written and cleared, so the string never holds more than 50 statements. With
-            ' 120 animals, writes happen at rows 50 and 100, and the last 20 are written after the
-            ' loop. Tables without this block hold all their statements in memory until the
-            ' section ends.
-            id_do_cadastro = id_do_cadastro + 1
-            If id_do_cadastro = 50 Then
+            ' Every 50 rows the accumulated text is written and cleared, so the string never holds more
+            ' than 50 statements. With 120 animals, writes happen at rows 50 and 100, and the last 20
+            ' are written after the loop. Tables without this block hold all their statements in memory
+            ' until the section ends.
+            cont_linhas = cont_linhas + 1
+            If cont_linhas = 50 Then
                 NovoArquivo2.WriteLine(strSQLComando2)
                 strSQLComando2 = ""
-                id_do_cadastro = 0
+                cont_linhas = 0
             End If
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
 
         strSQLComando1 = "SELECT * FROM bthorarios WHERE id_assinante = " & id_assinante & " ORDER BY Data, Hora"
@@ -196,15 +195,15 @@ Partial Public Class ClasseRotinas
                 strSQLComando = "INSERT INTO bthorarios (id_assinante,Codigo_Horarios,Data,Hora,Antigo_Codigo_Tosador,Promocao,Antigo_Codigo_Animal,Procedimento,Credito,Pago,Transporte,Status,Antigo_Codigo_Procedimento) VALUES (" & id_assinante & "," & xCodigo_Horarios1 & ",'" & xData1 & "','" & xHora1 & "'," & If(xCodigo_Tosador1 = "", "NULL", xCodigo_Tosador1) & ",'" & xPromocao1 & "'," & If(xCodigo_Animal1 = "", "NULL", xCodigo_Animal1) & ",'" & xProcedimento1 & "','" & xCredito1 & "','" & xPago1 & "','" & xTransporte1 & "','" & xStatus1 & "'," & If(xCodigo_Procedimento1 = "", "NULL", xCodigo_Procedimento1) & ")"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
-            If id_do_cadastro = 50 Then
+            If cont_linhas = 50 Then
                 NovoArquivo2.WriteLine(strSQLComando2)
                 strSQLComando2 = ""
-                id_do_cadastro = 0
+                cont_linhas = 0
             End If
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM btlembretes WHERE id_assinante = " & id_assinante & " ORDER BY Data"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -221,7 +220,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM btprecos WHERE id_assinante = " & id_assinante & " ORDER BY Codigo_Raca"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -242,7 +241,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM btprocedimentos WHERE id_assinante = " & id_assinante & "  ORDER BY Procedimento"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -259,7 +258,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
 
         strSQLComando1 = "SELECT * FROM clientes WHERE id_assinante = " & id_assinante & " ORDER BY NomeCompleto"
@@ -297,16 +296,16 @@ Partial Public Class ClasseRotinas
                 strSQLComando = "INSERT INTO clientes (Antigo_Codigo_Proprietario,id_assinante,NomeCompleto,Categoria,DataAlteracao,CPF,Cidade,Estado,Endereco,EndComercial,Bairro,CEP,Fone,Email,Veterinario,Credito,RelatFinanceiro,Devedor,ClienteBanhoTosa,DataDivida,SaldoDevedor,Lembrete,Convenio,FormaPag) VALUES (" & xCodigo_Proprietario & "," & id_assinante & ",'" & xNomeCompleto & "','" & xCategoria & "','" & xDataAlteracao & "','" & xCPF & "','" & xCidade & "','" & xEstado & "','" & xEndereco & "','" & xEndComercial & "','" & xBairro & "','" & xCEP & "','" & xFone & "','" & xEmail & "','" & xVeterinario & "','" & xCredito & "','" & xRelatFinanceiro & "','" & xDevedor & "','" & xClienteBanhoTosa & "','" & xDataDivida & "','" & xSaldoDevedor & "','" & xLembrete2 & "','" & xConvenio & "','" & xFormaPag & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
-            id_do_cadastro = id_do_cadastro + 1
-            If id_do_cadastro = 50 Then
+            cont_linhas = cont_linhas + 1
+            If cont_linhas = 50 Then
                 NovoArquivo2.WriteLine(strSQLComando2)
                 strSQLComando2 = ""
-                id_do_cadastro = 0
+                cont_linhas = 0
             End If
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM clin_horarios WHERE id_assinante = " & id_assinante & " ORDER BY Data, Horario"
 
@@ -332,17 +331,17 @@ Partial Public Class ClasseRotinas
                 strSQLComando = "INSERT INTO clin_horarios (id_assinante,Codigo_Horarios,Data,Horario,Veterinario,Antigo_Codigo_Animal,Antigo_Codigo_Horarios,Procedimento,Valor,Pago,Domic) VALUES (" & id_assinante & "," & xCodigo_Horarios & ",'" & xData & "','" & xHorario & "','" & xVeterinario1 & "'," & If(xCodigo_Animal = "", "NULL", xCodigo_Animal) & "," & xCodigo_Horarios1 & ",'" & xProcedimento & "','" & xValor & "','" & xPago & "','" & xDomic & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
-            id_do_cadastro = id_do_cadastro + 1
-            If id_do_cadastro = 50 Then
+            cont_linhas = cont_linhas + 1
+            If cont_linhas = 50 Then
                 NovoArquivo2.WriteLine(strSQLComando2)
                 strSQLComando2 = ""
-                id_do_cadastro = 0
+                cont_linhas = 0
             End If
         Loop
-        id_do_cadastro = 0
+        cont_linhas = 0
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM contaspagar WHERE id_assinante = " & id_assinante & " ORDER BY DtParaPgto"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -367,7 +366,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM convenios WHERE id_assinante = " & id_assinante & " ORDER BY Convenio"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -383,7 +382,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM estudos WHERE id_assinante = " & id_assinante & " ORDER BY Especialidade,Titulo"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -400,7 +399,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM ex_laboratorio WHERE id_assinante = " & id_assinante & " ORDER BY Especie,Tipo,Nome"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -419,7 +418,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM fornecedores WHERE id_assinante = " & id_assinante & " ORDER BY Fornecedor"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -444,7 +443,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM honorarios WHERE id_assinante = " & id_assinante & " ORDER BY Categoria, Procedimento"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -466,7 +465,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM impressos WHERE id_assinante = " & id_assinante & " ORDER BY nome"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -485,7 +484,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM linksinternet WHERE id_assinante = " & id_assinante & " ORDER BY Titulo"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -501,7 +500,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM livrocaixa WHERE id_assinante = " & id_assinante & " ORDER BY Data,Cliente"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -527,16 +526,16 @@ Partial Public Class ClasseRotinas
                     xCidade & "','" & xReferente & "','" & xVeterinario & "','" & xEntrada & "','" & xSaida & "','" & xHaver & "','" & xFormaDePgto & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
-            id_do_cadastro = id_do_cadastro + 1
-            If id_do_cadastro = 50 Then
+            cont_linhas = cont_linhas + 1
+            If cont_linhas = 50 Then
                 NovoArquivo2.WriteLine(strSQLComando2)
                 strSQLComando2 = ""
-                id_do_cadastro = 0
+                cont_linhas = 0
             End If
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM medicamentos WHERE id_assinante = " & id_assinante & " ORDER BY ESPFARM, NOME"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -568,7 +567,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM petshop WHERE id_assinante = " & id_assinante & " ORDER BY Produto"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -597,16 +596,16 @@ Partial Public Class ClasseRotinas
                     xPreco_Venda & "','" & xEstoque & "','" & xLucro & "','" & xCalculo2 & "','" & xFornecedor2 & "')"
                 strSQLComando2 = strSQLComando2 & strSQLComando & ";" & vbNewLine
             End With
-            id_do_cadastro = id_do_cadastro + 1
-            If id_do_cadastro = 50 Then
+            cont_linhas = cont_linhas + 1
+            If cont_linhas = 50 Then
                 NovoArquivo2.WriteLine(strSQLComando2)
                 strSQLComando2 = ""
-                id_do_cadastro = 0
+                cont_linhas = 0
             End If
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         ' racas is the one table read without an id_assinante filter, so every subscriber's breed
         ' rows are exported. Its INSERT has no id_assinante column either.
@@ -627,7 +626,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM receitas WHERE id_assinante = " & id_assinante & " ORDER BY nome"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -643,7 +642,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM tosadores WHERE id_assinante = " & id_assinante & " ORDER BY tosador"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -659,7 +658,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM usuarios WHERE id_assinante = " & id_assinante & " ORDER BY Usuario"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -679,7 +678,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM vacinas WHERE id_assinante = " & id_assinante & " ORDER BY Vacina"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -694,7 +693,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         strSQLComando1 = "SELECT * FROM vendedores WHERE id_assinante = " & id_assinante & " ORDER BY vendedor"
         vconexoes.AtivaRdrRegistro(strSQLComando1)
@@ -709,7 +708,7 @@ Partial Public Class ClasseRotinas
         Loop
         vconexoes.rdrRegistro.Dispose()
         NovoArquivo2.WriteLine(strSQLComando2)
-        id_do_cadastro = 0
+        cont_linhas = 0
         strSQLComando2 = ""
         ' At this point strSQLComando2 is empty, so the Write below adds nothing to the file.
         vconexoes.Fechar()

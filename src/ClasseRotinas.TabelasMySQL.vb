@@ -602,14 +602,14 @@ Partial Public Class ClasseRotinas
         ' There is no Try here, so a bad table or column name raises to the caller.
         bd.AtivaRdrRegistro(sql)
         bd.rdrRegistro.Read()
-        Dim Codigo_do_Proprietario As String = bd.rdrRegistro(0).ToString
+        Dim UltimoId As String = bd.rdrRegistro(0).ToString
         bd.Fechar()
 
         ' On an empty table MAX returns NULL, which ToString turns into an empty string. That is
         ' mapped to "0", so callers always get a number as text.
-        If Codigo_do_Proprietario.Length = 0 Then Codigo_do_Proprietario = "0"
+        If UltimoId.Length = 0 Then UltimoId = "0"
 
-        Return Codigo_do_Proprietario
+        Return UltimoId
 
     End Function
 

@@ -38,13 +38,13 @@ Partial Public Class ClasseRotinas
 
     Function Replicar(ByVal NumRep As Integer, ByVal Str As String) As String
         Dim i As Integer
-        Dim InstHolder2 As System.Text.StringBuilder
-        InstHolder2 = New System.Text.StringBuilder
+        Dim Resultado As System.Text.StringBuilder
+        Resultado = New System.Text.StringBuilder
         ' A count of zero or less gives an empty string.
         For i = 1 To NumRep
-            InstHolder2.Append(Str)
+            Resultado.Append(Str)
         Next
-        Replicar = InstHolder2.ToString()
+        Replicar = Resultado.ToString()
     End Function
 
     Function TamanhoFixo(ByVal Texto As String, ByVal Caractere As String, ByVal Tamanho As Integer, ByVal Posicao As String) As String

@@ -34,7 +34,7 @@ Public Class ClasseVisualizarImpPadrao
         Dim xVar3 As String = ""
         Dim TipoArq As String = "rtf"
         Dim Cabecalho As Boolean = True
-        Dim MemoriaMode As Boolean = False
+        Dim Maiusculas As Boolean = False
 
         If Me.NomeImpresso = "Atestado Vacinação Antirrábica" Then
             Dim Arquivo As String = My.Application.Info.DirectoryPath & "\Arquivos\svt\Lab_Part.svt"
@@ -215,9 +215,9 @@ Public Class ClasseVisualizarImpPadrao
 
         End If
 
-        ' The argument after Cabecalho is Maiusculas and the last one is Memoria, always False
-        ' here, so the generated file is opened rather than copied to the clipboard.
-        MontarArqImp(Me.Id_Animal, ClasseAnimal.codigo_proprietario, NomeImpresso, Cabecalho, MemoriaMode, xVar1, xVar2, xVar3, TipoArq, False)
+        ' The last argument, Memoria, is always False here, so the generated file is opened rather
+        ' than copied to the clipboard.
+        MontarArqImp(Me.Id_Animal, ClasseAnimal.codigo_proprietario, NomeImpresso, Cabecalho, Maiusculas, xVar1, xVar2, xVar3, TipoArq, False)
 
         ClasseAnimal = Nothing
         ClasseCliente = Nothing
@@ -229,7 +229,7 @@ Public Class ClasseVisualizarImpPadrao
 
 
         Dim Str_Sql As String
-        Dim Qualidade_Grafica, Header_Rtf As String
+        Dim Cabecalho_Rtf, Impresso_Rtf As String
         Dim reader_banco As ClasseBancoDados
         Dim ArqRtfApl As System.IO.StreamWriter
         Dim Arq_Imp As String
@@ -249,8 +249,8 @@ Public Class ClasseVisualizarImpPadrao
             Exit Sub
         End Try
 
-        Qualidade_Grafica = ""
-        Header_Rtf = ""
+        Cabecalho_Rtf = ""
+        Impresso_Rtf = ""
 
         ' MySQL treats the backslash as an escape inside string literals, so backslashes and
         ' quotes in the name are both doubled.
@@ -264,15 +264,15 @@ Public Class ClasseVisualizarImpPadrao
             ' With no template row, reading column 0 throws; the message is shown and the body
             ' stays empty, so only the header is written.
             reader_banco.rdrRegistro.Read()
-            Header_Rtf = reader_banco.rdrRegistro(0).ToString
+            Impresso_Rtf = reader_banco.rdrRegistro(0).ToString
 
             ' Templates are stored with substitute characters: ¨ and ^ become an apostrophe, ~ and
             ' | become a backslash, which restores RTF control words and \' escapes. A literal ¨ ^
             ' ~ or | cannot survive in a template.
-            Header_Rtf = Replace(Header_Rtf, "¨", "'")
-            Header_Rtf = Replace(Header_Rtf, "^", "'")
-            Header_Rtf = Replace(Header_Rtf, "~", "\")
-            Header_Rtf = Replace(Header_Rtf, "|", "\")
+            Impresso_Rtf = Replace(Impresso_Rtf, "¨", "'")
+            Impresso_Rtf = Replace(Impresso_Rtf, "^", "'")
+            Impresso_Rtf = Replace(Impresso_Rtf, "~", "\")
+            Impresso_Rtf = Replace(Impresso_Rtf, "|", "\")
         Catch ex As Exception
             MsgBox("Não localizado o registro:  " & NomeImpresso, 0, "Cadastre o Arquivo em Impressos")
         End Try
@@ -280,31 +280,31 @@ Public Class ClasseVisualizarImpPadrao
         reader_banco.Fechar()
 
         If UsuarioClasse.Cabecalho = "N" Then
-            Qualidade_Grafica = r.CabecalhoVazioRTF(True)
+            Cabecalho_Rtf = r.CabecalhoVazioRTF(True)
         Else
             If UsuarioClasse.Cab_Ind = "S" Then
-                Qualidade_Grafica = r.CabecalhoRtfIndividualizado(True, False, True)
+                Cabecalho_Rtf = r.CabecalhoRtfIndividualizado(True, False, True)
                 ' Trim and drop the last character, the header's closing brace, so the template
                 ' body can follow inside the same RTF group; the "}" appended when Cabecalho is
                 ' True closes it again. Example: "{\rtf1 ...}" becomes "{\rtf1 ...".
-                Qualidade_Grafica = Mid(Qualidade_Grafica.Trim, 1, Qualidade_Grafica.Trim.Length - 1)
+                Cabecalho_Rtf = Mid(Cabecalho_Rtf.Trim, 1, Cabecalho_Rtf.Trim.Length - 1)
             Else
-                Qualidade_Grafica = r.RetornaTextoCabecalho
-                Qualidade_Grafica = Mid(Qualidade_Grafica.Trim, 1, Qualidade_Grafica.Trim.Length - 1)
+                Cabecalho_Rtf = r.RetornaTextoCabecalho
+                Cabecalho_Rtf = Mid(Cabecalho_Rtf.Trim, 1, Cabecalho_Rtf.Trim.Length - 1)
             End If
         End If
 
         ' Clients are filled before animals, so markers present in both lists (XNOMECOMPLETO,
         ' XDATAALTERACAO) always receive the client's value; the animals pass no longer finds
         ' them.
-        Header_Rtf = PreencheCamposPasta(Codigo_Animal, Codigo_Cliente, Header_Rtf, "clientes", Maiusculas, xVar1, xVar2, xVar3)
-        Header_Rtf = PreencheCamposPasta(Codigo_Animal, Codigo_Cliente, Header_Rtf, "animais", Maiusculas, xVar1, xVar2, xVar3)
+        Impresso_Rtf = PreencheCamposPasta(Codigo_Animal, Codigo_Cliente, Impresso_Rtf, "clientes", Maiusculas, xVar1, xVar2, xVar3)
+        Impresso_Rtf = PreencheCamposPasta(Codigo_Animal, Codigo_Cliente, Impresso_Rtf, "animais", Maiusculas, xVar1, xVar2, xVar3)
 
         'Aplicando informações no arquivo 
-        If Cabecalho = True Then Header_Rtf = Qualidade_Grafica & Header_Rtf & "}"
+        If Cabecalho = True Then Impresso_Rtf = Cabecalho_Rtf & Impresso_Rtf & "}"
 
         Try
-            ArqRtfApl.Write(Header_Rtf)
+            ArqRtfApl.Write(Impresso_Rtf)
             ArqRtfApl.Close()
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -315,7 +315,7 @@ Public Class ClasseVisualizarImpPadrao
                 r.ExecutarArquivo(Arq_Imp)
             Else
                 Dim Txt As New RichTextBox
-                Txt.Rtf = Header_Rtf
+                Txt.Rtf = Impresso_Rtf
                 ' Only the plain text extracted by the RichTextBox is copied, without formatting.
                 Clipboard.SetText(Txt.Text)
                 MsgBox("Utilize Ctrl/V para colar.", 0, "Copiado texto para memória.")
@@ -390,7 +390,7 @@ Public Class ClasseVisualizarImpPadrao
 
         Dim Conta As Integer
         Dim Dados_Animal As String = ""
-        Dim semicon As String = ""
+        Dim Resultado As String = ""
 
 
         For Conta = 0 To campos_animais.Count - 1
@@ -406,31 +406,31 @@ Public Class ClasseVisualizarImpPadrao
 
                 Select Case campos_animais(Conta).ToUpper
                     Case "RELATORIOCLINICO", "RelatFinanceiro"
-                        semicon = rotina.TransformaRtf(Dados_Animal)
+                        Resultado = rotina.TransformaRtf(Dados_Animal)
 
                     Case "RELATORIODEVACINAS"
                         Try
                             Dim Conteudo As String = "SELECT v.Data, v.VacinaAplicada FROM vacinasaplicadas AS v " & "WHERE v.Codigo_Animal = " & Codigo_Animal & " ORDER BY v.Data"
                             Dim Tabela As String = rotina.Tabela_str(Conteudo)
-                            semicon = rotina.TransformaRtf(Tabela) & "\par "
+                            Resultado = rotina.TransformaRtf(Tabela) & "\par "
                         Catch ex As Exception
                         End Try
 
                     ' These fields are stored as inverted dates and are converted back for
                     ' printing.
                     Case "DATARETORNO", "DATADAULTIMAVACINA1", "DATADAPROXIMAVACINA1", "DATADAULTIMAVACINA2", "DATADAPROXIMAVACINA2", "DATAALTERACAO", "DATADIVIDA"
-                        semicon = rotina.DesinverteData(Dados_Animal)
+                        Resultado = rotina.DesinverteData(Dados_Animal)
 
                     Case "CPF"
                         ' Commas in a CPF are printed as dots.
-                        semicon = Replace(Dados_Animal, ",", ".")
+                        Resultado = Replace(Dados_Animal, ",", ".")
 
                     Case Else
-                        semicon = rotina.TransformaRtf(Dados_Animal)
+                        Resultado = rotina.TransformaRtf(Dados_Animal)
 
                 End Select
 
-                Texto = rotina.LocalizarSubstituir(Texto, "X" & UCase(campos_animais(Conta)), semicon)
+                Texto = rotina.LocalizarSubstituir(Texto, "X" & UCase(campos_animais(Conta)), Resultado)
 
             End If
         Next

@@ -111,11 +111,11 @@ Public Class FormCadastroLivroCaixa
         Dim BD As New ClasseBancoDados("")
 
         BD.Abrir()
-        Dim Acao As String = "ADICIONAR"
-        If Val(id) > 0 Then Acao = "EDITAR"
+        Dim Operacao As String = "ADICIONAR"
+        If Val(id) > 0 Then Operacao = "EDITAR"
         Try
 
-            If Acao = "EDITAR" Then
+            If Operacao = "EDITAR" Then
                 SQL = "UPDATE livrocaixa SET "
                 If Val(id_Cliente) > 0 Then SQL += "Codigo_Proprietario = @Codigo_Proprietario, " 'a client picked with btnCliente
                 SQL += "Data = '" & r.SanitizaCampo(r.DataInvertida(CDate(DataTextBox.Text), False)) & "', "
@@ -148,9 +148,9 @@ Public Class FormCadastroLivroCaixa
             BD.CriaComandoSQL()
             BD.AdicionaParametros("@Codigo_Proprietario", id_Cliente)
             If BD.ExecutaSQL() Then
-                If Acao = "ADICIONAR" Then
+                If Operacao = "ADICIONAR" Then
                     If aviso Then MsgBox("Registro adicionado com sucesso", , "Livro Caixa - Cadastro")
-                ElseIf Acao = "EDITAR" Then
+                ElseIf Operacao = "EDITAR" Then
                     If aviso Then MsgBox("Registro editado com sucesso", , "Livro Caixa - Cadastro")
                 End If
 
@@ -165,7 +165,7 @@ Public Class FormCadastroLivroCaixa
 
         'Pegar codigo gerado para usar o lançamento financeiro adicionado
         ' (on the connection that did the insert, so another user's newer entry is not taken)
-        If salvou And Acao = "ADICIONAR" Then
+        If salvou And Operacao = "ADICIONAR" Then
             id = BD.UltimoId()
         End If
 

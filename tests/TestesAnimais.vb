@@ -4,14 +4,14 @@ Public Class TestesAnimais
     ' assembly is fixed by the first caller).
     Private ReadOnly Pasta As String = Path.GetDirectoryName(GetType(FormCadastroAnimais).Assembly.Location)
 
-    Private Shared Falhas As Boolean
+    Private Shared FalhasImpressas As Boolean
 
     Public Sub New()
         Banco.Preparar()
         ' An exception in an event handler would open Mono's modal error window and stop the run:
         ' print it instead (the test's assertions then fail).
-        If Not Falhas Then AddHandler Application.ThreadException, Sub(s, e) Console.WriteLine(e.Exception)
-        Falhas = True
+        If Not FalhasImpressas Then AddHandler Application.ThreadException, Sub(s, e) Console.WriteLine(e.Exception)
+        FalhasImpressas = True
     End Sub
 
     Private Function NovoCliente() As String

@@ -1,4 +1,4 @@
-''' <summary>Jobs that talk to the FTP and SMTP stand-ins that scripts/ambiente.sh starts.</summary>
+''' <summary>Tests that talk to the FTP and SMTP stand-ins that scripts/ambiente.sh starts.</summary>
 Public Class TestesServidores
 
     Public Sub New()

@@ -92,7 +92,7 @@ Public Class TestesSistema
 
     <Fact>
     Public Sub Y2_CopiaOArquivoDoBancoParaAPastaEscolhida()
-        Dim destino = Path.Combine(Path.GetTempPath(), "velneza_h7_copia")
+        Dim destino = Path.Combine(Path.GetTempPath(), "velneza_copia")
         If Directory.Exists(destino) Then Directory.Delete(destino, True)
         Directory.CreateDirectory(destino)
         VG.LocalENomeBcoDados = Path.Combine(destino, "velneza.mdb")
