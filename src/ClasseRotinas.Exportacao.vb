@@ -14,7 +14,7 @@ Partial Public Class ClasseRotinas
         For i = LBound(tx) To UBound(tx)
             If InStr(1, X_input, tx(i), CompareMethod.Text) <> 0 Then
                 retorno = False
-                MsgBox("Não utilize no texto: " + Chr(13) + Chr(10) +
+                MsgBox("Não utilize no texto: " + vbCrLf +
                        "select, insert, update, delete, drop, aspas simples ou duplas, ponto e vírgula e chaves.",
                        MsgBoxStyle.Information, "Palavras ou caracteres não aceitos")
             End If

@@ -74,7 +74,7 @@ Partial Public Class ClasseRotinas
                 End Select
             End If
         Catch ex As Exception
-            MsgBox(ex.ToString, 0, "TamanhoFixo")
+            MsgBox(ex.ToString, MsgBoxStyle.OkOnly, "TamanhoFixo")
         End Try
         Return TextoMontar
 

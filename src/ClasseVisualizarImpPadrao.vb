@@ -274,7 +274,7 @@ Public Class ClasseVisualizarImpPadrao
             Impresso_Rtf = Replace(Impresso_Rtf, "~", "\")
             Impresso_Rtf = Replace(Impresso_Rtf, "|", "\")
         Catch ex As Exception
-            MsgBox("Não localizado o registro:  " & NomeImpresso, 0, "Cadastre o Arquivo em Impressos")
+            MsgBox("Não localizado o registro:  " & NomeImpresso, MsgBoxStyle.OkOnly, "Cadastre o Arquivo em Impressos")
         End Try
 
         reader_banco.Fechar()
@@ -318,7 +318,7 @@ Public Class ClasseVisualizarImpPadrao
                 Txt.Rtf = Impresso_Rtf
                 ' Only the plain text extracted by the RichTextBox is copied, without formatting.
                 Clipboard.SetText(Txt.Text)
-                MsgBox("Utilize Ctrl/V para colar.", 0, "Copiado texto para memória.")
+                MsgBox("Utilize Ctrl/V para colar.", MsgBoxStyle.OkOnly, "Copiado texto para memória.")
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)

@@ -317,7 +317,7 @@ Partial Public Class FormCadastroAnimais
                 ' InStr searching from position j, with j moving back from the end, first hits the
                 ' last occurrence of today's date, so only the newest note of the day is taken.
                 For j = Len(atend) To 1 Step -1
-                    posicao = InStr(j, atend, mascara, 0)
+                    posicao = InStr(j, atend, mascara, CompareMethod.Binary)
                     If posicao > 0 Then
                         ' The offset 11 skips the matched date and its dot when the short date has
                         ' ten characters, as in dd/MM/yyyy plus "."; only the next 80 characters

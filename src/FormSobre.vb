@@ -12,10 +12,10 @@ Public Class FormSobre
         Dim DataCompilacao As String = FileDateTime(Caminho).ToShortDateString
         DataCompilacao = Rotinas.DataUSparaBr(DataCompilacao.ToString)
 
-        LabelVersao.Text = "Versão nº " + Versao + Chr(13) + Chr(10) + " de " + DataCompilacao
+        LabelVersao.Text = "Versão nº " + Versao + vbCrLf + " de " + DataCompilacao
 
-        LabelDireitos.Text = "Copyright 1997 Empresa Exemplo" + Chr(13) + Chr(10) +
-            "Rua Exemplo, 100 Centro" + Chr(13) + Chr(10) +
+        LabelDireitos.Text = "Copyright 1997 Empresa Exemplo" + vbCrLf +
+            "Rua Exemplo, 100 Centro" + vbCrLf +
             "00000-000 Cidade/SP Fone: (00) 0000-0000"
 
         If Rotinas.EDemo Then
@@ -30,7 +30,7 @@ Public Class FormSobre
                 Assinante.data_assinatura = Rotinas.DataUSparaBr(Assinante.data_assinatura)
             Catch ex As Exception
             End Try
-            LabelLicenca.Text = "Licenciado em " + Assinante.data_assinatura + " para:" + Chr(13) + Chr(10) + Assinante.clinica + Chr(13) + Chr(10) + Assinante.proprietario
+            LabelLicenca.Text = "Licenciado em " + Assinante.data_assinatura + " para:" + vbCrLf + Assinante.clinica + vbCrLf + Assinante.proprietario
             btnRegistrar.Visible = False
         End If
         Assinante = Nothing
